@@ -219,6 +219,9 @@ namespace ObnoVio
         public static void Start()
         {
             IsRunning = true;
+            // One checker at a time: forms built on several threads at once crash Mono's drawing
+            // library. The running checker shows the form again once it has closed it.
+            if (taskVisibilityChecker != null && !taskVisibilityChecker.IsCompleted) return;
             taskVisibilityChecker = new Task(visibilityChecker);
             taskVisibilityChecker.Start();
         }
@@ -241,20 +244,20 @@ namespace ObnoVio
             return staticForm;
         }
         /// <summary>
-        /// Aborts the thread running the form's message loop and puts a new form in staticForm.
+        /// Closes the shown form on the thread running its message loop, which ends that loop, and
+        /// puts a new form in staticForm there. (Under Mono an aborted thread leaves its window on
+        /// screen, and forms made on other threads while one draws crash its drawing library.)
         /// While IsVisible is false this runs on every poll.
         /// </summary>
         static void DestroyForm()
         {
-            if (staticForm != null)
+            if (staticForm != null && staticForm.IsHandleCreated)
             {
-                threadForm.Abort();
-                createHandle();
+                staticForm.Invoke(new Action(() => { staticForm.Close(); createHandle(); }));
             }
         }
         /// <summary>
-        /// The message loop is started at most once per Start(), because formVisibleTaskInitialized
-        /// is never reset inside the loop.
+        /// The message loop is started again only after DestroyForm has closed the shown form.
         /// </summary>
         static void visibilityChecker()
         {
@@ -271,7 +274,7 @@ namespace ObnoVio
                         {
                             formVisibleTask = new Task(() =>
                             {
-                                // Kept so DestroyForm can abort the thread that owns the form.
+                                // The thread that owns the form.
                                 threadForm = Thread.CurrentThread;
                                 Application.Run(staticForm);
                             });
@@ -283,6 +286,7 @@ namespace ObnoVio
                 }
                 else
                 {
+                    if (staticForm != null && staticForm.IsHandleCreated) formVisibleTaskInitialized = false;
                     DestroyForm();
                 }
                 Thread.Sleep(TimeSpan.FromSeconds(0.5));

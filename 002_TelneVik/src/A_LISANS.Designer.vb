@@ -201,7 +201,7 @@ Partial Class A_LISANS
         '
         'PictureBox1
         '
-        Me.PictureBox1.Image = My.Resources.Resources.lannolix_logo
+        Me.PictureBox1.Image = My.Resources.Resources.e_yaz_logo
         Me.PictureBox1.Location = New System.Drawing.Point(8, 8)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(152, 72)

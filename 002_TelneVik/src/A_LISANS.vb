@@ -1,6 +1,6 @@
 Public Class A_LISANS
 
-    Public WBSQL As String = lannolix.eyazdll4.WebConStr
+    Public WBSQL As String = eyaz.eyazdll4.WebConStr
     Protected Overrides ReadOnly Property CreateParams As CreateParams
         Get
             Dim cp = MyBase.CreateParams
@@ -26,7 +26,7 @@ Public Class A_LISANS
 
         Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
         Try
-            reg = reg.OpenSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK")
+            reg = reg.OpenSubKey("SOFTWARE\\E-YAZ\\TELNEVIK")
             TextBox6.Text = reg.GetValue("Lisans_Kodu")
             TextBox7.Text = reg.GetValue("Lisans_Sifre")
             TextBox6.Tag = reg.GetValue("Terminal")
@@ -69,7 +69,7 @@ Public Class A_LISANS
         Dim regmesaj As String = ""
 
         If TextBox6.Text = "" Or TextBox7.Text = "" Then
-            lannolix.eyazdll4.MKUTU("Lisans kodu ve/veya Lisans şifresi Boş Olamaz.", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Lisans kodu ve/veya Lisans şifresi Boş Olamaz.", "T", "Uyarı")
             Exit Sub
         End If
 
@@ -79,49 +79,49 @@ Public Class A_LISANS
         cmdtext = "SELECT a_id, a_mid, a_uid, a_kulsay, a_lkod, a_lpass"
         cmdtext &= " FROM bayi_satis"
         cmdtext &= " WHERE (a_lkod = N'" & Replace(TextBox6.Text, "'", "''") & "') AND (a_lpass = N'" & Replace(TextBox7.Text, "'", "''") & "')"
-        TABLO = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+        TABLO = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
         If TABLO.Rows.Count = 0 Then
-            lannolix.eyazdll4.MKUTU("Aktivasyon kodunuz bulunamadı", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Aktivasyon kodunuz bulunamadı", "T", "Uyarı")
             Exit Sub
         End If
 
         cmdtext = "SELECT U.a_id, U.a_kod, U.a_adi, U.a_pkod, U.a_grupid, G.a_adi AS GADI"
         cmdtext &= " FROM bayi_urunler AS U INNER JOIN"
         cmdtext &= " bayi_urungrup AS G ON U.a_grupid = G.a_id"
-        cmdtext &= " WHERE(U.a_id = " & lannolix.eyazdll4.NULN(TABLO, 0, "a_uid") & ")"
-        TABLO4 = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+        cmdtext &= " WHERE(U.a_id = " & eyaz.eyazdll4.NULN(TABLO, 0, "a_uid") & ")"
+        TABLO4 = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
-        If lannolix.eyazdll4.NULA(TABLO4, 0, "GADI") <> "TELNEVIK" Then
-            lannolix.eyazdll4.MKUTU("Hatalı Ürün Kimlik Numarası : " & lannolix.eyazdll4.NULA(TABLO4, 0, "GADI"), "T", "Uyarı")
+        If eyaz.eyazdll4.NULA(TABLO4, 0, "GADI") <> "TELNEVIK" Then
+            eyaz.eyazdll4.MKUTU("Hatalı Ürün Kimlik Numarası : " & eyaz.eyazdll4.NULA(TABLO4, 0, "GADI"), "T", "Uyarı")
             Exit Sub
         End If
 
-        pkod = lannolix.eyazdll4.NULN(TABLO4, 0, "a_pkod") + 1024
+        pkod = eyaz.eyazdll4.NULN(TABLO4, 0, "a_pkod") + 1024
 
         Volume = Vol_Seri_Nosu()
         Tescil = Volume.Vol_Nosu & "-" & Trim(Str(pkod))
-        Tescil = lannolix.eyazdll4.MD5_Hesapla(Tescil)
+        Tescil = eyaz.eyazdll4.MD5_Hesapla(Tescil)
         cmdtext = ""
         cmdtext = "SELECT a_id, a_sid, a_tur, a_tarih, a_starih, a_ptarih, a_adet, a_xmadi, a_xvol, a_xmd5, a_xminfo"
         cmdtext &= " FROM bayi_aktivasyon"
-        cmdtext &= " WHERE (a_sid = " & lannolix.eyazdll4.NULN(TABLO, 0, "a_id") & ") AND (a_xmd5 = N'" & Volume.Vol_Md5 & "') AND (a_tur = 1)"
-        TABLO2 = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+        cmdtext &= " WHERE (a_sid = " & eyaz.eyazdll4.NULN(TABLO, 0, "a_id") & ") AND (a_xmd5 = N'" & Volume.Vol_Md5 & "') AND (a_tur = 1)"
+        TABLO2 = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
         If TABLO2.Rows.Count = 0 Then
             cmdtext = ""
             cmdtext = "SELECT COUNT(1) As ADET "
             cmdtext &= " FROM bayi_aktivasyon"
-            cmdtext &= " WHERE (a_sid = " & lannolix.eyazdll4.NULN(TABLO, 0, "a_id") & ") AND (a_tur = 1)"
-            TABLO3 = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+            cmdtext &= " WHERE (a_sid = " & eyaz.eyazdll4.NULN(TABLO, 0, "a_id") & ") AND (a_tur = 1)"
+            TABLO3 = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
-            If lannolix.eyazdll4.NULN(TABLO3, 0, "ADET") < lannolix.eyazdll4.NULN(TABLO, 0, "a_kulsay") Then
+            If eyaz.eyazdll4.NULN(TABLO3, 0, "ADET") < eyaz.eyazdll4.NULN(TABLO, 0, "a_kulsay") Then
 
                 cmdtext = ""
                 cmdtext = "SELECT MAX(a_id) AS EB"
                 cmdtext &= " FROM bayi_aktivasyon"
-                TABLO4 = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
-                aid = lannolix.eyazdll4.NULN(TABLO4, 0, "EB") + 1
+                TABLO4 = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+                aid = eyaz.eyazdll4.NULN(TABLO4, 0, "EB") + 1
 
                 cmdtext = ""
                 cmdtext = "INSERT INTO bayi_aktivasyon"
@@ -129,23 +129,23 @@ Public Class A_LISANS
                 cmdtext &= " VALUES     "
                 cmdtext &= "("
                 cmdtext &= " " & aid & ", "
-                cmdtext &= " " & lannolix.eyazdll4.NULN(TABLO, 0, "a_id") & ", "
+                cmdtext &= " " & eyaz.eyazdll4.NULN(TABLO, 0, "a_id") & ", "
                 cmdtext &= " 1, "
-                cmdtext &= " CONVERT(DATETIME, '" & lannolix.eyazdll4.TTAR.S_SENE(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_AY(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_GUN(lannolix.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102), "
-                cmdtext &= " CONVERT(DATETIME, '" & lannolix.eyazdll4.TTAR.S_SENE(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_AY(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_GUN(lannolix.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102), "
-                cmdtext &= " CONVERT(DATETIME, '" & lannolix.eyazdll4.TTAR.S_SENE(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_AY(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_GUN(lannolix.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102), "
+                cmdtext &= " CONVERT(DATETIME, '" & eyaz.eyazdll4.TTAR.S_SENE(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_AY(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_GUN(eyaz.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102), "
+                cmdtext &= " CONVERT(DATETIME, '" & eyaz.eyazdll4.TTAR.S_SENE(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_AY(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_GUN(eyaz.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102), "
+                cmdtext &= " CONVERT(DATETIME, '" & eyaz.eyazdll4.TTAR.S_SENE(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_AY(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_GUN(eyaz.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102), "
                 cmdtext &= " 1, "
                 cmdtext &= " N'" & Replace(My.Computer.Name, "'", "''") & "', "
                 cmdtext &= " N'" & Replace(Volume.Vol_Adi, "'", "''") & "', "
                 cmdtext &= " N'" & Volume.Vol_Md5 & "', "
                 cmdtext &= " N'" & Replace(Volume.Vol_Nosu & vbNewLine & regmesaj, "'", "''") & "'"
                 cmdtext &= " )"
-                If lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
+                If eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
                     Dim Registry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
                     Try
-                        Registry.CreateSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK")
+                        Registry.CreateSubKey("SOFTWARE\\E-YAZ\\TELNEVIK")
 
-                        Registry = Registry.OpenSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.SetValue)
+                        Registry = Registry.OpenSubKey("SOFTWARE\\E-YAZ\\TELNEVIK", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.SetValue)
 
                         Registry.SetValue("Lisans_Kodu", TextBox6.Text)
                         Registry.SetValue("Lisans_Sifre", TextBox7.Text)
@@ -162,16 +162,16 @@ Public Class A_LISANS
                     cmdtext = ""
                     cmdtext = "UPDATE bayi_satis "
                     cmdtext &= " SET a_durum = 2 "
-                    cmdtext &= " WHERE (a_id = " & lannolix.eyazdll4.NULN(TABLO, 0, "a_id") & ")"
-                    If lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
+                    cmdtext &= " WHERE (a_id = " & eyaz.eyazdll4.NULN(TABLO, 0, "a_id") & ")"
+                    If eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
                     End If
-                    lannolix.eyazdll4.MKUTU("Ürün Aktivasyonu Tamamlandı.", "T", "Bilgi")
+                    eyaz.eyazdll4.MKUTU("Ürün Aktivasyonu Tamamlandı.", "T", "Bilgi")
                     Me.Dispose()
                 Else
-                    lannolix.eyazdll4.MKUTU("Ürün Aktive Edilemedi.", "T", "Uyarı")
+                    eyaz.eyazdll4.MKUTU("Ürün Aktive Edilemedi.", "T", "Uyarı")
                 End If
             Else
-                lannolix.eyazdll4.MKUTU("Kullanıcı Sayısından Fazla Lisans alınamaz. (" & lannolix.eyazdll4.NULN(TABLO, 0, "a_kulsay") & ")", "T", "Uyarı")
+                eyaz.eyazdll4.MKUTU("Kullanıcı Sayısından Fazla Lisans alınamaz. (" & eyaz.eyazdll4.NULN(TABLO, 0, "a_kulsay") & ")", "T", "Uyarı")
                 Exit Sub
             End If
         Else
@@ -179,28 +179,28 @@ Public Class A_LISANS
             cmdtext = "UPDATE bayi_aktivasyon"
             cmdtext &= " SET "
             cmdtext &= " a_adet = a_adet + 1 "
-            cmdtext &= " WHERE (a_id = " & lannolix.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
-            If lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
+            cmdtext &= " WHERE (a_id = " & eyaz.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
+            If eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
                 cmdtext = ""
                 cmdtext = "UPDATE bayi_aktivasyon"
                 cmdtext &= " SET "
-                cmdtext &= " a_starih = CONVERT(DATETIME, '" & lannolix.eyazdll4.TTAR.S_SENE(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_AY(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_GUN(lannolix.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102) "
-                cmdtext &= " WHERE (a_id = " & lannolix.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
-                If lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
+                cmdtext &= " a_starih = CONVERT(DATETIME, '" & eyaz.eyazdll4.TTAR.S_SENE(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_AY(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_GUN(eyaz.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102) "
+                cmdtext &= " WHERE (a_id = " & eyaz.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
+                If eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
                 End If
 
                 cmdtext = ""
                 cmdtext = "UPDATE bayi_aktivasyon"
                 cmdtext &= " SET "
                 cmdtext &= " a_xminfo = N'" & Replace(Volume.Vol_Nosu & vbNewLine & regmesaj, "'", "''") & "' "
-                cmdtext &= " WHERE (a_id = " & lannolix.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
-                lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False)
+                cmdtext &= " WHERE (a_id = " & eyaz.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
+                eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False)
 
                 Dim Registry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
                 Try
-                    Registry.CreateSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK")
+                    Registry.CreateSubKey("SOFTWARE\\E-YAZ\\TELNEVIK")
 
-                    Registry = Registry.OpenSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.SetValue)
+                    Registry = Registry.OpenSubKey("SOFTWARE\\E-YAZ\\TELNEVIK", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, System.Security.AccessControl.RegistryRights.SetValue)
 
                     Registry.SetValue("Lisans_Kodu", TextBox6.Text)
                     Registry.SetValue("Lisans_Sifre", TextBox7.Text)
@@ -213,7 +213,7 @@ Public Class A_LISANS
                 End Try
                 paket_mod = Trim(Str(pkod - 1024))
                 demo_mod = False
-                lannolix.eyazdll4.MKUTU("Ürün Tekrar Aktive Edildi.", "T", "Bilgi")
+                eyaz.eyazdll4.MKUTU("Ürün Tekrar Aktive Edildi.", "T", "Bilgi")
                 Me.Dispose()
             End If
         End If
@@ -231,7 +231,7 @@ Public Class A_LISANS
         Dim Volume As New Vol_Bilgi
 
         If TextBox6.Text = "" Or TextBox7.Text = "" Then
-            lannolix.eyazdll4.MKUTU("Lisans kodu ve/veya Lisans şifresi Boş Olamaz.", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Lisans kodu ve/veya Lisans şifresi Boş Olamaz.", "T", "Uyarı")
             Exit Sub
         End If
 
@@ -239,21 +239,21 @@ Public Class A_LISANS
         cmdtext = "SELECT a_id, a_mid, a_uid, a_kulsay, a_lkod, a_lpass"
         cmdtext &= " FROM bayi_satis"
         cmdtext &= " WHERE (a_lkod = N'" & Replace(TextBox6.Text, "'", "''") & "') AND (a_lpass = N'" & Replace(TextBox7.Text, "'", "''") & "')"
-        TABLO = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+        TABLO = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
         If TABLO.Rows.Count = 0 Then
-            lannolix.eyazdll4.MKUTU("Aktivasyon kodunuz bulunamadı", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Aktivasyon kodunuz bulunamadı", "T", "Uyarı")
             Exit Sub
         End If
 
         cmdtext = "SELECT U.a_id, U.a_kod, U.a_adi, U.a_pkod, U.a_grupid, G.a_adi AS GADI"
         cmdtext &= " FROM bayi_urunler AS U INNER JOIN"
         cmdtext &= " bayi_urungrup AS G ON U.a_grupid = G.a_id"
-        cmdtext &= " WHERE(U.a_id = " & lannolix.eyazdll4.NULN(TABLO, 0, "a_uid") & ")"
-        TABLO4 = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+        cmdtext &= " WHERE(U.a_id = " & eyaz.eyazdll4.NULN(TABLO, 0, "a_uid") & ")"
+        TABLO4 = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
-        If lannolix.eyazdll4.NULA(TABLO4, 0, "GADI") <> "TELNEVIK" Then
-            lannolix.eyazdll4.MKUTU("Hatalı Ürün Kimlik Numarası : " & lannolix.eyazdll4.NULA(TABLO4, 0, "GADI"), "T", "Uyarı")
+        If eyaz.eyazdll4.NULA(TABLO4, 0, "GADI") <> "TELNEVIK" Then
+            eyaz.eyazdll4.MKUTU("Hatalı Ürün Kimlik Numarası : " & eyaz.eyazdll4.NULA(TABLO4, 0, "GADI"), "T", "Uyarı")
             Exit Sub
         End If
 
@@ -261,11 +261,11 @@ Public Class A_LISANS
         cmdtext = ""
         cmdtext = "SELECT a_id, a_sid, a_tur, a_tarih, a_starih, a_ptarih, a_adet, a_xmadi, a_xvol, a_xmd5, a_xminfo"
         cmdtext &= " FROM bayi_aktivasyon"
-        cmdtext &= " WHERE (a_sid = " & lannolix.eyazdll4.NULN(TABLO, 0, "a_id") & ") AND (a_xmd5 = N'" & Volume.Vol_Md5 & "') AND (a_tur = 1)"
-        TABLO2 = lannolix.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
+        cmdtext &= " WHERE (a_sid = " & eyaz.eyazdll4.NULN(TABLO, 0, "a_id") & ") AND (a_xmd5 = N'" & Volume.Vol_Md5 & "') AND (a_tur = 1)"
+        TABLO2 = eyaz.eyazdll4.SQL_TABLO_2005(WBSQL, cmdtext, "T", False, False, False, False)
 
         If TABLO2.Rows.Count = 0 Then
-            lannolix.eyazdll4.MKUTU("Ürüne Ait Aktif Lisans Kaydı Bulunamadı.", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Ürüne Ait Aktif Lisans Kaydı Bulunamadı.", "T", "Uyarı")
             Exit Sub
         End If
 
@@ -273,19 +273,19 @@ Public Class A_LISANS
         cmdtext = "UPDATE bayi_aktivasyon"
         cmdtext &= " SET "
         cmdtext &= " a_tur = 2 "
-        cmdtext &= " WHERE (a_id = " & lannolix.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
-        If lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
+        cmdtext &= " WHERE (a_id = " & eyaz.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
+        If eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
             cmdtext = ""
             cmdtext = "UPDATE bayi_aktivasyon"
             cmdtext &= " SET "
-            cmdtext &= " a_ptarih = CONVERT(DATETIME, '" & lannolix.eyazdll4.TTAR.S_SENE(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_AY(lannolix.eyazdll4.TTAR.TARIH) & "-" & lannolix.eyazdll4.TTAR.S_GUN(lannolix.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102) "
-            cmdtext &= " WHERE (a_id = " & lannolix.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
-            If lannolix.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
+            cmdtext &= " a_ptarih = CONVERT(DATETIME, '" & eyaz.eyazdll4.TTAR.S_SENE(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_AY(eyaz.eyazdll4.TTAR.TARIH) & "-" & eyaz.eyazdll4.TTAR.S_GUN(eyaz.eyazdll4.TTAR.TARIH) & " " & Now.ToShortTimeString & "', 102) "
+            cmdtext &= " WHERE (a_id = " & eyaz.eyazdll4.NULN(TABLO2, 0, "a_id") & ")"
+            If eyaz.eyazdll4.SQL_KOS_2005(WBSQL, cmdtext, False) = True Then
             End If
 
             Dim Registry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
             Try
-                Registry.DeleteSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK")
+                Registry.DeleteSubKey("SOFTWARE\\E-YAZ\\TELNEVIK")
             Catch ex As Exception
             End Try
 
@@ -294,7 +294,7 @@ Public Class A_LISANS
             Catch ex As Exception
             End Try
 
-            lannolix.eyazdll4.MKUTU("Ürüne Ait Lisans Kaydı İptal Edildi.", "T", "Uyarı")
+            eyaz.eyazdll4.MKUTU("Ürüne Ait Lisans Kaydı İptal Edildi.", "T", "Uyarı")
             Application.Exit()
             End
         End If

@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Imports Microsoft.Win32
 Partial Public Class Ana
     Inherits System.Windows.Forms.Form
@@ -385,7 +385,7 @@ Partial Public Class Ana
         ' Any failure here, such as a missing key or value, is swallowed. LS02 then stays empty
         ' and the handler leaves without asking.
         Try
-            regLisansHb = regLisansHb.OpenSubKey("SOFTWARE\\LANNOLIX\\TELNEVIK")
+            regLisansHb = regLisansHb.OpenSubKey("SOFTWARE\\E-YAZ\\TELNEVIK")
             LS02 = regLisansHb.GetValue("Lisans_Kodu")
             LS04 = regLisansHb.GetValue("Lisans_Sifre")
         Catch ex As Exception

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports lannolix
+Imports eyaz
 Imports System.Threading
 Imports System.Threading.Thread
 Imports System.Security.AccessControl
@@ -13,7 +13,7 @@ Partial Public Class Ana
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents LannolixPanel1 As lannolix.lannolixPanel
+    Friend WithEvents LannolixPanel1 As eyaz.eyazPanel
 
     Public Sub New()
         ' This call is required by the Windows Form Designer.
@@ -376,7 +376,7 @@ Partial Public Class Ana
         ' Runs on every path that reaches this point, whether or not an update was made just
         ' above.
         Str_SQL = "INSERT INTO tbl_dbver (a_modul,a_nosu)"
-        Str_SQL = Str_SQL & " VALUES ('T-SET','" & eyazdll4.DB_VER & ")"
+        Str_SQL = Str_SQL & " VALUES ('T-SET','" & eyazdll4.DB_VER & "')"
         eyazdll4.SQL_KOS(Str_SQL, False)
 
 

@@ -1,4 +1,4 @@
-Imports lannolix
+Imports eyaz
 
 Public Class ButPan
     Public DTX As New DataTable

@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
-Imports lannolix.eyazdll4.KUL
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4.KUL
+Imports eyaz.eyazdll4
 ''' <summary>
 ''' Lists one account's transactions that have notes and lets the user switch a note's warning on or
 ''' off.

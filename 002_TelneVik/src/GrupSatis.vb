@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 Public Class GrupSatis
 

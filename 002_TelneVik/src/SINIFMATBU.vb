@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 ''' <summary>
 ''' Builds a text file for a pre-printed form from layout rows in the fisdiz table. Section A is the

@@ -53,7 +53,7 @@ Partial Public Class TAKSIT
         For xi = 1 To Val(Tsayi1.TextBox1.Text)
             ' The first instalment falls one month after the start date, not on it. DateAdd clamps
             ' to the month's end, so 31 Jan plus one month gives the last day of February.
-            vv = DateAdd(DateInterval.Month, xi, Ttextbox1.TextBox1.Text)
+            vv = DateAdd(DateInterval.Month, xi, CDate(Ttextbox1.TextBox1.Text))
             vx = vv
             vxg = TbTarih1.TextBox1.Text
             ' a_gun is counted from the TbTarih1 date, not from the start date. With both on 15

@@ -53,4 +53,9 @@ Partial Class TAKSIT
     Friend WithEvents BT_Bul As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents ButKlv1 As ButKlv
     Friend WithEvents L_Kal_Top As Label
+
+    ' The instalment screen's layout is not here yet (no issue brings it so far): its constructor
+    ' needs the method, the controls stay Nothing until the layout comes.
+    Private Sub InitializeComponent()
+    End Sub
 End Class

@@ -1,5 +1,5 @@
 Imports DevExpress.XtraGrid.Columns
-Imports lannolix
+Imports eyaz
 Imports LannolixWorks
 Imports System.IO.Ports
 Partial Public Class TAKSIT_ODE

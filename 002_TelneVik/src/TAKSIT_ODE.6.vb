@@ -1,5 +1,5 @@
-Imports lannolix
-Imports lannolix.eyazdll4
+Imports eyaz
+Imports eyaz.eyazdll4
 Partial Public Class TAKSIT_ODE
     Inherits System.Windows.Forms.Form
 

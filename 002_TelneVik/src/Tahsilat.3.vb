@@ -1,4 +1,4 @@
-Imports lannolix
+Imports eyaz
 Imports System.Net.Mail
 Imports System.Math
 Imports Microsoft
@@ -7,7 +7,7 @@ Partial Public Class Tahsilat
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents L_Kalan As Label
-    Friend WithEvents Tsayi10 As lannolix.Tsayi
+    Friend WithEvents Tsayi10 As eyaz.Tsayi
     Friend WithEvents Label52 As Label
 
     Private Sub Label48_Click(sender As Object, e As EventArgs) Handles Label48.Click

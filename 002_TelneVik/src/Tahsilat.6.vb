@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Imports DevExpress.XtraGrid.Views.Grid
 
 
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 
 Partial Public Class Tahsilat
     Inherits Form

@@ -1,4 +1,4 @@
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Partial Public Class Tahsilat
     Inherits System.Windows.Forms.Form
 
@@ -9,7 +9,7 @@ Partial Public Class Tahsilat
     Friend WithEvents Label48 As Label
     Friend WithEvents Label58 As Label
     Friend WithEvents Label59 As Label
-    Friend WithEvents LannolixPanel1 As lannolix.lannolixPanel
+    Friend WithEvents LannolixPanel1 As eyaz.eyazPanel
 
     Public FormTur As String = "TAHSIL"
 
@@ -59,7 +59,7 @@ Partial Public Class Tahsilat
         KART.Dispose()
     End Sub
 
-    Private Sub Tsayi1_xLANNOLIX_KeyDown(sender As Object, e As KeyEventArgs) Handles Tsayi1.xLANNOLIX_KeyDown
+    Private Sub Tsayi1_xLANNOLIX_KeyDown(sender As Object, e As KeyEventArgs) Handles Tsayi1.xEYAZ_KeyDown
         ParaKeyDown(sender, e)
         If e.KeyCode = Keys.Enter Then
             Label8_Click(sender, e)
@@ -101,7 +101,7 @@ Partial Public Class Tahsilat
         End If
     End Sub
 
-    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles LannolixPanel11.Click, Label15.Click
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles EyazPanel11.Click, Label15.Click
         ' The form is hidden rather than closed, and Tag "0" marks this exit.
         Me.Tag = "0"
         Me.Visible = False
@@ -176,7 +176,7 @@ Partial Public Class Tahsilat
 
         ' InitializeComponent çağrısından sonra dönüşüm yapın.
     End Sub
-    Private Sub ParaKeyDown(sender As Object, e As KeyEventArgs) Handles Tsayi4.xLANNOLIX_KeyDown, Tsayi6.xLANNOLIX_KeyDown, Tsayi8.xLANNOLIX_KeyDown, Tsayi9.xLANNOLIX_KeyDown
+    Private Sub ParaKeyDown(sender As Object, e As KeyEventArgs) Handles Tsayi4.xEYAZ_KeyDown, Tsayi6.xEYAZ_KeyDown, Tsayi8.xEYAZ_KeyDown, Tsayi9.xEYAZ_KeyDown
         ' Blocks the minus key so negative amounts cannot be typed.
         If e.KeyCode = Keys.OemMinus Or e.KeyCode = Keys.Subtract Then
             e.Handled = True
@@ -243,7 +243,7 @@ Partial Public Class Tahsilat
         hesapla()
     End Sub
 
-    Private Sub Label6_Click(sender As Object, e As EventArgs) Handles LannolixPanel5.Click, Label6.Click
+    Private Sub Label6_Click(sender As Object, e As EventArgs) Handles EyazPanel5.Click, Label6.Click
         FlyoutPanel1.Size = New Point(429, 399)
         FlyoutPanel1.Location = New Point(298, 81)
         FlyoutPanel1.ShowPopup()
@@ -254,7 +254,7 @@ Partial Public Class Tahsilat
     End Sub
 
 
-    Private Sub TextBox2_xLANNOLIX_MouseUp(sender As Object, e As MouseEventArgs) Handles TextBox2.xLANNOLIX_MouseUp
+    Private Sub TextBox2_xLANNOLIX_MouseUp(sender As Object, e As MouseEventArgs) Handles TextBox2.xEYAZ_MouseUp
         Klavyenumpadsiz1.Visible = True
     End Sub
 
@@ -362,7 +362,7 @@ Partial Public Class Tahsilat
     ''' Totals are recomputed when this field loses focus, so a typed value counts only after
     ''' leaving it.
     ''' </summary>
-    Private Sub Tsayi10_xLANNOLIX_LostFocus(sender As Object, e As EventArgs) Handles Tsayi10.xLANNOLIX_LostFocus
+    Private Sub Tsayi10_xLANNOLIX_LostFocus(sender As Object, e As EventArgs) Handles Tsayi10.xEYAZ_LostFocus
         hesapla()
     End Sub
 End Class

@@ -53,7 +53,8 @@ Partial Public Class Tanim
         ' If the branch value cannot be selected, the error is ignored and the combo keeps its
         ' current selection.
         Try
-            ComboBox10.SelectedValue = SUBE_LOCAL
+            ' Mono finds SelectedValue by Equals, so a Long or Double id is given the column's type (Integer).
+            ComboBox10.SelectedValue = CInt(SUBE_LOCAL)
         Catch ex As Exception
 
         End Try
@@ -83,7 +84,7 @@ Partial Public Class Tanim
 
     End Sub
 
-    Private Sub Tanim_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Tanim_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mz As String = ""
         Dim tr As String = ""
         Dim op As String = ""
@@ -107,7 +108,7 @@ Partial Public Class Tanim
         ComboBox5.Items.Add(XL_Fiyat19)
         ComboBox5.Items.Add(XL_Fiyat20)
         ComboBox5.Items.Add(XL_Fiyat21)
-        ' Index 0 is only a default here; satis.ini may overwrite the text below.
+        ' Index 0 is only a default here; satis.ini may overwrite the index below.
         ComboBox5.SelectedIndex = 0
         ' MUSTERI
         ComboBox6.Items.Clear()
@@ -200,10 +201,10 @@ Partial Public Class Tanim
             mz = LineInput(1)
             TextBox19.Text = Sifre_Coz(mz)
             mz = LineInput(1)
-            ' KASA AKT
+            ' KUR EURO
             Tsayi1.TextBox1.Text = Sifre_Coz(mz)
             mz = LineInput(1)
-            ' DEPO AKT
+            ' KUR DOLAR
             Tsayi2.TextBox1.Text = Sifre_Coz(mz)
             mz = LineInput(1)
             ' DEPO
@@ -217,7 +218,7 @@ Partial Public Class Tanim
             mz = LineInput(1)
             KUR_DOLAR_ID = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '    DOVIZ
+            '    RAPOR YOLU
             TextBox20.Text = Sifre_Coz(mz)
             mz = LineInput(1)
             BANKA2.Tag = Val(Trim(Sifre_Coz(mz)))
@@ -246,30 +247,30 @@ Partial Public Class Tanim
             FileOpen(1, "satis.ini", OpenMode.Input)
             mz = LineInput(1)
             '   BELLEK NO
-            ComboBox5.Text = Sifre_Coz(mz)
+            ComboBox5.SelectedIndex = Val(Sifre_Coz(mz))
             mz = LineInput(1)
             '   MUSTERI BARKOD
-            ComboBox6.Text = Sifre_Coz(mz)
+            ComboBox6.SelectedIndex = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '   SATIS SONUC
+            '   ONAYDA FATURA
             CheckBox1.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '   CKKUR
+            '   YAZICI DOT
             RadioButton1.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '   EKRANKUR
+            '   YAZICI INK
             RadioButton2.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '   SATIS FATURA
+            '   KALEM BIRLESTIR
             CheckBox2.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)
             '   Gecici Taksit Gosterim
-            ComboBox7.Text = Sifre_Coz(mz)
+            ComboBox7.SelectedIndex = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '   Fis Baskiya Ver
+            '   STOK SEVIYE
             CheckBox3.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)
-            '   Kagit Acma Kapama
+            '   ACIK HESAP
             CheckBox5.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)
             ComboBox8.Text = Sifre_Coz(mz)
@@ -290,7 +291,7 @@ Partial Public Class Tanim
             Taksitlendirme = Val(Sifre_Coz(mz))
             mz = LineInput(1)
             ' The stored value is meant to be one of the a_id values in dtfatura, 10 or 70.
-            CB_Fatura.SelectedValue = Val(Sifre_Coz(mz))
+            CB_Fatura.SelectedValue = CInt(Val(Sifre_Coz(mz)))
             mz = LineInput(1)
             CheckBox15.Checked = Val(Sifre_Coz(mz))
             mz = LineInput(1)

@@ -1,6 +1,6 @@
 Imports System.Net
 Imports System.IO
-Imports lannolix.eyazdll4
+Imports eyaz.eyazdll4
 Imports DevExpress.XtraEditors
 
 Partial Public Class Tanim
@@ -75,10 +75,10 @@ Partial Public Class Tanim
         PrintLine(1, Sifre_olustur(ComboBox9.Text))
         PrintLine(1, Sifre_olustur(Tsayi3.L_Deger()))
         PrintLine(1, Sifre_olustur(Val(ComboBox10.SelectedValue)))   'Varsayılan Şube seçimi
-        PrintLine(1, Sifre_olustur(0))
+        PrintLine(1, Sifre_olustur(VARDIYA_DURUM))
         PrintLine(1, Sifre_olustur(Val(CheckBox10.Checked)))
         PrintLine(1, Sifre_olustur(Val(CheckBox11.Checked)))
-        PrintLine(1, Sifre_olustur(0))
+        PrintLine(1, Sifre_olustur(Taksitlendirme))
         PrintLine(1, Sifre_olustur(Val(CB_Fatura.SelectedValue)))        'Basılacağı Fatura Seçim Ayarı
         PrintLine(1, Sifre_olustur(Val(CheckBox15.Checked)))
         PrintLine(1, Sifre_olustur(Val(CheckBox16.Checked)))

@@ -52,6 +52,8 @@ Partial Public Class Tanim
     Friend WithEvents Lbl_I1 As System.Windows.Forms.Label
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    ' The connection being set up (the first tab) and the central one, empty here: one database.
+    Private CON_OFF As String = "", CON_ONN As String = ""
 
     ''' <summary>
     ''' Tabs change only while TAB_IZIN is True. The navigation handlers set it, switch the tab and
@@ -177,7 +179,8 @@ Partial Public Class Tanim
         ' Stored IDs that are missing from the lists are ignored, and each combo box keeps its
         ' default row.
         Try
-            ComboBox1.SelectedValue = DEPO_LOCAL
+            ' Mono finds SelectedValue by Equals, so a Long or Double id is given the column's type (Integer).
+            ComboBox1.SelectedValue = CInt(DEPO_LOCAL)
         Catch ex As Exception
         End Try
         Try

@@ -427,12 +427,12 @@ Public Class Tus_Tanim
 
         Dim kod As String = String.Empty
         ' Each chosen user's rows are deleted and then re-inserted from tqi, with that user's ID
-        ' passed to SQL_KodGetir.
+        ' passed to SQLString.
         For ndex = 0 To Veri.Rows.Count - 1
             ' For every chosen user, this deletes all of their jet_ozellik rows whatever their
             ' a_id. Button3 deletes only the a_id = 1 rows.
             kod &= "DELETE FROM jet_ozellik WHERE a_userid = " & NULD(Veri, ndex, "ID") & " " & vbNewLine
-            tqi.ForEach(Sub(x) kod &= x.SQL_KodGetir(TusTanimItem.sqlType.Insert, NULD(Veri, ndex, "ID")) & " " & vbNewLine)
+            tqi.ForEach(Sub(x) kod &= x.SQLString(TusTanimItem.sqlType.Insert, NULD(Veri, ndex, "ID")) & " " & vbNewLine)
         Next
 
         ' Every DELETE and INSERT goes in one batch string. If Veri has no rows, kod stays empty.

@@ -22,21 +22,21 @@ Partial Class ulkeil
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.Tmetin2 = New lannolix.Tmetin()
+        Me.Tmetin2 = New eyaz.Tmetin()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.Tmetin1 = New lannolix.Tmetin()
+        Me.Tmetin1 = New eyaz.Tmetin()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.Tmetin4 = New lannolix.Tmetin()
+        Me.Tmetin4 = New eyaz.Tmetin()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.Tmetin3 = New lannolix.Tmetin()
+        Me.Tmetin3 = New eyaz.Tmetin()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.Panel3 = New System.Windows.Forms.Panel()
-        Me.DGV1 = New lannolix.XGrid()
+        Me.DGV1 = New eyaz.XGrid()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Panel5 = New System.Windows.Forms.Panel()
-        Me.DGV2 = New lannolix.XGrid()
+        Me.DGV2 = New eyaz.XGrid()
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.Button2 = New DevExpress.XtraEditors.SimpleButton()
         Me.Button1 = New DevExpress.XtraEditors.SimpleButton()
@@ -415,24 +415,24 @@ Partial Class ulkeil
     Friend WithEvents Button3 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Button1 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Button2 As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents Tmetin2 As lannolix.Tmetin
+    Friend WithEvents Tmetin2 As eyaz.Tmetin
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents Tmetin1 As lannolix.Tmetin
+    Friend WithEvents Tmetin1 As eyaz.Tmetin
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents CIKIS As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Button4 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Button5 As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents Button6 As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents Tmetin4 As lannolix.Tmetin
+    Friend WithEvents Tmetin4 As eyaz.Tmetin
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Tmetin3 As lannolix.Tmetin
+    Friend WithEvents Tmetin3 As eyaz.Tmetin
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
-    Friend WithEvents DGV1 As lannolix.XGrid
-    Friend WithEvents DGV2 As lannolix.XGrid
+    Friend WithEvents DGV1 As eyaz.XGrid
+    Friend WithEvents DGV2 As eyaz.XGrid
 End Class

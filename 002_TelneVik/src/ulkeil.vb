@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 Imports System.Data.SqlTypes
 Imports System.Data
-Imports lannolix
-Imports lannolix.eyazdll4
+Imports eyaz
+Imports eyaz.eyazdll4
 Imports DevExpress.XtraEditors
 Public Class ulkeil
     Public DIL As String = ""

@@ -148,3 +148,7 @@ public class CancelSaleResponseTax
     public decimal TotalTaxAmount { get; set; }
     public decimal TotalAmount { get; set; }
 }
+
+public class CancelSaleResponseCustomerParty : RallaDor.RestModels.Response.CompleteSaleResponseCustomerParty
+{
+}

@@ -116,3 +116,7 @@ public class CurrentSaleDataResponse
     public List<CurrentSaleFinancialDocumentResponse> FinancialDocuments { get; set; }
     public string SaleUid { get; set; }
 }
+
+public class CurrentSaleCustomerPartyResponse : RallaDor.RestModels.Response.CompleteSaleResponseCustomerParty
+{
+}

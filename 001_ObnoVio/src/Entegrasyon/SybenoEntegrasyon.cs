@@ -250,7 +250,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu CihazBilgisiniGetir(ref KasaBilgisi cihazBilgisi)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             // These fields come from the pairing response stored at connect time.
             cihazBilgisi.HataCevapKodu = cihazBilgisiYanit.ErrorCode;
@@ -269,7 +269,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu KisimBilgileriniGetir(ref List<ST_DEPARTMENT> listKisimKodlari)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             // The device is read into 12 fixed slots. All 12 are returned whatever count the
             // device reports, and that count is stored in toplamKisimKoduSayisi.
@@ -298,7 +298,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns></returns>
         public SybenoDonusKodu KisimKodlariGonder(ref List<ST_DEPARTMENT> listKisimKodlar)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             ST_DEPARTMENT[] stDepArr = new ST_DEPARTMENT[12];
 
@@ -331,7 +331,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu KdvOranlariniGetir(ref List<ST_TAX_RATE> listKDVOranlari)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             // Tax rates are read into 8 fixed slots. All 8 are returned, and the reported count
             // goes to toplamKdvOraniSayisi.
@@ -376,7 +376,7 @@ namespace ObnoVio.Entegrasyon
                 {
                     CihazaBaglan();
 
-                    if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+                    if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
                 }
 
                 // CURRENCY_NONE is treated as TL here and in the payment methods.
@@ -821,7 +821,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu YemekCeki()
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             // Opens the meal-voucher ticket that YemekCekiKapat later pays and closes.
             UInt32 retCode = (UInt32)SybenoGenel.StartTicket(TTicketType.TYemekceki);
@@ -1051,7 +1051,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu FisNakitOdeme(double tutar, ECurrency doviz = ECurrency.CURRENCY_TL)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             if (doviz == ECurrency.CURRENCY_NONE) doviz = ECurrency.CURRENCY_TL;
             ushort currencyCode = (ushort)doviz;
@@ -1083,7 +1083,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu FisNakitIade(double tutar, ECurrency doviz = ECurrency.CURRENCY_TL)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             if (doviz == ECurrency.CURRENCY_NONE) doviz = ECurrency.CURRENCY_TL;
             ushort currencyCode = (ushort)doviz;
@@ -1204,7 +1204,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu FisIptal()
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
           
                 
@@ -1227,7 +1227,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Fiş Kaleminin iptali sonucu bilgisi</returns>
         public SybenoDonusKodu FisKalemIptal(int kalemSira)
         {   //SATIR SIRA NUMARASI GONDERIYOR
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             ST_TICKET stTicket = new ST_TICKET();
             UInt32 retCode = Json_GMPSmartDLL.FP3_VoidItem(SybenoGenel.CurrentInterface,
@@ -1247,7 +1247,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>İşlem sonucu bilgisi</returns>
         public SybenoDonusKodu IndirimUygula(double indirimTutar)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             // Sent to FP3_Minus as the discount type, together with the fixed printed label below.
             ushort indirimArtirimType = 65535;  //0xFFFF
@@ -1269,7 +1269,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu AraToplamYazdir(ref double fis_tutari)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             ST_TICKET stTicket = new ST_TICKET();
 
@@ -1297,7 +1297,7 @@ namespace ObnoVio.Entegrasyon
                                             EPaymentSubtypes odemeAltTur = EPaymentSubtypes.PAYMENT_SUBTYPE_PROCESS_ON_POS,
                                             ECurrency doviz = ECurrency.CURRENCY_TL)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             if (doviz == ECurrency.CURRENCY_NONE) doviz = ECurrency.CURRENCY_TL;
             ushort currencyCode = (ushort)doviz;
@@ -1335,7 +1335,7 @@ namespace ObnoVio.Entegrasyon
                                            EPaymentSubtypes odemeAltTur = EPaymentSubtypes.PAYMENT_SUBTYPE_PROCESS_ON_POS,
                                            ECurrency doviz = ECurrency.CURRENCY_TL)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             if (doviz == ECurrency.CURRENCY_NONE) doviz = ECurrency.CURRENCY_TL;
             ushort currencyCode = (ushort)doviz;
@@ -1415,7 +1415,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns>Başarılı Dönüldü</returns>
         public SybenoDonusKodu OdemeIptal(int odemeSira, ref double paraIadeTutar)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
                 UInt32 retCode;
             ST_TICKET stTicket = new ST_TICKET();
@@ -1466,7 +1466,7 @@ namespace ObnoVio.Entegrasyon
                                             ? stTicket.CashBackAmount
                                             : (TotalReceiptAmount - TotalReceiptPayment);
 
-                    return SybenoDonusKodu.HataOlustu;
+                    return SybenoDonusKodu.Ok;
                 }
         }
 
@@ -1483,7 +1483,7 @@ namespace ObnoVio.Entegrasyon
         /// <param name="parametreTur">parametre türü</param>
         public SybenoDonusKodu ParametreYukle(SybenoParametreTur parametreTur)
         {
-             if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+             if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             UInt32 retCode = 0;
             // Parameter loads use a timeout of twice GMP_TIMEOUT_1mn, and each load's result goes
@@ -2064,7 +2064,7 @@ namespace ObnoVio.Entegrasyon
         /// <returns></returns>
         public SybenoDonusKodu KrediKartiIptal(List<ST_PAYMENT> odemeListe)
         {
-            if (!IsBaglandi) return Entegrasyon.SybenoDonusKodu.BaglantiAcilmamis;
+            if (!IsBaglandi) return SybenoDonusKodu.BaglantiAcilmamis;
 
             UInt32 retCode;
 
@@ -2081,7 +2081,7 @@ namespace ObnoVio.Entegrasyon
             {
                 return SybenoGenel.HataKontrol(retCode);
             }
-            return SybenoDonusKodu.HataOlustu;
+            return SybenoDonusKodu.Ok;
         }
 
         /// <summary>

@@ -7,18 +7,23 @@ using System;
 namespace RallaDor.Services
 {
     /// <summary>
-    /// Each method builds a new RestClient against a fixed URL and runs the call synchronously, so
+    /// Each method builds a new RestClient against BaseUrl and runs the call synchronously, so
     /// the calling thread blocks until the reply arrives.
     /// </summary>
     public class PelnovanCloudService
     {
+        /// <summary>
+        /// Address of the cloud service; a run may point it elsewhere, such as a local stand-in.
+        /// </summary>
+        public static string BaseUrl { get; set; } = "https://payws.cloudpay.example";
+
         public AuthenticateResponse Authenticate(AuthenticateRequest authenticate)
         {
             // Returned as is when the call fails, so a failed sign-in yields an empty object with
             // default values and no error message.
             AuthenticateResponse response = new AuthenticateResponse();
 
-            RestClient client = new RestClient("https://payws.cloudpay.example/api/ApiAuthentication");
+            RestClient client = new RestClient(BaseUrl + "/api/ApiAuthentication");
 
             var request = new RestRequest("/Authenticate", Method.POST);
             request.RequestFormat = DataFormat.Json;
@@ -49,7 +54,7 @@ namespace RallaDor.Services
         {
             PaymentLinkResponse response = new PaymentLinkResponse();
 
-            RestClient client = new RestClient("https://payws.cloudpay.example/api/PaymentLinkIntegration");
+            RestClient client = new RestClient(BaseUrl + "/api/PaymentLinkIntegration");
 
             var request = new RestRequest("/PaymentLinkRequest", Method.POST);
             request.RequestFormat = DataFormat.Json;
@@ -93,7 +98,7 @@ namespace RallaDor.Services
         {
             PaymentLinkResponse response = new PaymentLinkResponse();
 
-            RestClient client = new RestClient("https://payws.cloudpay.example/api/PaymentLinkIntegration");
+            RestClient client = new RestClient(BaseUrl + "/api/PaymentLinkIntegration");
 
             // Posts to the same PaymentLinkRequest endpoint as PaymentLink.
             var request = new RestRequest("/PaymentLinkRequest", Method.POST);
@@ -132,7 +137,7 @@ namespace RallaDor.Services
         {
             CheckLinkResponse response = new CheckLinkResponse();
 
-            RestClient client = new RestClient("https://payws.cloudpay.example/api/PaymentLinkIntegration");
+            RestClient client = new RestClient(BaseUrl + "/api/PaymentLinkIntegration");
 
             var request = new RestRequest("/CheckLinkRequest", Method.POST);
             request.RequestFormat = DataFormat.Json;
