@@ -83,7 +83,9 @@ Public Class XBanka_Dekontlari
 
     Protected Overrides Function Alanlar(ByVal TUR As Long, ByVal ID As Long) As Dictionary(Of String, Object)
         Dim D As Dictionary(Of String, Object) = MyBase.Alanlar(TUR, ID)
-        D("a_gc") = If(TUR = 65, "G", "C") : D("a_banka_id") = V01_Banka_Id : D("a_kasa_id") = V01_Kasa_Id
+        D("a_gc") = If(TUR = 65, "G", "C") : D("a_banka_id") = V01_Banka_Id
+        ' A bank row names a till only when it has one: YazarKasa takes a row with a till as cash.
+        If V01_Kasa_Id <> 0 Then D("a_kasa_id") = V01_Kasa_Id
         D("a_vtarih") = VT_Tarih(V05_VadeTarihi) : D("a_ttarih") = VT_Tarih(V05_TahsilTarihi) : D("a_tektal") = If(V16_Cekim_Turu, "")
         D("a_taksay") = V17_Cekim_Taksit : D("a_bloke") = V18_Bloke : D("a_var_id") = V19_VardiyaId
         If v26_CUser <> 0 Then D("a_cuser") = v26_CUser

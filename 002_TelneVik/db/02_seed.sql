@@ -56,3 +56,9 @@ INSERT INTO tbl_001_01_maxid (a_id, a_adi, a_deger) VALUES (10, 'Satış Faturas
 
 INSERT INTO l_sozluk (a_code, a_turkce, a_english, a_german) VALUES (1, 'Uyarı', 'Warning', 'Warnung'),
   (2, 'Bilgi', 'Information', 'Information'), (3, 'Kullanıcı Adı', 'User Name', 'Benutzername');
+
+-- The fiscal register's payment routes (YazarKasa.KasaIslem goes by a bank code's first three
+-- letters): a card bank with its BKM id after "bnk", and an "other" payment (hdy). An invoice
+-- printed on the register needs the customer's TCKN or VKN.
+INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (2, 'bnk101', 'POS Bankası', 1), (3, 'hdy01', 'Hediye Çeki', 1);
+UPDATE tbl_001_cari SET a_tckimlik = '12345678901' WHERE a_id = 3;

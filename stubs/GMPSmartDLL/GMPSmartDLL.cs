@@ -6,10 +6,12 @@
 // A register refuses: a sale or payment with no receipt open, a payment with nothing due, a void of
 // a line or payment that isn't there, printing or closing a receipt with an amount still due, a
 // line past the receipt's amount limit (2067), a department VAT change after a receipt since the
-// last Z report.
+// last Z report. The amount limit holds for sale receipts only (invoices and vouchers have none).
 // Plain statics for tests: FisLimiti (receipt amount limit, kuruş), ZNo (current Z number),
 // FisSayisi (receipts printed since the last Z report; 0 stands for a Z report just taken),
 // Hata (function name -> code: that function's next call answers with the code, once).
+// SonFis reads back the receipt last worked on (kept until the next FP3_Start), as a test would
+// read the register's journal.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -36,6 +38,18 @@ namespace ObnoVio
         internal static uint Indirim, Fatura, ParaUstu;
         internal static List<Kalem> Kalemler = new List<Kalem>();
         internal static List<KeyValuePair<uint, bool>> Odemeler = new List<KeyValuePair<uint, bool>>(); // amount, reverse
+        internal static List<EPaymentTypes> OdemeTurleri = new List<EPaymentTypes>();
+        internal static string Belge; // the invoice's or expense voucher's data, as printed at its head
+
+        /// <summary>The last receipt, one line each: its type, its document data (if any), each item as
+        /// "name|department|VAT %|quantity|amount", the discount, each payment as "type|amount".</summary>
+        public static string[] SonFis => new[] { Tip.ToString(), Belge }.Where(b => b != null)
+            .Concat(Kalemler.Select(k => string.Join("|", (k.Urun.name ?? "").Trim(), k.Urun.deptIndex + 1, Oranlar[k.Kdv] / 100,
+                k.Urun.count / Math.Pow(10, k.Urun.countPrecition), TL(k.Tutar)) + (k.Iptal ? "|IPTAL" : "")))
+            .Concat(Indirim > 0 ? new[] { "INDIRIM|" + TL(Indirim) } : new string[0])
+            .Concat(OdemeTurleri.Select((t, i) => t + "|" + TL(Odemeler[i].Key))).ToArray();
+
+        static string TL(uint kurus) => (kurus / 100.0).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture);
 
         internal static uint Toplam => (uint)(Kalemler.Where(k => !k.Iptal).Sum(k => (long)k.Tutar) - Indirim);
         internal static long Kalan => Toplam - Odemeler.Sum(o => (long)o.Key);
@@ -65,7 +79,7 @@ namespace ObnoVio
         {
             if (urun.deptIndex >= Kisimlar.Length) return (uint)ENumber.FP3_ERR_INVALID_DEPARTMENT;
             Kalem k = new Kalem { Urun = urun, Kdv = Kisimlar[urun.deptIndex] };
-            if (Toplam + k.Tutar > FisLimiti) return (uint)ENumber.FP3_ERR_RECEIPT_LIMIT;
+            if (Tip == TTicketType.TProcessSale && Toplam + k.Tutar > FisLimiti) return (uint)ENumber.FP3_ERR_RECEIPT_LIMIT;
             Kalemler.Add(k);
             return 0;
         }
@@ -80,6 +94,7 @@ namespace ObnoVio
             if (tutar > kalan && (iade || odeme.typeOfPayment != (uint)EPaymentTypes.PAYMENT_CASH)) return (uint)ENumber.FP3_ERR_AMOUNT_TOO_LARGE;
             ParaUstu = (uint)Math.Max(tutar - kalan, 0);
             Odemeler.Add(new KeyValuePair<uint, bool>(tutar, iade));
+            OdemeTurleri.Add((EPaymentTypes)odeme.typeOfPayment);
             return 0;
         }
 
@@ -102,8 +117,8 @@ namespace ObnoVio
             uint r = Denetle(hInt);
             if (r != 0) return r;
             if (Handle != 0) { hTrx = Handle; return (uint)ENumber.APP_ERR_GMP3_ALREADY_IN_TRXN; }
-            Tip = 0; Basildi = Bitti = false; Indirim = Fatura = ParaUstu = 0; maske = 0;
-            Kalemler.Clear(); Odemeler.Clear();
+            Tip = 0; Basildi = Bitti = false; Indirim = Fatura = ParaUstu = 0; maske = 0; Belge = null;
+            Kalemler.Clear(); Odemeler.Clear(); OdemeTurleri.Clear();
             hTrx = Handle = ++sonHandle;
             return 0;
         }

@@ -92,15 +92,17 @@ namespace ObnoVio
         }
 
         /// <summary>Expense-voucher and invoice data go before the receipt's header.</summary>
-        public static uint FP3_SendGiderPusulasi(uint hInt, ulong hTrx, ref ST_Gider_Pusulasi g, ref ST_TICKET ticket, int timeout) => BelgeBilgisi(hInt, hTrx, 0);
+        public static uint FP3_SendGiderPusulasi(uint hInt, ulong hTrx, ref ST_Gider_Pusulasi g, ref ST_TICKET ticket, int timeout) => BelgeBilgisi(hInt, hTrx, 0,
+            string.Join("|", "GIDER PUSULASI", g.AliciAdiSoyadi, g.AliciAdres, g.AliciUnvan, g.SaticiAdiSoyadi, g.FaturaSeri, g.FaturaSira, g.StopajOrani));
 
-        public static uint FP3_SetInvoice(uint hInt, ulong hTrx, ref ST_INVIOCE_INFO info, ref ST_TICKET ticket, int timeout) => BelgeBilgisi(hInt, hTrx, info.amount);
+        public static uint FP3_SetInvoice(uint hInt, ulong hTrx, ref ST_INVIOCE_INFO info, ref ST_TICKET ticket, int timeout) => BelgeBilgisi(hInt, hTrx, info.amount,
+            string.Join("|", "FATURA " + info.source, Encoding.Default.GetString(info.no), Encoding.Default.GetString(info.tck_no), Encoding.Default.GetString(info.vk_no)));
 
-        static uint BelgeBilgisi(uint hInt, ulong hTrx, uint tutar, [CallerMemberName] string ad = "")
+        static uint BelgeBilgisi(uint hInt, ulong hTrx, uint tutar, string belge, [CallerMemberName] string ad = "")
         {
             uint r = D.Denetle(hInt, hTrx, false, ad);
             if (r == 0 && D.Tip != 0) r = (uint)ENumber.FP3_ERR_TICKET_OPEN;
-            if (r == 0) D.Fatura = tutar;
+            if (r == 0) { D.Fatura = tutar; D.Belge = belge; }
             return r;
         }
 
@@ -165,7 +167,7 @@ namespace ObnoVio
         {
             uint r = D.Denetle(hInt, hTrx, true);
             if (r == 0 && index >= D.Odemeler.Count) r = (uint)ENumber.FP3_ERR_NO_PAYMENT;
-            if (r == 0) { D.ParaUstu = D.Odemeler[index].Key; D.Odemeler.RemoveAt(index); }
+            if (r == 0) { D.ParaUstu = D.Odemeler[index].Key; D.Odemeler.RemoveAt(index); D.OdemeTurleri.RemoveAt(index); }
             ticket = D.Bilet();
             return r;
         }

@@ -121,8 +121,10 @@ Public Class NesneTests
             .V07_Tutar = 100, .V13_Dovtut = 100, .V16_Cekim_Turu = "Taksit", .V17_Cekim_Taksit = 3, .V18_Bloke = 1}
         Dim MAS As Long = K.Dekont_Ekle(65)
         Assert.NotEqual(0L, MAS)
-        Dim DT As DataTable = SQL_TABLO("SELECT a_mebla, a_vtarih FROM tbl_001_01_nakitgc WHERE a_tur = 65 AND a_kkt_mas = " & MAS & " ORDER BY a_id")
+        Dim DT As DataTable = SQL_TABLO("SELECT a_mebla, a_vtarih, a_kasa_id FROM tbl_001_01_nakitgc WHERE a_tur = 65 AND a_kkt_mas = " & MAS & " ORDER BY a_id")
         Assert.Equal(3, DT.Rows.Count)
+        ' No till on a card row: YazarKasa would take it as cash.
+        Assert.Equal("", NULA(DT, 0, "a_kasa_id"))
         Assert.Equal(33.34, NULD(DT, 2, "a_mebla"), 6)
         Assert.Equal("15.02.2027", TTAR.KTAR(DT.Rows(2)("a_vtarih")))
         Assert.Equal(BANKA + 100, Deger("SELECT a_bbakiye AS D FROM tbl_001_banka WHERE a_id = 1"), 6)
