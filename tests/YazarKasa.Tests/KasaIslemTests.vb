@@ -9,14 +9,6 @@ Public Class KasaIslemTests
     Private ReadOnly Belgeler As New List(Of Long())
     Private ReadOnly Basilan As Integer
 
-    Shared Sub New()
-        Dim D As IO.DirectoryInfo = New IO.FileInfo(GetType(KasaIslemTests).Assembly.Location).Directory
-        While Not IO.File.Exists(IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh"))
-            D = D.Parent
-        End While
-        Diagnostics.Process.Start("bash", IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh")).WaitForExit()
-    End Sub
-
     ' The register is connected, its departments 1-3 carry tbl_kdvkisim's rates (1, 10, 20 %) as
     ' Ana.Sybeno_Baglan sets them at start-up.
     Public Sub New()

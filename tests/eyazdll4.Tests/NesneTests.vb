@@ -1,13 +1,6 @@
 ' The business objects against the real MariaDB (stubs/SqlServer/mariadb.sh) and its seed data.
 ' Balances and stock are compared before and after, so the tests can run again on the same data.
 Public Class NesneTests
-    Shared Sub New()
-        Dim D As IO.DirectoryInfo = New IO.FileInfo(GetType(NesneTests).Assembly.Location).Directory
-        While Not IO.File.Exists(IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh"))
-            D = D.Parent
-        End While
-        Diagnostics.Process.Start("bash", IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh")).WaitForExit()
-    End Sub
 
     Public Sub New()
         B_SQL = "Data Source=127.0.0.1;Initial Catalog=telnevik;Persist Security Info=True;User ID=telnevik;Password=telnevik"

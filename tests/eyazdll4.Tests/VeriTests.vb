@@ -1,16 +1,6 @@
-' The data layer against the real MariaDB, which the test starts with stubs/SqlServer/mariadb.sh
-' (it does nothing when the server already runs).
+' The data layer against the real MariaDB (run.sh starts it with stubs/SqlServer/mariadb.sh).
 Public Class VeriTests
     Const BAG As String = "Data Source=127.0.0.1;Initial Catalog=telnevik;Persist Security Info=True;User ID=telnevik;Password=telnevik"
-
-    Shared Sub New()
-        Dim D As IO.DirectoryInfo = New IO.FileInfo(GetType(VeriTests).Assembly.Location).Directory
-        While Not IO.File.Exists(IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh"))
-            D = D.Parent
-        End While
-        Dim P As Diagnostics.Process = Diagnostics.Process.Start("bash", IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh"))
-        P.WaitForExit()
-    End Sub
 
     Public Sub New()
         B_SQL = BAG

@@ -1,17 +1,9 @@
-' The module's state and helpers; the dictionary, login and balance tests use the real MariaDB,
-' started with stubs/SqlServer/mariadb.sh (it does nothing when the server already runs).
+' The module's state and helpers; the dictionary, login and balance tests use the real MariaDB
+' (run.sh starts it with stubs/SqlServer/mariadb.sh).
 Imports System.Windows.Forms
 
 Public Class YardimciTests
     Const BAG As String = "Data Source=127.0.0.1;Initial Catalog=telnevik;Persist Security Info=True;User ID=telnevik;Password=telnevik"
-
-    Shared Sub New()
-        Dim D As IO.DirectoryInfo = New IO.FileInfo(GetType(YardimciTests).Assembly.Location).Directory
-        While Not IO.File.Exists(IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh"))
-            D = D.Parent
-        End While
-        Diagnostics.Process.Start("bash", IO.Path.Combine(D.FullName, "stubs/SqlServer/mariadb.sh")).WaitForExit()
-    End Sub
 
     Public Sub New()
         B_SQL = BAG
