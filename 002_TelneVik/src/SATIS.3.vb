@@ -88,9 +88,9 @@ Partial Public Class Satis
             STR = STR + "(a_userid, a_stok_id, a_miktar, a_fiyat)"
             STR = STR + " VALUES ("
             STR = STR + " " + KUL.KOD.ToString + ","
-            STR = STR + " " + NULN(XGrid1, 0, "a_id").ToString + ","
-            STR = STR + " " + NULD(XGrid1, 0, "a_mik").ToString + ","
-            STR = STR + " " + NULD(XGrid1, 0, "a_fiyat").ToString + ""
+            STR = STR + " " + NULN(XGrid1, XGrid1.X_Secili_Satir, "a_id").ToString + ","
+            STR = STR + " " + NULD(XGrid1, XGrid1.X_Secili_Satir, "a_mik").ToString + ","
+            STR = STR + " " + NULD(XGrid1, XGrid1.X_Secili_Satir, "a_fiyat").ToString + ""
             STR = STR + ")"
 
             SQL_KOS(STR)
@@ -294,7 +294,7 @@ Partial Public Class Satis
         End If
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Label7.Click, Panel2.Click
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Label7.Click, Panel2.Click, Pic_HspH.Click
         Dim Stbl As New DataTable
         Dim TBL As New DataTable
         Dim STR As String = ""

@@ -5,6 +5,10 @@ Partial Public Class Satis
 
     Dim DTSatis As DataTable
     Dim SilinecekDosyaYolu As String
+    ' Quantity above which Urun_Ekle asks before adding a line (0 = no limit); FSOR: Urun_Ekle only
+    ' shows the item's price and stock.
+    Dim MakSatisMik As Double = 0
+    Dim FSOR As Boolean = False
 
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
@@ -264,5 +268,51 @@ Partial Public Class Satis
 
     End Sub
 
+
+    Private Sub Satis_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        DTSatis = New DataTable
+        For Each K As String In ("a_sira a_id a_barkod a_kod a_adi a_mik a_fiyat a_efiyat a_dfiyat a_tutar a_kdvoran a_iskoran a_kdvtut a_isktut a_tutarkdvsiz a_net a_birim a_ykasa perid personel " &
+                "a_serilot a_seriparti a_serilotmik a_seriack a_ofiyat1 a_ofiyat2 a_ofiyat3 a_ofiyat4 a_ofiyat5 a_ofiyat6 a_did a_dtut a_dkur a_paket a_giskoran a_gisktut").Split(" "c)
+            DTSatis.Columns.Add(K, If({"a_barkod", "a_kod", "a_adi", "a_birim", "a_ykasa", "personel", "a_serilot", "a_seriparti", "a_serilotmik", "a_seriack"}.Contains(K), GetType(String), GetType(Double)))
+        Next
+        Label14.Tag = KUR_EURO_ID
+        Label15.Tag = KUR_DOLAR_ID
+        Personel_doldur()
+        YUKLE()
+        temizle()
+        Label19.Text = Fis_Sayisi()
+    End Sub
+
+    Private Sub TextBox2_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox2.KeyDown
+        If e.KeyCode = Keys.Enter Then Urun_Ekle("BARKOD", Trim(TextBox2.Text))
+    End Sub
+
+    Private Sub DGVS_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVS.CellClick
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso DGVS(e.ColumnIndex, e.RowIndex).Tag IsNot Nothing Then Urun_Ekle("ID", DGVS(e.ColumnIndex, e.RowIndex).Tag)
+    End Sub
+
+    ' An edited cell (quantity, price, discount) recomputes its line; SW is set while code fills cells.
+    Private Sub XGrid1_XGrid_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles XGrid1.XGrid_CellValueChanged
+        If Not SW Then Satir_Hesapla(e.RowHandle) : TOPLAM()
+    End Sub
+
+    ''' <summary>
+    ''' A line's amounts from its quantity, VAT-inclusive price, discount and VAT rates, as Tahsilat's
+    ''' Onayla works them out: 2 × 9 at 5% discount and 1% VAT gives a_isktut 0.90, a_net 17.10,
+    ''' a_kdvtut 0.17 and a_tutarkdvsiz 16.93.
+    ''' </summary>
+    Sub Satir_Hesapla(ByVal Satir As Integer)
+        Dim tutar As Double = NULD(XGrid1, Satir, "a_mik") * NULD(XGrid1, Satir, "a_fiyat")
+        Dim isktut As Double = tutar / 100 * NULD(XGrid1, Satir, "a_iskoran")
+        Dim net As Double = tutar - isktut
+        Dim kdvtut As Double = net - net / (1 + NULD(XGrid1, Satir, "a_kdvoran") / 100)
+        SW = True
+        XGrid1.GridView1.SetRowCellValue(Satir, "a_tutar", tutar)
+        XGrid1.GridView1.SetRowCellValue(Satir, "a_isktut", kurus(isktut, 2))
+        XGrid1.GridView1.SetRowCellValue(Satir, "a_net", kurus(net, 2))
+        XGrid1.GridView1.SetRowCellValue(Satir, "a_kdvtut", kurus(kdvtut, 2))
+        XGrid1.GridView1.SetRowCellValue(Satir, "a_tutarkdvsiz", kurus(net - kdvtut, 2))
+        SW = False
+    End Sub
 
 End Class

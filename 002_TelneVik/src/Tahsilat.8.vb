@@ -600,10 +600,10 @@ Partial Public Class Tahsilat
                     Case Else
                         XBkD.V16_Cekim_Turu = "Taksit"
                 End Select
-                ' Both slots take the installment count from Label59.Tag; a value of 0 or less
-                ' becomes 1.
-                If Val(Label59.Tag) > 0 Then
-                    XBkD.V17_Cekim_Taksit = Val(Label59.Tag)
+                ' Each slot takes the installment count from its own choice (Tbs); a value of 0
+                ' or less becomes 1.
+                If Tbs > 0 Then
+                    XBkD.V17_Cekim_Taksit = Tbs
                 Else
                     XBkD.V17_Cekim_Taksit = 1
                 End If

@@ -1,0 +1,124 @@
+Imports System.Reflection
+Imports TelneVik
+
+''' <summary>
+''' Checkout: the payment screen Tahsilat as Satis.F8_Hesap_Al opens it, paid and confirmed
+''' through its own handlers. Needs the database (stubs/SqlServer/mariadb.sh) with its seed.
+''' </summary>
+Public Class TahsilatTests
+    Implements IDisposable
+    Private Const Baglanti As String = "Data Source=127.0.0.1;Initial Catalog=telnevik;Persist Security Info=True;User ID=telnevik;Password=telnevik"
+    Private ReadOnly Y As New Yanitlayici
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Y.Dispose()
+    End Sub
+
+    ' Closes any dialog the code opens (message boxes) and keeps its caption.
+    Private Class Yanitlayici
+        Implements IDisposable
+        Public ReadOnly Gorulen As New List(Of String)
+        Private WithEvents Saat As New Timer With {.Interval = 100, .Enabled = True}
+
+        Private Sub Saat_Tick(sender As Object, e As EventArgs) Handles Saat.Tick
+            For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+                If F.Modal AndAlso F.Visible Then Gorulen.Add(F.Text) : F.Close()
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Saat.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
+        GetType(Tahsilat).GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, EventArgs.Empty})
+    End Sub
+
+    ' The program's settings after login (firm 001, period 01, till 1, banks 1 and 2, branch 1,
+    ' user 1) and the sale screen as F8_Hesap_Al hands it over, its grid holding one DTSatis-shaped
+    ' row: the seeded bread, 10 TL at 1% VAT. The screen is shown (Load runs), for a receipt, with
+    ' no register and no printing.
+    Private Shared Function Tahsilat_Ac() As Tahsilat
+        B_SQL = Baglanti : KUL.tfrm = "tbl_001_" : KUL.tper = "tbl_001_01_" : KUL.KOD = "1"
+        LKASA1 = 1 : LBANKA1 = 1 : LBANKA2 = 2 : SUBE_LOCAL = 1 : SERI_KASA = False
+        Dim DT As New DataTable
+        For Each C In "a_id a_mik a_fiyat a_tutar a_kdvoran a_iskoran a_kdvtut a_isktut a_tutarkdvsiz a_net perid a_did a_dkur a_paket a_giskoran a_gisktut".Split(" "c)
+            DT.Columns.Add(C, GetType(Double))
+        Next
+        For Each C In "a_kod a_adi a_birim a_serilot a_seriparti a_serilotmik a_seriack".Split(" "c)
+            DT.Columns.Add(C, GetType(String))
+        Next
+        Dim R = DT.Rows.Add()
+        R("a_id") = 1 : R("a_adi") = "Ekmek" : R("a_birim") = "ADET" : R("a_mik") = 1 : R("a_fiyat") = 10 : R("a_tutar") = 10 : R("a_kdvoran") = 1 : R("a_dkur") = 1
+        Dim S As New Satis
+        S.XGrid1 = New eyaz.XGrid
+        S.XGrid1.DataSource = DT
+        Dim T As New Tahsilat
+        T.GELEN = S
+        T.L_Tutar.Text = "10.00"
+        T.Label38.Text = "Peşin Müşteri"
+        T.Label38.Tag = 1
+        T.Show()
+        T.CheckBox5.Checked = False : T.CheckBox1.Checked = False : T.RB_Fis.Checked = True
+        Return T
+    End Function
+
+    ' Confirms as the screen's confirm button does; the new receipt's id.
+    Private Function Onayla(ByVal T As Tahsilat) As Long
+        Dim Once = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 70"), 0, "M")
+        Cagir(T, "PictureBox2_Click")
+        Assert.Empty(Y.Gorulen)
+        Assert.Equal("1", T.Tag)
+        T.Dispose()
+        Dim Id = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 70"), 0, "M")
+        Assert.Equal(Once + 1, Id)
+        Return Id
+    End Function
+
+    ' Takes the sale back as Onayla does when the register refuses it.
+    Private Shared Sub Sil(ByVal Id As Long)
+        Dim K = SQL_TABLO("SELECT a_etur, a_eid FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id)
+        For I = 0 To K.Rows.Count - 1
+            If NULN(K, I, "a_etur") = 29 Then Call New eyaz.XKasa_Dekontlari().Dekont_Sil(29, NULN(K, I, "a_eid")) Else Call New eyaz.XBanka_Dekontlari().Dekont_Sil(65, NULN(K, I, "a_eid"))
+        Next
+        SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id)
+        Dim F As New eyaz.X_Fatura
+        F.Fatura_Bul(70, Id)
+        F.Fatura_Baslik.Her_Turlu_Sil = 1
+        Assert.True(F.Fatura_Sil())
+        SQL_KOS("DELETE FROM tbl_001_stokdeg WHERE a_ambid = 0")
+    End Sub
+
+    ' "Kalanı Nakit Al" puts the remainder in the cash list; confirm writes the receipt (type 70)
+    ' and its cash voucher (type 29) into till 1.
+    <Fact>
+    Public Sub Nakit_Tahsilat_Fis_Ve_Kasa_Fisi_Yazar()
+        Dim T = Tahsilat_Ac()
+        Cagir(T, "Label8_Click")
+        Assert.Equal(1, T.ListBox1.Items.Count)
+        Dim Id = Onayla(T)
+        Assert.Equal(10.0, NULD(SQL_TABLO("SELECT a_tuttop FROM tbl_001_01_stkhmas WHERE a_tur = 70 AND a_id = " & Id), 0, "a_tuttop"))
+        Dim Kasa = SQL_TABLO("SELECT K.a_etur, N.a_kasa_id, N.a_mebla FROM tbl_001_01_faturakapat K INNER JOIN tbl_001_01_nakitgc N ON N.a_tur = K.a_etur AND N.a_id = K.a_eid WHERE K.a_ftur = 70 AND K.a_fid = " & Id)
+        Sil(Id)
+        Assert.Equal(1, Kasa.Rows.Count)
+        Assert.Equal(29L, NULN(Kasa, 0, "a_etur"))
+        Assert.Equal(1L, NULN(Kasa, 0, "a_kasa_id"))
+        Assert.Equal(10.0, NULD(Kasa, 0, "a_mebla"))
+    End Sub
+
+    ' Two cards: each takes its own bank's charge choice, card 1 a single charge, card 2 three
+    ' instalments (one bank row each).
+    <Fact>
+    Public Sub Iki_Kart_Kendi_Taksitini_Alir()
+        Dim T = Tahsilat_Ac()
+        T.Tsayi4.TextBox1.Text = "4"
+        T.Tsayi9.TextBox1.Text = "6"
+        T.Label58.Tag = 3
+        Dim Id = Onayla(T)
+        Dim Banka = SQL_TABLO("SELECT N.a_banka_id, N.a_tektal, N.a_taksay, N.a_mebla FROM tbl_001_01_faturakapat K INNER JOIN tbl_001_01_nakitgc N ON N.a_tur = K.a_etur AND N.a_id = K.a_eid WHERE K.a_ftur = 70 AND K.a_fid = " & Id & " ORDER BY N.a_id")
+        Sil(Id)
+        Assert.Equal({"1 Tek 1 4", "2 Taksit 3 2", "2 Taksit 3 2", "2 Taksit 3 2"},
+            Banka.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+    End Sub
+End Class
