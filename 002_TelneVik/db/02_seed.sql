@@ -15,7 +15,7 @@ INSERT INTO tbl_001_sube (a_id, a_adi, a_cari_id) VALUES (1, 'Merkez Şube', 1);
 INSERT INTO tbl_001_sube_kul (a_subeid, a_userid) VALUES (1, 1);
 INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi, a_sube_id) VALUES (1, 'K01', 'Merkez Kasa', 1);
 INSERT INTO tbl_001_sube_kasa (a_subeid, a_kasaid) VALUES (1, 1);
-INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (1, 'B01', 'Deneme Bankası', 1);
+INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (1, '062', 'Deneme Bankası', 1);
 INSERT INTO tbl_001_sube_banka (a_subeid, a_bankaid) VALUES (1, 1);
 INSERT INTO tbl_001_bankatakor (a_bankaid, a_taksay) VALUES (1, 3), (1, 6);
 INSERT INTO tbl_001_ambar (a_id, a_adi, a_negatif_izin) VALUES (1, 'Merkez Depo', 1);
