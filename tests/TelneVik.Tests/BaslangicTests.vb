@@ -17,29 +17,6 @@ Public Class BaslangicTests
         Directory.SetCurrentDirectory(Onceki)
     End Sub
 
-    ' Answers the dialogs the code opens: ShowDialog runs a message loop on this thread, so a
-    ' WinForms timer ticks inside it. The licence dialog gets its demo button, any other dialog
-    ' (message boxes) is closed; the type names of the dialogs seen are kept.
-    Private Class Yanitlayici
-        Implements IDisposable
-        Public ReadOnly Gorulen As New List(Of String)
-        Private ReadOnly Yanitlanan As New HashSet(Of Form)
-        Private WithEvents Saat As New Timer With {.Interval = 100, .Enabled = True}
-
-        Private Sub Saat_Tick(sender As Object, e As EventArgs) Handles Saat.Tick
-            For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If Not F.Modal OrElse Not F.Visible OrElse Not Yanitlanan.Add(F) Then Continue For
-                Gorulen.Add(F.GetType().Name)
-                ' Clicked after the tick returns: a timer does not tick again inside its own Tick.
-                If TypeOf F Is A_LISANS Then F.BeginInvoke(New MethodInvoker(AddressOf DirectCast(F, A_LISANS).Button3.PerformClick)) Else F.Close()
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Saat.Dispose()
-        End Sub
-    End Class
-
     Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
         Dim M = Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic)
         M.Invoke(Nesne, If(M.GetParameters().Length = 0, Nothing, New Object() {Nothing, EventArgs.Empty}))
@@ -194,5 +171,28 @@ Public Class BaslangicTests
             CN.Open()
             CM.ExecuteNonQuery()
         End Using
+    End Sub
+End Class
+
+' Answers the dialogs the code opens: ShowDialog runs a message loop on this thread, so a
+' WinForms timer ticks inside it. The licence dialog gets its demo button, any other dialog
+' (message boxes) is closed; the type names of the dialogs seen are kept.
+Friend Class Yanitlayici
+    Implements IDisposable
+    Public ReadOnly Gorulen As New List(Of String)
+    Private ReadOnly Yanitlanan As New HashSet(Of Form)
+    Private WithEvents Saat As New Timer With {.Interval = 100, .Enabled = True}
+
+    Private Sub Saat_Tick(sender As Object, e As EventArgs) Handles Saat.Tick
+        For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not F.Modal OrElse Not F.Visible OrElse Not Yanitlanan.Add(F) Then Continue For
+            Gorulen.Add(F.GetType().Name)
+            ' Clicked after the tick returns: a timer does not tick again inside its own Tick.
+            If TypeOf F Is A_LISANS Then F.BeginInvoke(New MethodInvoker(AddressOf DirectCast(F, A_LISANS).Button3.PerformClick)) Else F.Close()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Saat.Dispose()
     End Sub
 End Class

@@ -14,23 +14,6 @@ Public Class TahsilatTests
         Y.Dispose()
     End Sub
 
-    ' Closes any dialog the code opens (message boxes) and keeps its caption.
-    Private Class Yanitlayici
-        Implements IDisposable
-        Public ReadOnly Gorulen As New List(Of String)
-        Private WithEvents Saat As New Timer With {.Interval = 100, .Enabled = True}
-
-        Private Sub Saat_Tick(sender As Object, e As EventArgs) Handles Saat.Tick
-            For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If F.Modal AndAlso F.Visible Then Gorulen.Add(F.Text) : F.Close()
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Saat.Dispose()
-        End Sub
-    End Class
-
     Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
         GetType(Tahsilat).GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, EventArgs.Empty})
     End Sub
