@@ -56,7 +56,12 @@ start_program() {
   # save restarts the program as telnevik.exe.
   cd "$ROOT/002_TelneVik/src/bin/Debug/net48" || exit 1
   ln -sf TelneVik.exe telnevik.exe
-  # hy-AM: '.' decimal, ',' grouping, dd.MM.yyyy dates, ':' time, as the program requires.
+  # hy-AM: '.' decimal, ',' grouping, dd.MM.yyyy dates, ':' time, as the program requires. The C
+  # library must have the locale too, or Mono's default encoding falls back to ASCII ('?' for ı, ş).
+  if ! locale -a 2>/dev/null | grep -qx 'hy_AM.utf8'; then
+    [ -d /usr/share/i18n/locales ] || { apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq locales >/dev/null; }
+    localedef -i hy_AM -f UTF-8 hy_AM.UTF-8 || exit 1
+  fi
   export LANG=hy_AM.UTF-8; unset LC_ALL
   [ -n "${DISPLAY:-}" ] && exec mono TelneVik.exe
   # A bare X server has no window manager; without one Mono's SendKeys (on-screen keypads) types nothing.

@@ -122,7 +122,7 @@ Partial Class Tahsilat
         Me.pcbLira10 = New DevExpress.XtraEditors.PictureEdit()
         Me.pcbLira5 = New DevExpress.XtraEditors.PictureEdit()
         Me.btnPcbVazgec = New DevExpress.XtraEditors.SimpleButton()
-        Me.Klavyenumpadsiz1 = New eyaz.eklavye()
+        Me.Klavyenumpadsiz1 = New TelneVik.klavyenumpadsiz()
         Me.EyazPanel1.SuspendLayout()
         Me.EyazPanel2.SuspendLayout()
         Me.PNL_Fatura.SuspendLayout()

@@ -25,7 +25,7 @@ Partial Public Class Tahsilat
     Friend WithEvents EyazPanel1 As eyaz.eyazPanel
     Friend WithEvents Label8 As Label
     Friend WithEvents Label4 As Label
-    Friend WithEvents Klavyenumpadsiz1 As eyaz.eklavye
+    Friend WithEvents Klavyenumpadsiz1 As TelneVik.klavyenumpadsiz
     Friend WithEvents TextBox2 As eyaz.Tmetin
     Friend WithEvents NakitGrup As eyaz.eyazPanel
     Friend WithEvents Label6 As Label

@@ -1,5 +1,6 @@
-// Example: pairs with the payment terminal, logs in, completes a sale, fetches it, returns part of
-// it and performs the end of day, then signs in to the cloud service and creates, checks and
+// Example: pairs with the payment terminal, logs in, reads its device info, completes a sale,
+// fetches it, takes an amount-only sale for a customer, looks the customer up, cancels that sale,
+// returns part of the first and performs the end of day, then signs in to the cloud service and creates, checks and
 // cancels a payment link, printing each response. The terminal's address and the credentials come
 // from PelnovanConnect.json next to this program; the cloud's address is the first argument.
 using System;
@@ -7,6 +8,7 @@ using System.Collections.Generic;
 using Newtonsoft.Json;
 using RallaDor.CloudModels.Request;
 using RallaDor.RestModels;
+using RallaDor.RestModels.Request;
 using RallaDor.RestModels.Request.Enums;
 using RallaDor.RestModels.Request.SubModels;
 using RallaDor.Services;
@@ -25,6 +27,7 @@ class Program
         Show("Pairing", rest.Pairing(new Pairing { IpAddress = ip, PortNumber = port, TransactionHandle = h }));
         Show("PelnovanConnectionIsPaired", rest.PelnovanConnectionIsPaired());
         Show("Login", rest.Login(new Login { IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true), LoginInfo = new LoginInfo { UserName = h.Username, Password = h.Password } }));
+        Show("GetDeviceInfo", rest.GetDeviceInfo(new GetDeviceInfo { IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true), DeviceInfo = new DeviceInfo { AdditionalInfo = new DeviceInfoAdditionalInfo { serialNumber = true, terminalSettings = true, networkStatus = true } } }));
 
         var sale = rest.CompleteSale(new CompleteSale
         {
@@ -42,6 +45,10 @@ class Program
         });
         Show("CompleteSale", sale);
         Show("CompletedSale", rest.CompletedSale(new CompletedSale { IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true), Sale = new CompletedSaleModel { OrderNo = orderNo } }));
+        var current = rest.CurrentSale(new CurrentSale { IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true), Sale = new CurrentSales { RefererApp = "RallaDor.Example", RefererAppVersion = "1.0", TotalAmount = 40, PaymentInformations = new List<PaymentInformations> { new PaymentInformations { Mediator = 1, Amount = 40 } }, CustomerParty = new CustomerParty { CustomerType = CustomerType.GercekKisi, FirstName = "Ayşe", FamilyName = "Yılmaz", TaxNumber = "11111111111" } } });
+        Show("CurrentSale", current);
+        Show("GetTurmobInfo", rest.GetTurmobInfo(new TurmobInfo { IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true), TurmobInput = new TurmobInput { Tckn = "11111111111" } }));
+        Show("CancelSale", rest.CancelSale(new CancelSale { IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true), Sale = new CancelSales { OrderNo = current.Data.OrderNo } }));
         Show("PartialReturn", rest.PartialReturn(new PartialReturn
         {
             IpAddress = ip, PortNumber = port, TransactionHandle = rest.UpdateTransactionHandle(true),

@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.Reflection
 Imports TelneVik
 
@@ -103,5 +104,33 @@ Public Class TahsilatTests
         Sil(Id)
         Assert.Equal({"1 Tek 1 4", "2 Taksit 3 2", "2 Taksit 3 2", "2 Taksit 3 2"},
             Banka.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+    End Sub
+
+    ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
+    ' clicked with the mouse (xdotool, which also gives the window the input focus, as a window
+    ' manager would): the focus stays in the note and the letter is typed there.
+    <Fact>
+    Public Sub Not_Kutusu_Klavyesi_Nota_Yazar()
+        Dim T = Tahsilat_Ac()
+        Process.Start("xdotool", "windowfocus --sync " & T.Handle.ToInt64).WaitForExit()
+        Bekle()
+        T.TextBox2.Metin.Focus()
+        Bekle()
+        Assert.True(T.Klavyenumpadsiz1.Visible)
+        Dim A = T.Klavyenumpadsiz1.BTA
+        Dim P = A.PointToScreen(New Drawing.Point(A.Width \ 2, A.Height \ 2))
+        Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
+        Bekle()
+        Assert.True(T.TextBox2.Metin.Focused)
+        Assert.Equal("A", T.TextBox2.Metin.Text)
+        T.Dispose()
+    End Sub
+
+    ' Lets the X server's focus and mouse events arrive.
+    Private Shared Sub Bekle()
+        For I = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Next
     End Sub
 End Class

@@ -1,5 +1,4 @@
-' eyazdll4's controls on a form under Xvfb: the grid as TAKSIT fills it, the on-screen keyboard
-' typing into a text box, the number and date boxes.
+' eyazdll4's controls on a form under Xvfb: the grid as TAKSIT fills it, the number and date boxes.
 Imports System.Windows.Forms
 
 Public Class KontrolTests
@@ -59,35 +58,6 @@ Public Class KontrolTests
         G.GridView1.FocusedRowHandle = 0
         G.GridView1.FocusedRowHandle = G.GridView1.RowCount
         Assert.Equal(1, G.CurrentCell.RowIndex)
-    End Sub
-
-    ' A key of the on-screen keyboard is clicked with the mouse (xdotool; it also gives the form
-    ' the input focus, as a window manager would): the focus stays in the text box and the key is
-    ' typed there (Tahsilat's TextBox2).
-    <Fact>
-    Public Sub Klavye_Tusu_Odaktaki_Kutuya_Yazar()
-        Dim M As New Tmetin With {.Location = New Drawing.Point(10, 10), .Size = New Drawing.Size(200, 24)}
-        Dim K As New eklavye With {.Location = New Drawing.Point(0, 190)}
-        F.Controls.AddRange({M, K})
-        F.Show()
-        Application.DoEvents()
-        Dim A As Control = K.Controls.Cast(Of Control).First(Function(B) B.Text = "A")
-        Dim P As Drawing.Point = A.PointToScreen(New Drawing.Point(A.Width \ 2, A.Height \ 2))
-        Diagnostics.Process.Start("xdotool", "windowfocus --sync " & F.Handle.ToInt64).WaitForExit()
-        Bekle()
-        M.Focus()
-        Diagnostics.Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
-        Bekle()
-        Assert.True(M.Metin.Focused)
-        Assert.Equal("A", M.Metin.Text)
-    End Sub
-
-    ' Lets the X server's focus and mouse events arrive.
-    Private Shared Sub Bekle()
-        For I As Integer = 1 To 20
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Next
     End Sub
 
     <Fact>
