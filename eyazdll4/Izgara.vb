@@ -1,7 +1,8 @@
 ' eyazdll4's grid builders (IZGARA2 for a DataGridView, IZGARA for the old DataGrid),
 ' DGV_Data_Yukle, the report conditions (Kosul_Uret) and the record-info box (INFO_GORSER).
 Partial Public Module eyazdll4
-    ''' <summary>Adds unbound DataGridView columns named after their field.</summary>
+    ''' <summary>Adds DataGridView columns named after their field and bound to it, so a data
+    ''' source fills them and NULA reads them by that name.</summary>
     Public Class IZGARA2
         ' TUR "CH" is a check box column; SALT_OKUNUR read-only; HIZA a DataGridViewContentAlignment
         ' value (0 = not set); YAZI the header's font.
@@ -16,7 +17,7 @@ Partial Public Module eyazdll4
                 K = New DataGridViewTextBoxColumn
                 If UZUNLUK > 0 Then DirectCast(K, DataGridViewTextBoxColumn).MaxInputLength = UZUNLUK
             End If
-            K.Name = ALAN : K.HeaderText = BASLIK : K.MinimumWidth = 2 : K.Width = Math.Max(GENISLIK, 2)
+            K.Name = ALAN : K.DataPropertyName = ALAN : K.HeaderText = BASLIK : K.MinimumWidth = 2 : K.Width = Math.Max(GENISLIK, 2)
             K.ReadOnly = SALT_OKUNUR : K.Visible = GORUNUR : K.SortMode = SIRALAMA
             K.DefaultCellStyle.BackColor = ARKA : K.DefaultCellStyle.ForeColor = YAZI_RENGI : K.DefaultCellStyle.Format = BICIM
             K.DefaultCellStyle.Alignment = CType(HIZA, DataGridViewContentAlignment)

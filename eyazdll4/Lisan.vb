@@ -64,11 +64,14 @@ Partial Public Module eyazdll4
 End Module
 
 ''' <summary>The dictionary window: the Turkish texts and their translation in the chosen
-''' language; Kaydet writes the changed translations back to L_SOZLUK.</summary>
+''' language. Yeni adds a row for a new word, typed with its code, Turkish text and translation;
+''' a saved word's code and Turkish text are its keys (Lisan_Yukle, Sozlukde_Bul), so only its
+''' translation is edited. Kaydet writes the new words and the changed translations to L_SOZLUK.</summary>
 Public Class A_SOZLUK
     Inherits Form
     Private ReadOnly DGV As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False}
     Private ReadOnly Kaydet As New Button With {.Dock = DockStyle.Bottom, .Text = "Kaydet"}
+    Private ReadOnly Yeni As New Button With {.Dock = DockStyle.Bottom, .Text = "Yeni"}
     Private ReadOnly DIL As String = If(L_LISAN = "a_turkce", "a_english", L_LISAN)
     Private Veri As DataTable
 
@@ -77,16 +80,36 @@ Public Class A_SOZLUK
         Size = New Size(700, 500)
         Controls.Add(DGV)
         Controls.Add(Kaydet)
+        Controls.Add(Yeni)
         If Regex.IsMatch(DIL, "^a_[a-z]+$") Then Veri = SQL_TABLO("SELECT a_code, a_turkce, " & DIL & " FROM L_SOZLUK ORDER BY a_turkce", "T")
         DGV.DataSource = Veri
-        If DGV.Columns.Contains("a_code") Then DGV.Columns("a_code").ReadOnly = True : DGV.Columns("a_turkce").ReadOnly = True
+        AddHandler DGV.CellBeginEdit, AddressOf DGV_CellBeginEdit
         AddHandler Kaydet.Click, AddressOf Kaydet_Click
+        AddHandler Yeni.Click, AddressOf Yeni_Click
+    End Sub
+
+    ' The new word's row is added to the table (Mono's grid fails on its own new-row line).
+    Private Sub Yeni_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If Veri Is Nothing Then Exit Sub
+        Veri.Rows.Add()
+        DGV.CurrentCell = DGV.Rows(DGV.Rows.Count - 1).Cells(0)
+        DGV.Focus()
+    End Sub
+
+    Private Sub DGV_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
+        e.Cancel = DGV.Columns(e.ColumnIndex).Name <> DIL AndAlso
+            CType(DGV.Rows(e.RowIndex).DataBoundItem, DataRowView).Row.RowState <> DataRowState.Added
     End Sub
 
     Private Sub Kaydet_Click(ByVal sender As Object, ByVal e As EventArgs)
         If Veri Is Nothing Then Exit Sub
+        ' The row being edited is written to the table first.
+        DGV.EndEdit()
+        DGV.BindingContext(Veri).EndCurrentEdit()
         For Each R As DataRow In Veri.Rows
-            If R.RowState = DataRowState.Modified Then
+            If R.RowState = DataRowState.Added Then
+                Tablo_Oku(B_SQL, "INSERT INTO L_SOZLUK (a_code, a_turkce, " & DIL & ") VALUES (@p0, @p1, @p2)", "T", R("a_code"), R("a_turkce"), R(DIL))
+            ElseIf R.RowState = DataRowState.Modified Then
                 Sozluk_Yaz(DIL, R("a_code"), R(DIL))
             End If
         Next

@@ -165,7 +165,7 @@ Public Class XGrid
             ByVal GENISLIK As Integer, ByVal UZUNLUK As Integer, ByVal VARSAYILAN As String, ByVal BICIM As String,
             ByVal HIZA As DevExpress.Utils.HorzAlignment, ByVal SALT_OKUNUR As Boolean, ByVal GORUNUR As Boolean,
             ByVal ARKA As Color, ByVal YAZI_RENGI As Color, ByVal SIRALAMA As DataGridViewColumnSortMode, ByVal YAZI As Font)
-        Dim K As New GridColumn With {.FieldName = ALAN, .Name = ALAN, .Caption = BASLIK, .Width = Math.Max(GENISLIK, 2)}
+        Dim K As New GridColumn With {.FieldName = ALAN, .Name = ALAN, .Caption = BASLIK, .Width = GENISLIK}
         GridView1.Columns.Add(K)
         K.VisibleIndex = If(GORUNUR, SIRA, -1)
         K.OptionsColumn.AllowEdit = Not SALT_OKUNUR

@@ -1,7 +1,7 @@
 -- Small seed data: firm 001 with period 01, one branch, till, bank and depot, a few stock items
 -- with barcodes and VAT rates, a few customers (one with a price list), and the user to log in with
 -- (code admin, password 1234; the program compares tbl_user.a_sifre as plain text). Active records
--- carry a_akpas 'Aktif'.
+-- carry a_akpas 'Aktif'; stock group fields left empty are '' as the back office leaves them.
 -- Schema version 1 (eyazdll4's DB_VER) is recorded, so the login does not start an upgrade.
 
 INSERT INTO tbl_firma (a_id, a_kod, a_adi, a_efatura) VALUES (1, '001', 'Deneme Mağazası', 0);
@@ -26,23 +26,24 @@ INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (1, 'TL', 'Türk Lirası'), (2
 INSERT INTO tbl_dovkur (a_tarih, a_did, a_mbsatis, a_spsatis, a_x1satis, a_x2satis) VALUES
   ('2026-01-02', 2, 36.5, 36.6, 36.6, 36.6), ('2026-01-02', 3, 31.2, 31.3, 31.3, 31.3);
 INSERT INTO tbl_kdvkisim (a_id, a_kod, a_adi, a_oran, a_key) VALUES (1, '1', 'KDV %1', 1, 1), (2, '2', 'KDV %10', 10, 2), (3, '3', 'KDV %20', 20, 3);
-INSERT INTO tbl_ulke (a_id, a_kod, a_adi) VALUES (1, 'TR', 'Türkiye');
-INSERT INTO tbl_sehir (a_id, a_adi, a_sira, a_ulke) VALUES (1, 'İstanbul', 1, 1), (2, 'Ankara', 2, 1);
+-- Türkiye has the id the customer card selects by default (Info_1: 217).
+INSERT INTO tbl_ulke (a_id, a_kod, a_adi) VALUES (217, 'TR', 'Türkiye');
+INSERT INTO tbl_sehir (a_id, a_adi, a_sira, a_ulke) VALUES (1, 'İstanbul', 1, 217), (2, 'Ankara', 2, 217);
 
 INSERT INTO tbl_001_stoktur (a_id, a_kod, a_adi) VALUES (1, 'G01', 'Gıda'), (2, 'G02', 'İçecek');
 INSERT INTO jet_grup (a_sube_id, a_grup_id) VALUES (1, 1), (1, 2);
-INSERT INTO tbl_001_stok (a_id, a_tur, a_kod, a_adi, a_barkod, a_birim, a_grup1, a_grup2, a_akpas, a_ykasa,
+INSERT INTO tbl_001_stok (a_id, a_tur, a_kod, a_adi, a_barkod, a_birim, a_grup1, a_grup2, a_grup3, a_grup4, a_akpas, a_ykasa,
   a_sfiyat, a_afiyat, a_sakdvor, a_alkdvor, a_fcarp, a_1brmcar, a_2brmcar, a_giren, a_cikan, a_kalan) VALUES
-  (1, 'STOK', 'S001', 'Ekmek', '8690000000012', 'ADET', 'Gıda', '', 'Aktif', '1', 10, 7, 1, 1, 1, 1, 1, 100, 0, 100),
-  (2, 'STOK', 'S002', 'Süt 1 L', '8690000000029', 'ADET', 'Gıda', '', 'Aktif', '1', 35, 28, 1, 1, 1, 1, 1, 50, 0, 50),
-  (3, 'STOK', 'S003', 'Maden Suyu', '8690000000036', 'ADET', 'İçecek', '', 'Aktif', '2', 15, 10, 20, 20, 1, 1, 1, 80, 0, 80),
-  (4, 'STOK', 'S004', 'Defter', '8690000000043', 'ADET', '', '', 'Aktif', '3', 60, 40, 20, 20, 1, 1, 1, 20, 0, 20);
+  (1, 'STOK', 'S001', 'Ekmek', '8690000000012', 'ADET', 'Gıda', '', '', '', 'Aktif', '1', 10, 7, 1, 1, 1, 1, 1, 100, 0, 100),
+  (2, 'STOK', 'S002', 'Süt 1 L', '8690000000029', 'ADET', 'Gıda', '', '', '', 'Aktif', '1', 35, 28, 1, 1, 1, 1, 1, 50, 0, 50),
+  (3, 'STOK', 'S003', 'Maden Suyu', '8690000000036', 'ADET', 'İçecek', '', '', '', 'Aktif', '2', 15, 10, 20, 20, 1, 1, 1, 80, 0, 80),
+  (4, 'STOK', 'S004', 'Defter', '8690000000043', 'ADET', '', '', '', '', 'Aktif', '3', 60, 40, 20, 20, 1, 1, 1, 20, 0, 20);
 INSERT INTO tbl_001_stokdeg (a_ambid, a_id, a_giren, a_cikan, a_kalan) VALUES (1, 1, 100, 0, 100), (1, 2, 50, 0, 50), (1, 3, 80, 0, 80), (1, 4, 20, 0, 20);
 
-INSERT INTO tbl_001_cari (a_id, a_kod, a_adi, a_unvan1, a_akpas, a_puancarp, a_risklim, a_fadres1, a_fsehir, a_ftel) VALUES
-  (1, 'C001', 'Peşin Müşteri', 'Peşin Müşteri', 'Aktif', 1, 0, '', 'İstanbul', ''),
-  (2, 'C002', 'Ahmet Yılmaz', 'Ahmet Yılmaz', 'Aktif', 1, 5000, 'Atatürk Cad. 1', 'İstanbul', '02120000001'),
-  (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', '03120000002');
+INSERT INTO tbl_001_cari (a_id, a_kod, a_adi, a_unvan1, a_akpas, a_puancarp, a_risklim, a_fadres1, a_fsehir, a_fulke, a_ftel) VALUES
+  (1, 'C001', 'Peşin Müşteri', 'Peşin Müşteri', 'Aktif', 1, 0, '', 'İstanbul', 217, ''),
+  (2, 'C002', 'Ahmet Yılmaz', 'Ahmet Yılmaz', 'Aktif', 1, 5000, 'Atatürk Cad. 1', 'İstanbul', 217, '02120000001'),
+  (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', 217, '03120000002');
 
 -- Price list 1: Ahmet Yılmaz's sale prices at every branch, with a discount on bread.
 INSERT INTO tbl_001_fiyatliste (a_id, a_adi, a_alsat, a_sube_id) VALUES (1, 'Bayi Fiyatları', 'SAT', 0);

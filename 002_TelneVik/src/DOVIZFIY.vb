@@ -103,6 +103,12 @@ Public Class DOVIZFIY
             Next
         Next
     End Sub
+    ''' <summary>
+    ''' Çıkış ends the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' </summary>
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
+    End Sub
     Private Sub B_CIK_Click(sender As Object, e As EventArgs) Handles B_CIK.Click
         ' Tag "1" marks an exit. The form is hidden, not closed, so the same instance and its
         ' gtablo are reused.

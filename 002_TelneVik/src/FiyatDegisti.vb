@@ -13,7 +13,7 @@ Public Class FiyatDegisti
     Private Sub FiyatDegisti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim efont As New Font("Arial", 9, FontStyle.Bold)
         DGV1.X_Kolon_Ekle("T", 0, "Id", "a_id", 5, 20, "", "", 0, True, False, Color.WhiteSmoke, Color.DarkBlue, DataGridViewColumnSortMode.NotSortable, efont)
-        DGV1.X_Kolon_Ekle("T", 1, "Stok Barkodu", "barkod", 120, 50, "", "", 0, True, True, Color.WhiteSmoke, Color.DarkBlue, DataGridViewColumnSortMode.NotSortable, efont)
+        DGV1.X_Kolon_Ekle("T", 1, "Stok Barkodu", "a_barkod", 120, 50, "", "", 0, True, True, Color.WhiteSmoke, Color.DarkBlue, DataGridViewColumnSortMode.NotSortable, efont)
         DGV1.X_Kolon_Ekle("T", 2, "Stok Adı", "a_adi", 170, 170, "", "", 0, True, True, Color.WhiteSmoke, Color.DarkBlue, DataGridViewColumnSortMode.NotSortable, efont)
 
         ' The format has no zero in the integer part, so 1234.5 shows as "1,234.50" but 0.5 shows

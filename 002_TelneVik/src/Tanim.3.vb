@@ -180,6 +180,8 @@ Partial Public Class Tanim
     End Sub
 
     Private Sub ComboBox10_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox10.SelectedIndexChanged
+        ' Loading the list and showing the saved branch select the branch already in use: nothing changes.
+        If Val(ComboBox10.SelectedValue) = SUBE_LOCAL Then Exit Sub
         SUBE_LOCAL = Val(ComboBox10.SelectedValue)      'Şube değişince kasa ve bankaları temizle
         KASA1.Tag = 0
         KASA1.Text = ""

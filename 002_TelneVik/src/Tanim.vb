@@ -111,10 +111,12 @@ Partial Public Class Tanim
         CB_Offline.DisplayMember = "a_adi"
         CB_Offline.ValueMember = "a_id"
         CB_Offline.DataSource = Dt_tx
-        ' This restores the company chosen before the user went back. If the stored Tag does not
-        ' match a row, the error is ignored and the default selection stays.
+        ' This restores the company chosen before the user went back, or the one read from bag.ini
+        ' (Tag holds its number as text). If the stored Tag does not match a row, the error is
+        ' ignored and the default selection stays. Mono finds SelectedValue by Equals, so the Tag is
+        ' given the column's type (Integer).
         Try
-            CB_Offline.SelectedValue = TextBox13.Tag
+            CB_Offline.SelectedValue = CInt(TextBox13.Tag)
         Catch ex As Exception
         End Try
         TAB_IZIN = True

@@ -77,7 +77,8 @@ namespace DevExpress.XtraGrid.Columns
         public string Name { get => string.IsNullOrEmpty(name) ? FieldName : name; set { name = value; Column.Name = value; } }
         public string Caption { get => Column.HeaderText; set => Column.HeaderText = value; }
         public bool Visible { get => Column.Visible; set => Column.Visible = value; }
-        public int Width { get => Column.Width; set => Column.Width = value; }
+        // A width under the column's minimum is taken as the minimum, as the real grid does.
+        public int Width { get => Column.Width; set => Column.Width = Math.Max(value, Column.MinimumWidth); }
         public AppearanceObject AppearanceCell { get; } = new AppearanceObject();
         public FormatInfo DisplayFormat { get; } = new FormatInfo();
         public OptionsColumn OptionsColumn { get; } = new OptionsColumn();

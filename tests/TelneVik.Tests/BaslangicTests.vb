@@ -81,11 +81,16 @@ Public Class BaslangicTests
             Assert.True(PRM_ONAYDAFATURA)
             Assert.Equal(-1L, VARDIYA_DURUM)
             Assert.Equal("KDV", PRM_KDVBAR)
-            ' Tanim loads what it saved, the index lists included.
+            ' Tanim loads what it saved, the index lists included; İleri shows the saved firm,
+            ' then the saved till and bank beside the branch list.
             Dim T As New Tanim
             T.Show()
             Assert.Equal(2, T.ComboBox5.SelectedIndex)
             Assert.Equal("tbl_001_", T.TextBox13.Text)
+            Cagir(T, "Lbl_I1_Click")
+            Assert.Equal(1, T.CB_Offline.SelectedValue)
+            Cagir(T, "Lbl_I2_Click")
+            Assert.Equal({"Merkez Kasa", "Deneme Bankası"}, {T.KASA1.Text, T.BANKA1.Text})
             T.Dispose()
             A.Dispose()
         End Using

@@ -54,6 +54,33 @@ Public Class YardimciTests
         Assert.Equal("Sözlükte yok", Sozlukde_Bul("Sözlükte yok", "a_english"))
     End Sub
 
+    ' The dictionary window (Turkish, so its column is English): Yeni adds a word with its code
+    ' and translation, a saved word's translation is edited while its code is not, Kaydet writes both.
+    <Fact>
+    Public Sub Sozluk_Penceresi_Sozcuk_Ekler_Ve_Ceviri_Degistirir()
+        L_LISAN = "a_turkce"
+        Using W As New A_SOZLUK
+            W.Show()
+            Dim G = W.Controls.OfType(Of DataGridView).Single()
+            Dim Dugme = Function(Yazi As String) W.Controls.OfType(Of Button).Single(Function(B) B.Text = Yazi)
+            Dugme("Yeni").PerformClick()
+            Dim R = G.Rows(G.Rows.Count - 1)
+            R.Cells("a_code").Value = 91 : R.Cells("a_turkce").Value = "Deneme Sözcüğü" : R.Cells("a_english").Value = "Test word"
+            Dim Bilgi = G.Rows.Cast(Of DataGridViewRow).Single(Function(S) S.Cells("a_turkce").Value = "Bilgi")
+            G.CurrentCell = Bilgi.Cells("a_code")
+            Assert.False(G.BeginEdit(False))
+            G.CurrentCell = Bilgi.Cells("a_english")
+            Assert.True(G.BeginEdit(False))
+            G.EditingControl.Text = "Info"
+            Dugme("Kaydet").PerformClick()
+        End Using
+        Dim Yeni = Sozlukde_Bul("Deneme Sözcüğü", "a_english"), Bilgi2 = Sozlukde_Bul("Bilgi", "a_english")
+        SQL_KOS("DELETE FROM L_SOZLUK WHERE a_code = 91")
+        SQL_KOS("UPDATE L_SOZLUK SET a_english = N'Information' WHERE a_code = 2")
+        Assert.Equal("Test word", Yeni)
+        Assert.Equal("Info", Bilgi2)
+    End Sub
+
     <Fact>
     Public Sub Giris_Kullanicinin_Subesini_Doldurur()
         KUL.KOD = 1
