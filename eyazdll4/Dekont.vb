@@ -170,8 +170,9 @@ Public Class XCari
             Return Yukle(VT_Oku("SELECT * FROM " & KUL.tfrm & "cari WHERE a_id = @p0", CARI_ID))
         End Function
 
+        ' By the card's code or its barcode (a customer card scanned at the till).
         Public Function Kayit_Bul_KOD(ByVal KOD As String) As Boolean
-            Return Yukle(VT_Oku("SELECT * FROM " & KUL.tfrm & "cari WHERE a_kod = @p0", If(KOD, "")))
+            Return Yukle(VT_Oku("SELECT * FROM " & KUL.tfrm & "cari WHERE a_kod = @p0 OR (a_barkod <> '' AND a_barkod = @p0)", If(KOD, "")))
         End Function
 
         Private Function Yukle(ByVal DT As DataTable) As Boolean

@@ -31,11 +31,12 @@ INSERT INTO tbl_ulke (a_id, a_kod, a_adi) VALUES (217, 'TR', 'Türkiye');
 INSERT INTO tbl_sehir (a_id, a_adi, a_sira, a_ulke) VALUES (1, 'İstanbul', 1, 217), (2, 'Ankara', 2, 217);
 
 INSERT INTO tbl_001_stoktur (a_id, a_kod, a_adi) VALUES (1, 'G01', 'Gıda'), (2, 'G02', 'İçecek');
+INSERT INTO tbl_001_stoktur1 (a_id, a_gid, a_kod, a_adi) VALUES (1, 1, 'G0101', 'Süt Ürünleri');
 INSERT INTO jet_grup (a_sube_id, a_grup_id) VALUES (1, 1), (1, 2);
 INSERT INTO tbl_001_stok (a_id, a_tur, a_kod, a_adi, a_barkod, a_birim, a_grup1, a_grup2, a_grup3, a_grup4, a_akpas, a_ykasa,
   a_sfiyat, a_afiyat, a_sakdvor, a_alkdvor, a_fcarp, a_1brmcar, a_2brmcar, a_giren, a_cikan, a_kalan) VALUES
   (1, 'STOK', 'S001', 'Ekmek', '8690000000012', 'ADET', 'Gıda', '', '', '', 'Aktif', '1', 10, 7, 1, 1, 1, 1, 1, 100, 0, 100),
-  (2, 'STOK', 'S002', 'Süt 1 L', '8690000000029', 'ADET', 'Gıda', '', '', '', 'Aktif', '1', 35, 28, 1, 1, 1, 1, 1, 50, 0, 50),
+  (2, 'STOK', 'S002', 'Süt 1 L', '8690000000029', 'ADET', 'Gıda', 'Süt Ürünleri', '', '', 'Aktif', '1', 35, 28, 1, 1, 1, 1, 1, 50, 0, 50),
   (3, 'STOK', 'S003', 'Maden Suyu', '8690000000036', 'ADET', 'İçecek', '', '', '', 'Aktif', '2', 15, 10, 20, 20, 1, 1, 1, 80, 0, 80),
   (4, 'STOK', 'S004', 'Defter', '8690000000043', 'ADET', '', '', '', '', 'Aktif', '3', 60, 40, 20, 20, 1, 1, 1, 20, 0, 20);
 INSERT INTO tbl_001_stokdeg (a_ambid, a_id, a_giren, a_cikan, a_kalan) VALUES (1, 1, 100, 0, 100), (1, 2, 50, 0, 50), (1, 3, 80, 0, 80), (1, 4, 20, 0, 20);

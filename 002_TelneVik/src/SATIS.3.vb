@@ -218,7 +218,7 @@ Partial Public Class Satis
         Return EK
     End Function
 
-    Private Sub SimpleButton8_Click(sender As Object, e As EventArgs)
+    Private Sub SimpleButton8_Click(sender As Object, e As EventArgs) Handles SimpleButton8.Click
         Dim S As Integer = 0
         Dim SFISNO As Long = 0
         Dim TBL As New DataTable
@@ -256,7 +256,7 @@ Partial Public Class Satis
                 TBL_ = SQL_TABLO(STR)
                 If NULD(TBL_, 0, "a_kalan") <= 0 Then
                     STR_ = ""
-                    STR_ = Sozlukde_Bul("Ürün ", L_LISAN) + ": " + ST_KART.SKART.S02_adi + vbCrLf
+                    STR_ = Sozlukde_Bul("Ürün ", L_LISAN) + ": " + NULA(XGrid1, S, "a_adi") + vbCrLf
                     STR_ += " Kalan Miktar  : " + NULA(TBL_, 0, "a_kalan") + vbCrLf
                     STR_ += " Stoklarda olmayan ürün satılamaz. !!!!" + vbCrLf
                     eyaz.eyazdll4.MKUTU(STR_, "T", eyaz.eyazdll4.Sozlukde_Bul("Bilgi", eyaz.eyazdll4.L_LISAN))
@@ -294,7 +294,7 @@ Partial Public Class Satis
         End If
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Label7.Click, Panel2.Click, Pic_HspH.Click
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Label7.Click, Panel2.Click, Pic_HspH.Click, Pic_HspH.Enter
         Dim Stbl As New DataTable
         Dim TBL As New DataTable
         Dim STR As String = ""
@@ -404,7 +404,7 @@ Partial Public Class Satis
                 Stbl = SQL_TABLO(STR)
                 If NULD(Stbl, 0, "a_kalan") <= 0 Then
                     STR = ""
-                    STR = Sozlukde_Bul("Ürün ", L_LISAN) + ": " + ST_KART.SKART.S02_adi + vbCrLf
+                    STR = Sozlukde_Bul("Ürün ", L_LISAN) + ": " + NULA(XGrid1, I, "a_adi") + vbCrLf
                     STR = STR + " Kalan Miktar  : " + NULA(Stbl, 0, "a_kalan") + vbCrLf
                     STR = STR + " Stoklarda olmayan ürün satılamaz. !!!!" + vbCrLf
                     eyaz.eyazdll4.MKUTU(STR, "T", eyaz.eyazdll4.Sozlukde_Bul("Bilgi", eyaz.eyazdll4.L_LISAN))
@@ -427,4 +427,65 @@ Partial Public Class Satis
     End Sub
 
 
+    ' Hovering over the bottom labels gives them Ana's menu colour and shows their picture, as
+    ' Ana.7.vb does for its menu.
+    Private Sub Label28_MouseHover(sender As Object, e As EventArgs) Handles Label28.Enter, Label28.MouseHover
+        Label28.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
+        P_Aski.Visible = True
+    End Sub
+    Private Sub Label28_MouseLeave(sender As Object, e As EventArgs) Handles Label28.Leave, Label28.MouseLeave
+        Label28.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
+        P_Aski.Visible = False
+    End Sub
+    Private Sub Label29_MouseHover(sender As Object, e As EventArgs) Handles Label29.Enter, Label29.MouseHover
+        Label29.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
+        P_Biptal.Visible = True
+    End Sub
+    Private Sub Label29_MouseLeave(sender As Object, e As EventArgs) Handles Label29.Leave, Label29.MouseLeave
+        Label29.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
+        P_Biptal.Visible = False
+    End Sub
+    Private Sub Label30_MouseHover(sender As Object, e As EventArgs) Handles Label30.Enter, Label30.MouseHover
+        Label30.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
+        P_Uiptal.Visible = True
+    End Sub
+    Private Sub Label30_MouseLeave(sender As Object, e As EventArgs) Handles Label30.Leave, Label30.MouseLeave
+        Label30.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
+        P_Uiptal.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' The sale on screen as a quotation: a type 15 document ("Gönderilen Proforma") with the
+    ''' sale's lines, written through X_Fatura and not approved, so no stock or balance moves. It is
+    ''' printed as the checkout prints its documents, and the sale stays on screen.
+    ''' </summary>
+    Private Sub btn_TeklifYaz_Click(sender As Object, e As EventArgs) Handles btn_TeklifYaz.Click
+        If XGrid1.Rows.Count = 0 Then Exit Sub
+        Dim Teklif As New eyaz.X_Fatura
+        With Teklif.Fatura_Baslik
+            .Fatura_Turu = 15
+            .Cari_Id = Val(Label6.Tag)
+            .Depo_Id = DEPO_LOCAL
+            .Sube_Id = SUBE_LOCAL
+            .Vardiya_Id = genel.VARDIYAID
+            .Tarihi = TTAR.TARIH
+            .Vade_Tarihi = TTAR.TARIH
+            .CUser = Val(KUL.KOD)
+        End With
+        For I = 0 To XGrid1.Rows.Count - 1
+            Teklif.Fatura_Satir_Ekle(New eyaz.X_Fatura.Veri_Detay With {.Stok_Id = NULN(XGrid1, I, "a_id"), .Satir_Aciklamasi = NULA(XGrid1, I, "a_adi"),
+                .Satir_Islem_Birimi = NULA(XGrid1, I, "a_birim"), .Satir_Islem_Birim_Miktari = NULD(XGrid1, I, "a_mik"),
+                .Satir_Islem_Birim_Fiyati = NULD(XGrid1, I, "a_fiyat"), .Fatura_Fiyat = NULD(XGrid1, I, "a_fiyat"),
+                .Satir_Kdv_Orani = NULD(XGrid1, I, "a_kdvoran"), .Satir_Iskonto_1_Oran = NULD(XGrid1, I, "a_iskoran")})
+        Next
+        Dim Id As Long = Teklif.Fatura_Ekle
+        If Id = 0 Then
+            MKUTU(Teklif.Hata_text, "T", "Uyarı")
+            Exit Sub
+        End If
+        If PRM_YAZICIDOT Then genel.Fatura_Bas("Dot", 15, Id, PRM_KALEMBIR, False, "FIS")
+        If PRM_YAZICIINK Then genel.Fatura_Bas("Grafik", 15, Id, PRM_KALEMBIR, False, "FIS")
+        MKUTU("Teklif kaydedildi : " & Id, "T", "Bilgi")
+        TextBox2.Focus()
+    End Sub
 End Class

@@ -404,7 +404,8 @@ EEE:
             ' The new row is taken to be the last row, so every SetRowCellValue below addresses
             ' Rows.Count - 1.
             XGrid1.GridView1.AddNewRow()
-            sira_no = XGrid1.Rows.Count
+            ' One more than the line above, so a voided line's number is not shown twice.
+            sira_no = eyaz.eyazdll4.NULN(XGrid1, XGrid1.Rows.Count - 2, "a_sira") + 1
             ' SW stays True while the cells are filled. It is set back to False before
             ' Satir_Hesapla runs.
             SW = True

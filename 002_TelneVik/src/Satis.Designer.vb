@@ -10,6 +10,8 @@ Partial Class Satis
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents SimpleButton8 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ButPan1 As TelneVik.ButPan
     Public SW As Boolean = False
 
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -40,6 +42,9 @@ Partial Class Satis
         Me.Label12 = New System.Windows.Forms.Label()
         Me.Label15 = New System.Windows.Forms.Label()
         Me.DGVS = New System.Windows.Forms.DataGridView()
+        Me.ButPan1 = New TelneVik.ButPan()
+        Me.btn_TeklifYaz = New DevExpress.XtraEditors.SimpleButton()
+        Me.SimpleButton8 = New DevExpress.XtraEditors.SimpleButton()
         Me.Panel2.SuspendLayout()
         CType(Me.DGVS, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -111,13 +116,32 @@ Partial Class Satis
         Me.XGrid1.GridView1.Columns.AddVisible("a_net", "Tutar").Width = 90
         Me.XGrid1.Location = New System.Drawing.Point(10, 92)
         Me.XGrid1.Name = "XGrid1"
-        Me.XGrid1.Size = New System.Drawing.Size(700, 500)
+        Me.XGrid1.Size = New System.Drawing.Size(700, 290)
         Me.XGrid1.TabIndex = 4
+        '
+        'ButPan1: the group buttons (jet_grup's groups, then their items)
+        '
+        Me.ButPan1.Location = New System.Drawing.Point(10, 390)
+        Me.ButPan1.Name = "ButPan1"
+        '
+        'btn_TeklifYaz
+        '
+        Me.btn_TeklifYaz.Location = New System.Drawing.Point(720, 190)
+        Me.btn_TeklifYaz.Name = "btn_TeklifYaz"
+        Me.btn_TeklifYaz.Size = New System.Drawing.Size(145, 60)
+        Me.btn_TeklifYaz.Text = "Teklif Yaz"
+        '
+        'SimpleButton8
+        '
+        Me.SimpleButton8.Location = New System.Drawing.Point(869, 190)
+        Me.SimpleButton8.Name = "SimpleButton8"
+        Me.SimpleButton8.Size = New System.Drawing.Size(145, 60)
+        Me.SimpleButton8.Text = "Taksitli Satış"
         '
         'Label3
         '
         Me.Label3.Font = New System.Drawing.Font("Tahoma", 10.0!)
-        Me.Label3.Location = New System.Drawing.Point(10, 600)
+        Me.Label3.Location = New System.Drawing.Point(10, 890)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(90, 24)
         Me.Label3.Text = "Kalem / Fiş"
@@ -126,7 +150,7 @@ Partial Class Satis
         'Label18
         '
         Me.Label18.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
-        Me.Label18.Location = New System.Drawing.Point(100, 600)
+        Me.Label18.Location = New System.Drawing.Point(100, 890)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(40, 24)
         Me.Label18.Text = "0"
@@ -135,7 +159,7 @@ Partial Class Satis
         'Label19
         '
         Me.Label19.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
-        Me.Label19.Location = New System.Drawing.Point(140, 600)
+        Me.Label19.Location = New System.Drawing.Point(140, 890)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(40, 24)
         Me.Label19.Text = "0"
@@ -145,18 +169,19 @@ Partial Class Satis
         '
         Me.P_Aski.Cursor = System.Windows.Forms.Cursors.Hand
         Me.P_Aski.Image = Global.TelneVik.My.Resources.Resources.askial
-        Me.P_Aski.Location = New System.Drawing.Point(200, 600)
+        Me.P_Aski.Location = New System.Drawing.Point(200, 890)
         Me.P_Aski.Name = "P_Aski"
         Me.P_Aski.Size = New System.Drawing.Size(48, 48)
         Me.P_Aski.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.P_Aski.TabStop = False
+        Me.P_Aski.Visible = False
         '
         'Label28
         '
         Me.Label28.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label28.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
         Me.Label28.ForeColor = System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(141, Byte), Integer), CType(CType(141, Byte), Integer))
-        Me.Label28.Location = New System.Drawing.Point(180, 650)
+        Me.Label28.Location = New System.Drawing.Point(180, 940)
         Me.Label28.Name = "Label28"
         Me.Label28.Size = New System.Drawing.Size(90, 20)
         Me.Label28.Text = "Askıya Al"
@@ -166,18 +191,19 @@ Partial Class Satis
         '
         Me.P_Biptal.Cursor = System.Windows.Forms.Cursors.Hand
         Me.P_Biptal.Image = Global.TelneVik.My.Resources.Resources.biptal
-        Me.P_Biptal.Location = New System.Drawing.Point(320, 600)
+        Me.P_Biptal.Location = New System.Drawing.Point(320, 890)
         Me.P_Biptal.Name = "P_Biptal"
         Me.P_Biptal.Size = New System.Drawing.Size(48, 48)
         Me.P_Biptal.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.P_Biptal.TabStop = False
+        Me.P_Biptal.Visible = False
         '
         'Label29
         '
         Me.Label29.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label29.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
         Me.Label29.ForeColor = System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(141, Byte), Integer), CType(CType(141, Byte), Integer))
-        Me.Label29.Location = New System.Drawing.Point(300, 650)
+        Me.Label29.Location = New System.Drawing.Point(300, 940)
         Me.Label29.Name = "Label29"
         Me.Label29.Size = New System.Drawing.Size(90, 20)
         Me.Label29.Text = "Belge İptal"
@@ -187,18 +213,19 @@ Partial Class Satis
         '
         Me.P_Uiptal.Cursor = System.Windows.Forms.Cursors.Hand
         Me.P_Uiptal.Image = Global.TelneVik.My.Resources.Resources.UIptal
-        Me.P_Uiptal.Location = New System.Drawing.Point(440, 600)
+        Me.P_Uiptal.Location = New System.Drawing.Point(440, 890)
         Me.P_Uiptal.Name = "P_Uiptal"
         Me.P_Uiptal.Size = New System.Drawing.Size(48, 48)
         Me.P_Uiptal.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.P_Uiptal.TabStop = False
+        Me.P_Uiptal.Visible = False
         '
         'Label30
         '
         Me.Label30.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Label30.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Bold)
         Me.Label30.ForeColor = System.Drawing.Color.FromArgb(CType(CType(141, Byte), Integer), CType(CType(141, Byte), Integer), CType(CType(141, Byte), Integer))
-        Me.Label30.Location = New System.Drawing.Point(420, 650)
+        Me.Label30.Location = New System.Drawing.Point(420, 940)
         Me.Label30.Name = "Label30"
         Me.Label30.Size = New System.Drawing.Size(90, 20)
         Me.Label30.Text = "Ürün İptal"
@@ -208,7 +235,7 @@ Partial Class Satis
         '
         Me.P_Exit.Cursor = System.Windows.Forms.Cursors.Hand
         Me.P_Exit.Image = Global.TelneVik.My.Resources.Resources._exit
-        Me.P_Exit.Location = New System.Drawing.Point(660, 600)
+        Me.P_Exit.Location = New System.Drawing.Point(660, 890)
         Me.P_Exit.Name = "P_Exit"
         Me.P_Exit.Size = New System.Drawing.Size(48, 48)
         Me.P_Exit.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
@@ -301,14 +328,14 @@ Partial Class Satis
         Me.DGVS.BackgroundColor = System.Drawing.Color.White
         Me.DGVS.ColumnCount = 4
         Me.DGVS.ColumnHeadersVisible = False
-        Me.DGVS.Location = New System.Drawing.Point(720, 190)
+        Me.DGVS.Location = New System.Drawing.Point(720, 260)
         Me.DGVS.Name = "DGVS"
         Me.DGVS.ReadOnly = True
         Me.DGVS.RowHeadersVisible = False
         Me.DGVS.RowTemplate.Height = 70
         Me.DGVS.RowCount = 25
         Me.DGVS.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
-        Me.DGVS.Size = New System.Drawing.Size(294, 500)
+        Me.DGVS.Size = New System.Drawing.Size(294, 640)
         Me.DGVS.TabStop = False
         For Each K As System.Windows.Forms.DataGridViewColumn In Me.DGVS.Columns
             K.Width = 68
@@ -318,7 +345,7 @@ Partial Class Satis
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(1024, 700)
+        Me.ClientSize = New System.Drawing.Size(1024, 965)
         Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.TextBox1)
         Me.Controls.Add(Me.Label2)
@@ -342,6 +369,9 @@ Partial Class Satis
         Me.Controls.Add(Me.Label12)
         Me.Controls.Add(Me.Label15)
         Me.Controls.Add(Me.DGVS)
+        Me.Controls.Add(Me.ButPan1)
+        Me.Controls.Add(Me.btn_TeklifYaz)
+        Me.Controls.Add(Me.SimpleButton8)
         Me.Name = "Satis"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Hızlı Satış"

@@ -279,6 +279,7 @@ Partial Public Class Satis
         Label15.Tag = KUR_DOLAR_ID
         Personel_doldur()
         YUKLE()
+        ButPan1.Yukle_0Sifir()
         temizle()
         Label19.Text = Fis_Sayisi()
     End Sub
@@ -289,6 +290,29 @@ Partial Public Class Satis
 
     Private Sub DGVS_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGVS.CellClick
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso DGVS(e.ColumnIndex, e.RowIndex).Tag IsNot Nothing Then Urun_Ekle("ID", DGVS(e.ColumnIndex, e.RowIndex).Tag)
+    End Sub
+
+    ' A product button of the group panel adds its item; group buttons reload inside the panel.
+    Private Sub ButPan1_X_Lannolix_Sec(Tur As String, Id As Long, Ad As String) Handles ButPan1.X_Lannolix_Sec
+        If Tur = "S" Then Urun_Ekle("ID", Id)
+    End Sub
+
+    ''' <summary>
+    ''' Enter in the customer box (where the cursor setting "Müşteri Barkodu" starts) makes the
+    ''' customer with that code or card barcode the sale's customer, as Info_1's "Sipariş Al" sets
+    ''' it, before the items are rung up (their prices follow the customer).
+    ''' </summary>
+    Private Sub TextBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox1.KeyDown
+        If e.KeyCode <> Keys.Enter OrElse Trim(TextBox1.Text) = "" Then Exit Sub
+        Dim Kart As New XCari.Cari_Kartlar
+        If Kart.Kayit_Bul_KOD(Trim(TextBox1.Text)) Then
+            Label6.Text = Kart.Cari_Hesap_Adi
+            Label6.Tag = Kart.ID
+            TextBox2.Focus()
+        Else
+            MKUTU("Müşteri bulunamadı : " & TextBox1.Text, "T", "Uyarı")
+            TextBox1.SelectAll()
+        End If
     End Sub
 
     ' An edited cell (quantity, price, discount) recomputes its line; SW is set while code fills cells.

@@ -618,6 +618,11 @@ Public Class Seri_Lot_Cikis
     End Sub
 #End Region
 
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        ' The picker ends by hiding itself; see Modal_Gizle (Kartlar.2.vb).
+        If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
+    End Sub
+
     ''' <summary>
     ''' Cancelling clears every picked row and K_AD before hiding, so the caller finds nothing
     ''' selected.

@@ -65,4 +65,87 @@ Public Class SatisTests
         Assert.Equal("Ekmek", NULA(S.XGrid1, 0, "a_adi"))
         Assert.Equal(1, S.XGrid1.Rows.Count)
     End Sub
+
+    ' A voided line's number is not given again: after the first line goes, the next is 3.
+    <Fact>
+    Public Sub Iptalden_Sonra_Satir_Numarasi_Tekrarlanmaz()
+        Okut("1", "8690000000012")
+        Okut("1", "8690000000043")
+        S.XGrid1.X_Secili_Satir = 0
+        Cagir("UrunIptal")
+        Okut("1", "8690000000012")
+        Assert.Equal({2L, 3L}, {NULN(S.XGrid1, 0, "a_sira"), NULN(S.XGrid1, 1, "a_sira")})
+    End Sub
+
+    ' Hovering over each bottom label gives it Ana's menu colour and shows its picture; leaving
+    ' restores both.
+    <Fact>
+    Public Sub Alt_Etiketler_Uzerine_Gelince_Renk_Ve_Resim()
+        Dim Olay = Function(Ad As String) GetType(Control).GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each Cift In {Tuple.Create(S.Label28, S.P_Aski), Tuple.Create(S.Label29, S.P_Biptal), Tuple.Create(S.Label30, S.P_Uiptal)}
+            Olay("OnMouseHover").Invoke(Cift.Item1, {EventArgs.Empty})
+            Assert.Equal(Drawing.ColorTranslator.FromHtml("#bf5bb8"), Cift.Item1.ForeColor)
+            Assert.True(Cift.Item2.Visible)
+            Olay("OnMouseLeave").Invoke(Cift.Item1, {EventArgs.Empty})
+            Assert.Equal(Drawing.ColorTranslator.FromHtml("#8d8d8d"), Cift.Item1.ForeColor)
+            Assert.False(Cift.Item2.Visible)
+        Next
+    End Sub
+
+    ' "Teklif Yaz" writes the sale as a type 15 document with its lines, unapproved: no stock
+    ' moves, and the sale stays on screen.
+    <Fact>
+    Public Sub Teklif_Satirlariyla_Yazilir_Stok_Oynamaz()
+        Okut("2", "8690000000012")
+        Okut("1", "8690000000036")
+        Dim Stok = Function() NULD(SQL_TABLO("SELECT a_kalan FROM tbl_001_stokdeg WHERE a_ambid = 1 AND a_id = 1"), 0, "a_kalan")
+        Dim Once = Stok()
+        Using Y As New Yanitlayici
+            S.btn_TeklifYaz.PerformClick()
+        End Using
+        Dim Id = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 15"), 0, "M")
+        Dim Baslik = SQL_TABLO("SELECT a_cari_id, a_tuttop FROM tbl_001_01_stkhmas WHERE a_tur = 15 AND a_id = " & Id)
+        Dim Satirlar = SQL_TABLO("SELECT a_stok_id, a_mik FROM tbl_001_01_stkhdet WHERE a_tur = 15 AND a_id = " & Id & " ORDER BY a_sira")
+        Dim Kesin = NULN(SQL_TABLO("SELECT a_kesin FROM tbl_001_01_stkcmas WHERE a_tur = 15 AND a_id = " & Id), 0, "a_kesin")
+        For Each T In {"stkhdet", "stkhmas", "stkcmas"}
+            SQL_KOS("DELETE FROM tbl_001_01_" & T & " WHERE a_tur = 15 AND a_id = " & Id)
+        Next
+        Assert.Equal(2L, NULN(Baslik, 0, "a_cari_id"))
+        Assert.Equal(32.1, NULD(Baslik, 0, "a_tuttop"))
+        Assert.Equal({"1 2", "3 1"}, Satirlar.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+        Assert.Equal(0L, Kesin)
+        Assert.Equal(Once, Stok())
+        Assert.Equal(2, S.XGrid1.Rows.Count)
+    End Sub
+
+    ' The group panel: a group button opens its items, an item's button rings it up.
+    <Fact>
+    Public Sub Grup_Dugmesi_Urununu_Ekler()
+        Dim Dugme = Function(Metin As String) S.ButPan1.Panel3.Controls.OfType(Of pButton).First(Function(B) B.Visible AndAlso B.Metin = Metin)
+        Dugme("Gıda").Button1.PerformClick()
+        Dugme("Ekmek").Button1.PerformClick()
+        Assert.Equal(1, S.XGrid1.Rows.Count)
+        Assert.Equal("Ekmek", NULA(S.XGrid1, 0, "a_adi"))
+    End Sub
+
+    ' The customer box takes a card's code or its barcode and makes it the sale's customer; an
+    ' unknown code is refused with a message and the customer stays.
+    <Fact>
+    Public Sub Musteri_Kodu_Satisin_Musterisi_Olur_Bilinmeyen_Reddedilir()
+        Dim Gir = Sub(Kod As String)
+                      S.TextBox1.Text = Kod
+                      Cagir("TextBox1_KeyDown", S.TextBox1, New KeyEventArgs(Keys.Enter))
+                  End Sub
+        Gir("C003")
+        Assert.Equal("Ayşe Kaya 3", S.Label6.Text & " " & S.Label6.Tag)
+        SQL_KOS("UPDATE tbl_001_cari SET a_barkod = '2000000000017' WHERE a_id = 2")
+        Gir("2000000000017")
+        SQL_KOS("UPDATE tbl_001_cari SET a_barkod = NULL WHERE a_id = 2")
+        Assert.Equal("Ahmet Yılmaz 2", S.Label6.Text & " " & S.Label6.Tag)
+        Using Y As New Yanitlayici
+            Gir("X999")
+            Assert.Single(Y.Gorulen)
+        End Using
+        Assert.Equal("Ahmet Yılmaz 2", S.Label6.Text & " " & S.Label6.Tag)
+    End Sub
 End Class
