@@ -427,32 +427,19 @@ Partial Public Class Satis
     End Sub
 
 
-    ' Hovering over the bottom labels gives them Ana's menu colour and shows their picture, as
-    ' Ana.7.vb does for its menu.
-    Private Sub Label28_MouseHover(sender As Object, e As EventArgs) Handles Label28.Enter, Label28.MouseHover
-        Label28.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
-        P_Aski.Visible = True
+    ' Hovering over a bottom label gives it Ana's menu colour and shows its picture, as Ana.7.vb
+    ' does for its menu.
+    Private Sub Alt_Etiket_MouseHover(sender As Object, e As EventArgs) Handles Label28.Enter, Label28.MouseHover, Label29.Enter, Label29.MouseHover, Label30.Enter, Label30.MouseHover
+        sender.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
+        Etiket_Resmi(sender).Visible = True
     End Sub
-    Private Sub Label28_MouseLeave(sender As Object, e As EventArgs) Handles Label28.Leave, Label28.MouseLeave
-        Label28.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
-        P_Aski.Visible = False
+    Private Sub Alt_Etiket_MouseLeave(sender As Object, e As EventArgs) Handles Label28.Leave, Label28.MouseLeave, Label29.Leave, Label29.MouseLeave, Label30.Leave, Label30.MouseLeave
+        sender.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
+        Etiket_Resmi(sender).Visible = False
     End Sub
-    Private Sub Label29_MouseHover(sender As Object, e As EventArgs) Handles Label29.Enter, Label29.MouseHover
-        Label29.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
-        P_Biptal.Visible = True
-    End Sub
-    Private Sub Label29_MouseLeave(sender As Object, e As EventArgs) Handles Label29.Leave, Label29.MouseLeave
-        Label29.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
-        P_Biptal.Visible = False
-    End Sub
-    Private Sub Label30_MouseHover(sender As Object, e As EventArgs) Handles Label30.Enter, Label30.MouseHover
-        Label30.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
-        P_Uiptal.Visible = True
-    End Sub
-    Private Sub Label30_MouseLeave(sender As Object, e As EventArgs) Handles Label30.Leave, Label30.MouseLeave
-        Label30.ForeColor = Drawing.ColorTranslator.FromHtml("#8d8d8d")
-        P_Uiptal.Visible = False
-    End Sub
+    Private Function Etiket_Resmi(ByVal Etiket As Object) As PictureBox
+        Return If(Etiket Is Label28, P_Aski, If(Etiket Is Label29, P_Biptal, P_Uiptal))
+    End Function
 
     ''' <summary>
     ''' The sale on screen as a quotation: a type 15 document ("Gönderilen Proforma") with the
