@@ -57,7 +57,7 @@ Partial Public Module eyazdll4
         End With
     End Sub
 
-    Friend Function Tablo_Oku(ByVal BAGLANTI As String, ByVal SQL As String, ByVal TABLO As String, ByVal ParamArray DEGERLER() As Object) As DataTable
+    Public Function Tablo_Oku(ByVal BAGLANTI As String, ByVal SQL As String, ByVal TABLO As String, ByVal ParamArray DEGERLER() As Object) As DataTable
         Dim DT As New DataTable(TABLO)
         Try
             Using CN As New SqlServer.SqlConnection(BAGLANTI), CM As New SqlServer.SqlCommand(SQL, CN)

@@ -20,7 +20,7 @@ INSERT INTO tbl_001_sube_banka (a_subeid, a_bankaid) VALUES (1, 1);
 INSERT INTO tbl_001_bankatakor (a_bankaid, a_taksay) VALUES (1, 3), (1, 6);
 INSERT INTO tbl_001_ambar (a_id, a_adi, a_negatif_izin) VALUES (1, 'Merkez Depo', 1);
 INSERT INTO tbl_001_personel (a_id, a_kod, a_adi, a_statu) VALUES (1, 'P01', 'Ali Kasiyer', 'Aktif');
-INSERT INTO tbl_001_maxid (a_tur, a_id, a_max) VALUES ('KART', 1, 3);
+INSERT INTO tbl_001_maxid (a_tur, a_id, a_max) VALUES ('KART', 1, 4);
 
 INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (1, 'TL', 'Türk Lirası'), (2, 'EUR', 'Euro'), (3, 'USD', 'Amerikan Doları');
 INSERT INTO tbl_dovkur (a_tarih, a_did, a_mbsatis, a_spsatis, a_x1satis, a_x2satis) VALUES
@@ -43,7 +43,11 @@ INSERT INTO tbl_001_stokdeg (a_ambid, a_id, a_giren, a_cikan, a_kalan) VALUES (1
 INSERT INTO tbl_001_cari (a_id, a_kod, a_adi, a_unvan1, a_akpas, a_puancarp, a_risklim, a_fadres1, a_fsehir, a_fulke, a_ftel) VALUES
   (1, 'C001', 'Peşin Müşteri', 'Peşin Müşteri', 'Aktif', 1, 0, '', 'İstanbul', 217, ''),
   (2, 'C002', 'Ahmet Yılmaz', 'Ahmet Yılmaz', 'Aktif', 1, 5000, 'Atatürk Cad. 1', 'İstanbul', 217, '02120000001'),
-  (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', 217, '03120000002');
+  (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', 217, '03120000002'),
+  (4, 'C004', 'Mehmet Demir', 'Mehmet Demir', 'Aktif', 1, 50, 'İnönü Cad. 4', 'İstanbul', 217, '02120000004');
+-- Mehmet Demir buys on account and owes 40 of his limit of 50; his risk mode 2 refuses a sale
+-- that reaches the limit.
+UPDATE tbl_001_cari SET a_risk = 2, a_bakiye = 40, a_bbakiye = 40, a_bakiyetur = 'B' WHERE a_id = 4;
 
 -- Price list 1: Ahmet Yılmaz's sale prices at every branch, with a discount on bread.
 INSERT INTO tbl_001_fiyatliste (a_id, a_adi, a_alsat, a_sube_id) VALUES (1, 'Bayi Fiyatları', 'SAT', 0);

@@ -122,11 +122,11 @@ Partial Public Class Tahsilat
 
         Dim sec As String
         Dim D_TBL As New DataTable
-        RSK = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_risk", Val(GELEN.Label6.Tag)))
+        RSK = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_risk", Val(Label38.Tag)))
         If RSK = 0 Then Return True
-        RSKLMT = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_risklim", Val(GELEN.Label6.Tag)))
-        BAKIYE = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_bakiye", Val(GELEN.Label6.Tag)))
-        BAKIYETUR = Trim(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_bakiyetur", Val(GELEN.Label6.Tag)))
+        RSKLMT = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_risklim", Val(Label38.Tag)))
+        BAKIYE = Val(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_bakiye", Val(Label38.Tag)))
+        BAKIYETUR = Trim(VT_BILGI(KUL.tfrm & "cari", "a_id", "a_bakiyetur", Val(Label38.Tag)))
         ' Cheques and notes ("ÇG" and "SG") still "Portföyde" use up the limit unless parameter
         ' 057 says otherwise.
         If Parametre(-1, "057") = XL_Hayir Then
@@ -134,7 +134,7 @@ Partial Public Class Tahsilat
             sec = sec & " FROM "
             sec = sec & " " & KUL.tfrm & "bordro AS Mas INNER JOIN"
             sec = sec & " " & KUL.tfrm & "bordrodetay AS Det ON Mas.a_tur = Det.a_tur AND Mas.a_id = Det.a_masterid"
-            sec = sec & " WHERE (Mas.a_tur = N'" & "ÇG" & "' OR Mas.a_tur = N'" & "SG" & "') AND (Mas.a_cariid = " & Val(GELEN.Label6.Tag) & ") AND (Det.a_durum = N'" & "Portföyde" & "')"
+            sec = sec & " WHERE (Mas.a_tur = N'" & "ÇG" & "' OR Mas.a_tur = N'" & "SG" & "') AND (Mas.a_cariid = " & Val(Label38.Tag) & ") AND (Det.a_durum = N'" & "Portföyde" & "')"
             D_TBL = SQL_TABLO(sec, "T", False, False, False)
             PORTFOYTOPLAM = NULD(D_TBL, 0, "TOPLAM")
         Else

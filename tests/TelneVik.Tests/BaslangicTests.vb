@@ -180,11 +180,13 @@ Public Class BaslangicTests
 End Class
 
 ' Answers the dialogs the code opens: ShowDialog runs a message loop on this thread, so a
-' WinForms timer ticks inside it. The licence dialog gets its demo button, any other dialog
-' (message boxes) is closed; the type names of the dialogs seen are kept.
+' WinForms timer ticks inside it. A dialog with an answer in Cevaplar (by type name) gets it, the
+' licence dialog gets its demo button, any other dialog (message boxes) is closed; the type names
+' of the dialogs seen are kept.
 Friend Class Yanitlayici
     Implements IDisposable
     Public ReadOnly Gorulen As New List(Of String)
+    Public ReadOnly Cevaplar As New Dictionary(Of String, Action(Of Form))
     Private ReadOnly Yanitlanan As New HashSet(Of Form)
     Private WithEvents Saat As New Timer With {.Interval = 100, .Enabled = True}
 
@@ -193,7 +195,14 @@ Friend Class Yanitlayici
             If Not F.Modal OrElse Not F.Visible OrElse Not Yanitlanan.Add(F) Then Continue For
             Gorulen.Add(F.GetType().Name)
             ' Clicked after the tick returns: a timer does not tick again inside its own Tick.
-            If TypeOf F Is A_LISANS Then F.BeginInvoke(New MethodInvoker(AddressOf DirectCast(F, A_LISANS).Button3.PerformClick)) Else F.Close()
+            Dim C As Action(Of Form) = Nothing
+            If Cevaplar.TryGetValue(F.GetType().Name, C) Then
+                F.BeginInvoke(New MethodInvoker(Sub() C(F)))
+            ElseIf TypeOf F Is A_LISANS Then
+                F.BeginInvoke(New MethodInvoker(AddressOf DirectCast(F, A_LISANS).Button3.PerformClick))
+            Else
+                F.Close()
+            End If
         Next
     End Sub
 

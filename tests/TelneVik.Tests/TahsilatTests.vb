@@ -106,6 +106,52 @@ Public Class TahsilatTests
             Banka.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
     End Sub
 
+    ' The customer button opens the picker, which answers with the card it lists for the text typed.
+    Private Sub Musteri_Sec(ByVal T As Tahsilat, ByVal Ara As String)
+        Y.Cevaplar("musteri") = Sub(F)
+                                    Dim M = DirectCast(F, musteri)
+                                    M.TextBox1.Text = Ara
+                                    M.Button1.PerformClick()
+                                    If M.Visible Then M.Close()
+                                End Sub
+        GetType(Tahsilat).GetMethod("Label38_DoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(T, New Object() {Nothing, EventArgs.Empty})
+        Y.Gorulen.Remove("musteri")
+    End Sub
+
+    ' A customer picked in the checkout takes an open-account sale: the receipt is his, with no
+    ' payment.
+    <Fact>
+    Public Sub Secilen_Musteriye_Acik_Hesap_Satis_Yazilir()
+        Dim T = Tahsilat_Ac()
+        Musteri_Sec(T, "yılmaz")
+        Assert.Equal("Ahmet Yılmaz 2", T.Label38.Text & " " & T.Label38.Tag)
+        Assert.True(T.CheckBox3.Enabled)
+        T.CheckBox3.Checked = True
+        Dim Id = Onayla(T)
+        Dim Cari = NULN(SQL_TABLO("SELECT a_cari_id FROM tbl_001_01_stkhmas WHERE a_tur = 70 AND a_id = " & Id), 0, "a_cari_id")
+        Dim Kapama = SQL_TABLO("SELECT a_fid FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id).Rows.Count
+        Sil(Id)
+        Assert.Equal(2L, Cari)
+        Assert.Equal(0, Kapama)
+    End Sub
+
+    ' The risk check looks at the customer picked in the checkout: Mehmet Demir (mode 2) owes 40 of
+    ' 50, so a sale of 10 on account reaches his limit and is refused; nothing is written.
+    <Fact>
+    Public Sub Risk_Limitini_Asan_Acik_Hesap_Satis_Reddedilir()
+        Dim T = Tahsilat_Ac()
+        Musteri_Sec(T, "C004")
+        T.CheckBox3.Checked = True
+        Dim Once = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 70"), 0, "M")
+        Cagir(T, "PictureBox2_Click")
+        Dim Sonra = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 70"), 0, "M")
+        Dim Etiket = T.Tag
+        T.Dispose()
+        Assert.Equal(Once, Sonra)
+        Assert.Null(Etiket)
+        Assert.Equal({"MessageBoxForm"}, Y.Gorulen)
+    End Sub
+
     ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
     ' clicked with the mouse (xdotool, which also gives the window the input focus, as a window
     ' manager would): the focus stays in the note and the letter is typed there.
