@@ -67,3 +67,10 @@ INSERT INTO l_sozluk (a_code, a_turkce, a_english, a_german) VALUES (1, 'Uyarı'
 -- printed on the register needs the customer's TCKN or VKN.
 INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (2, 'bnk101', 'POS Bankası', 1), (3, 'hdy01', 'Hediye Çeki', 1);
 UPDATE tbl_001_cari SET a_tckimlik = '12345678901' WHERE a_id = 3;
+
+-- Loyalty points are on (psis.a_durum 5478520): one point is worth 1 TL, bread earns 10 % of its
+-- amount in points, and Ayşe Kaya has 5 points from an earlier sale.
+INSERT INTO tbl_001_psis (a_durum, a_puan, a_ytl, a_puanyer) VALUES ('5478520', 1, 1, 0);
+UPDATE tbl_001_stok SET a_puan = 10 WHERE a_id = 1;
+INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_fattur, a_fatid, a_fattar, a_fattutar, a_fatodtur, a_kpuan, a_hpuan, a_kytl, a_hytl, a_bloke)
+  VALUES (3, 1, 1, 70, 0, '2026-01-02', 50, 0, 5, 0, 5, 0, 9);

@@ -95,6 +95,8 @@ Partial Public Class Tahsilat
             End If
         Catch ex As Exception
         End Try
+        ' The customer's points balance, which the points payment (Label34, Tsayi6) spends from.
+        PUAN_BUL(Val(Label38.Tag))
 
         ' Offline only: Enter moves focus round the ring Tsayi4 → Tsayi9 → Tsayi7 → Tsayi8 →
         ' Tsayi11 → Tsayi1.

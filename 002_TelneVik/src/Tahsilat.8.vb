@@ -26,7 +26,7 @@ Partial Public Class Tahsilat
         Dim DTS As Long = 0, i As Integer = 0, KapamaTuru As String = "0"
         Dim BTUT As Double = 0, KKarTutar As Double = 0, KKarToplam As Double = 0, BTutar As Double = 0, KKarKom As Double = 0
         Dim KKarKomToplam As Double = 0, Ktut As Double = 0, TSTUT As Double = 0, ISK As Double = 0, KDV As Double = 0, NTUT As Double = 0, ISKT As Double = 0, GISKT As Double = 0, KDVT As Double = 0
-        Dim TutarPos As Integer = 0, PuanTutar As Double = 0, Puan As Double = 0, PuanToplam As Double = 0, Puansira As Integer = 0
+        Dim TutarPos As Integer = 0, PuanTutar As Double = 0, PuanToplam As Double = 0, Puansira As Integer = 0
         Dim DTP As New DataTable
         Dim Puanid As Long = 0, HidName As Long = 0, Hidid As Long = 0
         Dim BGuncel As Double = 0

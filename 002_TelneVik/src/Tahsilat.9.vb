@@ -302,6 +302,7 @@ Partial Public Class Tahsilat
         If Val(CARI.Label1.Tag) <> 0 Then
             Label38.Text = CARI.Label1.Text
             Label38.Tag = CARI.Label1.Tag
+            PUAN_BUL(Val(Label38.Tag))
 
 
             sec = "SELECT " & KUL.tfrm & "cari.a_id, " & KUL.tfrm & "cari.a_hgrp, " & KUL.tfrm & "carihg.a_adi, " & KUL.tfrm & "carihg.a_oran,"

@@ -23,7 +23,7 @@ Public Class TahsilatTests
     ' user 1) and the sale screen as F8_Hesap_Al hands it over, its grid holding one DTSatis-shaped
     ' row: the seeded bread, 10 TL at 1% VAT. The screen is shown (Load runs), for a receipt, with
     ' no register and no printing.
-    Private Shared Function Tahsilat_Ac() As Tahsilat
+    Private Shared Function Tahsilat_Ac(Optional ByVal Cari As Long = 1, Optional ByVal Ad As String = "Peşin Müşteri") As Tahsilat
         B_SQL = Baglanti : KUL.tfrm = "tbl_001_" : KUL.tper = "tbl_001_01_" : KUL.KOD = "1"
         LKASA1 = 1 : LBANKA1 = 1 : LBANKA2 = 2 : SUBE_LOCAL = 1 : SERI_KASA = False
         Dim DT As New DataTable
@@ -41,8 +41,8 @@ Public Class TahsilatTests
         Dim T As New Tahsilat
         T.GELEN = S
         T.L_Tutar.Text = "10.00"
-        T.Label38.Text = "Peşin Müşteri"
-        T.Label38.Tag = 1
+        T.Label38.Text = Ad
+        T.Label38.Tag = Cari
         T.Show()
         T.CheckBox5.Checked = False : T.CheckBox1.Checked = False : T.RB_Fis.Checked = True
         Return T
@@ -60,13 +60,14 @@ Public Class TahsilatTests
         Return Id
     End Function
 
-    ' Takes the sale back as Onayla does when the register refuses it.
+    ' Takes the sale back as Onayla does when the register refuses it, with its points rows.
     Private Shared Sub Sil(ByVal Id As Long)
         Dim K = SQL_TABLO("SELECT a_etur, a_eid FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id)
         For I = 0 To K.Rows.Count - 1
-            If NULN(K, I, "a_etur") = 29 Then Call New eyaz.XKasa_Dekontlari().Dekont_Sil(29, NULN(K, I, "a_eid")) Else Call New eyaz.XBanka_Dekontlari().Dekont_Sil(65, NULN(K, I, "a_eid"))
+            Call New eyaz.XBanka_Dekontlari().Dekont_Sil(NULN(K, I, "a_etur"), NULN(K, I, "a_eid"))
         Next
         SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id)
+        SQL_KOS("DELETE FROM tbl_001_puancari WHERE a_fattur = 70 AND a_fatid = " & Id)
         Dim F As New eyaz.X_Fatura
         F.Fatura_Bul(70, Id)
         F.Fatura_Baslik.Her_Turlu_Sil = 1
@@ -150,6 +151,28 @@ Public Class TahsilatTests
         Assert.Equal(Once, Sonra)
         Assert.Null(Etiket)
         Assert.Equal({"MessageBoxForm"}, Y.Gorulen)
+    End Sub
+
+    ' Points: Ayşe Kaya's cash sale of bread earns 1 point on her 5; the next checkout shows the 6
+    ' and "Puan" pays them, written as her points spent (puancari type 2) and a customer credit
+    ' voucher (23) closing the receipt.
+    <Fact>
+    Public Sub Puan_Kazanilir_Sonraki_Satista_Harcanir()
+        Dim T = Tahsilat_Ac(3, "Ayşe Kaya")
+        Assert.Equal("5", T.Label43.Text)
+        Cagir(T, "Label8_Click")
+        Dim Ilk = Onayla(T)
+        T = Tahsilat_Ac(3, "Ayşe Kaya")
+        Dim Bakiye = T.Label43.Text
+        Cagir(T, "Label34_Click")
+        Cagir(T, "Label8_Click")
+        Dim Son = Onayla(T)
+        Dim Puan = SQL_TABLO("SELECT a_fatid, a_tip, a_kpuan, a_hpuan FROM tbl_001_puancari WHERE a_cid = 3 AND a_fatid IN (" & Ilk & ", " & Son & ") ORDER BY a_fatid, a_tip")
+        Dim Kapama = SQL_TABLO("SELECT a_etur, a_tutar FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Son & " ORDER BY a_sira")
+        Sil(Ilk) : Sil(Son)
+        Assert.Equal("6", Bakiye)
+        Assert.Equal({Ilk & " 1 1 0", Son & " 1 1 0", Son & " 2 0 6"}, Puan.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+        Assert.Equal({"23 6", "29 4"}, Kapama.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
     End Sub
 
     ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
