@@ -147,7 +147,9 @@ Partial Public Class Satis
 
         Dim frm_Tahsilat As New Tahsilat
         frm_Tahsilat.GELEN = Me
-        frm_Tahsilat.L_Tutar.Text = Label5.Text
+        frm_Tahsilat.L_Tutar.Text = Label5.Text.TrimStart("-"c)
+        ' Lines rung up with a negative quantity (-1*barcode) total below zero: a return.
+        If Label5.Text.StartsWith("-") Then frm_Tahsilat.FormTur = "IADE"
         frm_Tahsilat.Label38.Text = Label6.Text 'cari Adı
         frm_Tahsilat.Label38.Tag = Label6.Tag  ' cariid
         frm_Tahsilat.ShowDialog()

@@ -253,7 +253,9 @@ Partial Public Class Tahsilat
             Else
                 xFaturaDetay.Satir_Islem_Birim_Fiyati = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_fiyat") / (eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_kdvoran") / 100 + 1)
             End If
-            xFaturaDetay.Satir_Islem_Birim_Miktari = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_mik")
+            ' A return's lines were rung up with negative quantities; its document (12) holds
+            ' the quantities returned.
+            xFaturaDetay.Satir_Islem_Birim_Miktari = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_mik") * If(DTO = 12, -1, 1)
             xFaturaDetay.Satir_Islem_Birimi = eyaz.eyazdll4.NULA(GELEN.XGrid1, i, "a_birim")
             xFaturaDetay.Satir_Kdv_Orani = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_kdvoran")
             xFaturaDetay.Satir_Ozel_Iletisim_Vergi_Orani = 0

@@ -61,15 +61,15 @@ Public Class TahsilatTests
     End Function
 
     ' Takes the sale back as Onayla does when the register refuses it, with its points rows.
-    Private Shared Sub Sil(ByVal Id As Long)
-        Dim K = SQL_TABLO("SELECT a_etur, a_eid FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id)
+    Private Shared Sub Sil(ByVal Id As Long, Optional ByVal Tur As Long = 70)
+        Dim K = SQL_TABLO("SELECT a_etur, a_eid FROM tbl_001_01_faturakapat WHERE a_ftur = " & Tur & " AND a_fid = " & Id)
         For I = 0 To K.Rows.Count - 1
             Call New eyaz.XBanka_Dekontlari().Dekont_Sil(NULN(K, I, "a_etur"), NULN(K, I, "a_eid"))
         Next
-        SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_ftur = 70 AND a_fid = " & Id)
-        SQL_KOS("DELETE FROM tbl_001_puancari WHERE a_fattur = 70 AND a_fatid = " & Id)
+        SQL_KOS("DELETE FROM tbl_001_01_faturakapat WHERE a_ftur = " & Tur & " AND a_fid = " & Id)
+        SQL_KOS("DELETE FROM tbl_001_puancari WHERE a_fattur = " & Tur & " AND a_fatid = " & Id)
         Dim F As New eyaz.X_Fatura
-        F.Fatura_Bul(70, Id)
+        F.Fatura_Bul(Tur, Id)
         F.Fatura_Baslik.Her_Turlu_Sil = 1
         Assert.True(F.Fatura_Sil())
         SQL_KOS("DELETE FROM tbl_001_stokdeg WHERE a_ambid = 0")
@@ -173,6 +173,52 @@ Public Class TahsilatTests
         Assert.Equal("6", Bakiye)
         Assert.Equal({Ilk & " 1 1 0", Son & " 1 1 0", Son & " 2 0 6"}, Puan.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
         Assert.Equal({"23 6", "29 4"}, Kapama.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+    End Sub
+
+    ' A return from the sale screen: bread rung up as -1*barcode totals -10, so Hesap Al opens the
+    ' checkout as a refund. The cash is paid out, the expense voucher's details are asked, and the
+    ' return (12) holds the quantity returned and its cash payment (30); the register (SYBENOKDV)
+    ' prints it as an expense voucher.
+    <Fact>
+    Public Sub Eksi_Miktarli_Satis_Iade_Olur_Ve_Kasaya_Gider_Pusulasiyla_Gider()
+        Dim Onceki = PRM_KDVBAR
+        Tahsilat_Ac().Dispose()
+        L_SQL = B_SQL : DEPO_LOCAL = 1 : PRM_KDVBAR = "SYBENOKDV" : SERI_KASA = True
+        Dim S As New Satis
+        S.Show()
+        S.Label6.Text = "Ayşe Kaya" : S.Label6.Tag = 3
+        S.Urun_Ekle("BARKOD", "-1*8690000000012")
+        Dim Tur As String = ""
+        Y.Cevaplar("Tahsilat") = Sub(F)
+                                     Tur = DirectCast(F, Tahsilat).FormTur
+                                     Cagir(F, "Label8_Click")
+                                     Cagir(F, "PictureBox2_Click")
+                                 End Sub
+        Y.Cevaplar("GiderPusulasi") = Sub(F)
+                                          Dim G = DirectCast(F, GiderPusulasi)
+                                          G.txtAdSoyad.Metin.Text = "Ayşe Kaya" : G.txtFSeri.Metin.Text = "A" : G.txtFSira.Metin.Text = "123"
+                                          G.Button1.PerformClick()
+                                      End Sub
+        Dim Once = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 12"), 0, "M")
+        S.F8_Hesap_Al()
+        Dim Id = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 12"), 0, "M")
+        Dim Satir = SQL_TABLO("SELECT a_gc, a_stok_id, a_mik, a_tutar FROM tbl_001_01_stkhdet WHERE a_tur = 12 AND a_id = " & Id)
+        Dim Kapama = SQL_TABLO("SELECT a_etur, a_tutar FROM tbl_001_01_faturakapat WHERE a_ftur = 12 AND a_fid = " & Id)
+        Dim Kalan = S.XGrid1.Rows.Count
+        Sil(Id, 12)
+        S.Dispose()
+        PRM_KDVBAR = Onceki : SERI_KASA = False
+        Assert.Equal("IADE", Tur)
+        Assert.Equal({"Tahsilat", "GiderPusulasi"}, Y.Gorulen)
+        Assert.Equal(Once + 1, Id)
+        Assert.Equal({"G 1 1 10"}, Satir.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+        Assert.Equal({"30 10"}, Kapama.Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray())
+        Assert.Equal(0, Kalan)
+        ' The item line: department 1 (its VAT rate is the register's own setting), 1 piece, 10.00.
+        Dim Fis = ObnoVio.GMPSmartDLL.SonFis
+        Assert.Equal({"TGiderPusulasi", "GIDER PUSULASI|Ayşe Kaya|||Ali Kasiyer|A|123|0", "REVERSE_PAYMENT_CASH|10.00"}, {Fis(0), Fis(1), Fis(3)})
+        Assert.StartsWith("|1|", Fis(2))
+        Assert.EndsWith("|1|10.00", Fis(2))
     End Sub
 
     ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
