@@ -109,7 +109,7 @@ CREATE TABLE tbl_001_caritaksit (a_id INT, a_tur INT, a_cari_id INT, a_taksay IN
   a_tarih DATE, a_tutar DOUBLE DEFAULT 0);
 CREATE TABLE tbl_001_fisdiz (a_id INT, a_alan VARCHAR(100), a_bolum VARCHAR(100), a_eboy INT, a_efont
   VARCHAR(100), a_egen INT, a_kurus INT, a_satir INT, a_sifir INT, a_ssonu INT, a_sutun INT, a_tip
-  VARCHAR(100), a_uzunluk INT, a_yasla INT);
+  VARCHAR(100), a_uzunluk INT, a_yasla VARCHAR(100));
 CREATE TABLE tbl_001_fiyatliste (a_id INT, a_adi VARCHAR(100), a_alsat VARCHAR(3), a_btarih DATE, a_starih DATE,
   a_sube_id INT, PRIMARY KEY (a_id));
 CREATE TABLE tbl_001_fiyatlistedet (a_lid INT, a_sid INT, a_did INT DEFAULT 0, a_fiyat DOUBLE DEFAULT 0, a_isk1 DOUBLE

@@ -74,3 +74,17 @@ INSERT INTO tbl_001_psis (a_durum, a_puan, a_ytl, a_puanyer) VALUES ('5478520', 
 UPDATE tbl_001_stok SET a_puan = 10 WHERE a_id = 1;
 INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_fattur, a_fatid, a_fattar, a_fattutar, a_fatodtur, a_kpuan, a_hpuan, a_kytl, a_hytl, a_bloke)
   VALUES (3, 1, 1, 70, 0, '2026-01-02', 50, 0, 5, 0, 5, 0, 9);
+
+-- Printed receipts (dot matrix): the receipt, invoice and return print the rows of fis.sql (a
+-- file next to the program; Bfis.sql with merged lines) in a plain 40-column layout: number and
+-- date, customer, one line per item (name, quantity, amount), total.
+UPDATE tbl_001_01_maxid SET a_sablon = 'fis.sql' WHERE a_id IN (10, 12, 70);
+INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu) VALUES
+  (70, 'A', 1, 1, 20, 'SOL', 'Metin', 'fisno', 0, 40, '0', 0, 2, 0), (70, 'A', 1, 21, 20, 'SAG', 'Tarih', 'Tarih', 0, 40, '0', 0, 2, 0),
+  (70, 'A', 2, 1, 40, 'SOL', 'Metin', 'cari', 0, 40, '0', 0, 2, 0),
+  (70, 'B', 4, 1, 20, 'SOL', 'Metin', 'urun', 0, 40, '0', 0, 2, 0), (70, 'B', 4, 21, 5, 'SAG', 'Sayı', 'miktar', 0, 40, '0', 0, 2, 0),
+  (70, 'B', 4, 26, 15, 'SAG', 'Para', 'tutar', 0, 40, '0', 0, 2, 0),
+  (70, 'C', 6, 1, 20, 'SOL', 'Metin', 'Toplam:', 0, 40, '0', 0, 2, 0), (70, 'C', 6, 21, 20, 'SAG', 'Para', 'toplam', 0, 40, '0', 0, 2, 0);
+INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu)
+  SELECT T.a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu
+  FROM tbl_001_fisdiz CROSS JOIN (SELECT 10 AS a_id UNION SELECT 12) AS T WHERE tbl_001_fisdiz.a_id = 70;

@@ -854,7 +854,7 @@ Partial Class Tahsilat
         Me.CheckBox4.Location = New System.Drawing.Point(155, 82)
         Me.CheckBox4.Name = "CheckBox4"
         Me.CheckBox4.Size = New System.Drawing.Size(150, 24)
-        Me.CheckBox4.Text = "Doğrudan Yazdır"
+        Me.CheckBox4.Text = "Ön İzle"
         '
         'EyazPanel7
         '

@@ -625,6 +625,7 @@ Partial Class Tanim
         '
         Me.TextBox20.Location = New System.Drawing.Point(100, 27)
         Me.TextBox20.Name = "TextBox20"
+        Me.TextBox20.Text = "Raporlar/"
         Me.TextBox20.Size = New System.Drawing.Size(240, 24)
         Me.TextBox20.TabIndex = 54
         '

@@ -221,6 +221,30 @@ Public Class TahsilatTests
         Assert.EndsWith("|1|10.00", Fis(2))
     End Sub
 
+    ' "Onayda Yazdır" on the dot-matrix printer: the receipt is laid out from fis.sql and the seed's
+    ' layout rows and handed to sfatyaz.bat, whose stand-in keeps the job under basilan/.
+    <Fact>
+    Public Sub Onayda_Fis_Nokta_Vuruslu_Yaziciya_Satirlariyla_Basilir()
+        Dim Klasor = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(IO.Path.GetDirectoryName(GetType(TahsilatTests).Assembly.Location))
+        Dim T = Tahsilat_Ac()
+        T.CheckBox1.Checked = True : T.Dot_Bas.Checked = True : T.Laz_Bas.Checked = False
+        Cagir(T, "Label8_Click")
+        Dim Id = Onayla(T)
+        Dim Is_ As String() = {}
+        For I = 1 To 50
+            Is_ = If(IO.Directory.Exists("basilan"), IO.Directory.GetFiles("basilan", "*-1-70-" & Id & ".txt"), Is_)
+            If Is_.Length > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Dim Basilan = If(Is_.Length > 0, IO.File.ReadAllLines(Is_(0)), Is_)
+        For Each D In Is_ : IO.File.Delete(D) : Next
+        Sil(Id)
+        IO.Directory.SetCurrentDirectory(Klasor)
+        Assert.Equal({Yasla(Id, 20, "SOL") & Yasla(TTAR.TARIH, 20, "SAG"), Yasla("Pesin Musteri", 40, "SOL"), "",
+            Yasla("Ekmek", 20, "SOL") & Yasla("1", 5, "SAG") & Yasla("10.00", 15, "SAG"), "", Yasla("Toplam:", 20, "SOL") & Yasla("10.00", 20, "SAG")}, Basilan)
+    End Sub
+
     ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
     ' clicked with the mouse (xdotool, which also gives the window the input focus, as a window
     ' manager would): the focus stays in the note and the letter is typed there.
