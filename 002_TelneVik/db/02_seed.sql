@@ -45,6 +45,9 @@ INSERT INTO tbl_001_cari (a_id, a_kod, a_adi, a_unvan1, a_akpas, a_puancarp, a_r
   (2, 'C002', 'Ahmet Yılmaz', 'Ahmet Yılmaz', 'Aktif', 1, 5000, 'Atatürk Cad. 1', 'İstanbul', 217, '02120000001'),
   (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', 217, '03120000002'),
   (4, 'C004', 'Mehmet Demir', 'Mehmet Demir', 'Aktif', 1, 50, 'İnönü Cad. 4', 'İstanbul', 217, '02120000004');
+-- The walk-in card carries the identity number a shop's walk-in card carries, so an invoice to
+-- a walk-in customer (the default document) can be printed on the register.
+UPDATE tbl_001_cari SET a_tckimlik = '11111111111' WHERE a_id = 1;
 -- Mehmet Demir buys on account and owes 40 of his limit of 50; his risk mode 2 refuses a sale
 -- that reaches the limit.
 UPDATE tbl_001_cari SET a_risk = 2, a_bakiye = 40, a_bbakiye = 40, a_bakiyetur = 'B' WHERE a_id = 4;

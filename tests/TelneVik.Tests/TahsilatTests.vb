@@ -221,6 +221,31 @@ Public Class TahsilatTests
         Assert.EndsWith("|1|10.00", Fis(2))
     End Sub
 
+    ' The defaults: an invoice (Öndeğer Belge, set as Load sets it) to the walk-in customer through
+    ' the SYBENOKDV register. The walk-in card's identity number goes on the register's invoice and
+    ' the sale completes.
+    <Fact>
+    Public Sub Pesin_Musteriye_Varsayilan_Fatura_Yazarkasadan_Kesilir()
+        Dim Onceki = PRM_KDVBAR
+        Dim T = Tahsilat_Ac()
+        PRM_KDVBAR = "SYBENOKDV"
+        T.CheckBox5.Checked = True
+        T.IlkYukle = True : T.RB_Fatura.Checked = True
+        Cagir(T, "Label8_Click")
+        Dim Once = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 10"), 0, "M")
+        Cagir(T, "PictureBox2_Click")
+        Dim Id = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 10"), 0, "M")
+        Dim Etiket = T.Tag
+        Dim Fis = ObnoVio.GMPSmartDLL.SonFis
+        T.Dispose()
+        If Id > Once Then Sil(Id, 10)
+        PRM_KDVBAR = Onceki
+        Assert.Empty(Y.Gorulen)
+        Assert.Equal("1", Etiket)
+        Assert.Equal(Once + 1, Id)
+        Assert.Equal({"TInvoice", "FATURA 0||11111111111|", "PAYMENT_CASH|10.00"}, {Fis(0), Fis(1), Fis.Last()})
+    End Sub
+
     ' "Onayda Yazdır" on the dot-matrix printer: the receipt is laid out from fis.sql and the seed's
     ' layout rows and handed to sfatyaz.bat, whose stand-in keeps the job under basilan/.
     <Fact>
