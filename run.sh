@@ -14,10 +14,22 @@ install_packages() {
   [ -e /usr/lib/mono/gac/System.Windows.Forms ] || need+=(libmono-system-windows-forms4.0-cil)
   command -v xvfb-run >/dev/null || need+=(xvfb xauth)
   command -v xdotool >/dev/null || need+=(xdotool)
+  command -v socat >/dev/null || need+=(socat)
   command -v dotnet >/dev/null || { echo "the .NET SDK (dotnet) is needed"; exit 1; }
   if [ ${#need[@]} -gt 0 ]; then
     apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null || exit 1
   fi
+}
+
+# Mono 6.8 cannot open a pseudo-terminal as a serial port on Linux 5.13 and later (its set_signal
+# takes the kernel's ENOTTY for TIOCMGET as an error; later Mono treats it as success), and the
+# serial register's stand-in (stubs/SeriKasa) is one. MONO_CONFIG is the system's Mono config with
+# one entry more: that call answers isatty(), true for every terminal.
+mono_config() {
+  mkdir -p "$ROOT/.data"
+  sed 's#^\(\s*<dllmap dll="MonoPosixHelper" target=.*\)$#\t<dllmap dll="MonoPosixHelper"><dllentry dll="libc.so.6" name="set_signal" target="isatty"/></dllmap>\n\1#' \
+    /etc/mono/config >"$ROOT/.data/mono.config" || exit 1
+  export MONO_CONFIG="$ROOT/.data/mono.config"
 }
 
 build() {
@@ -70,7 +82,7 @@ start_program() {
 }
 
 case "${1:-}" in
-  test) install_packages; bash stubs/SqlServer/mariadb.sh || exit 1; build; run_tests ;;
-  start) install_packages; bash stubs/SqlServer/mariadb.sh || exit 1; build; start_program ;;
+  test) install_packages; bash stubs/SqlServer/mariadb.sh || exit 1; build; mono_config; run_tests ;;
+  start) install_packages; bash stubs/SqlServer/mariadb.sh || exit 1; build; mono_config; start_program ;;
   *) echo "usage: $0 test|start"; exit 2 ;;
 esac

@@ -157,14 +157,13 @@ Partial Public Class Tahsilat
         spK.PortName = SERI_PORT
         spK.BaudRate = SERI_HIZ
         spK.DataBits = 8  'Data Bits
-        spK.DiscardNull = False 'Discard Null
+        ' DiscardNull, ParityReplace and ReceivedBytesThreshold keep their defaults (False, 63, 1):
+        ' Mono's SerialPort throws NotImplementedException on setting them.
         spK.DtrEnable = False 'Dtr Disable
         spK.Handshake = Handshake.None 'Handshake
         spK.Parity = Parity.None 'Parity
-        spK.ParityReplace = 63  'Parity Replace
         spK.ReadBufferSize = 4096   'Read Buffer Size
         spK.ReadTimeout = System.IO.Ports.SerialPort.InfiniteTimeout  'Read Time Out
-        spK.ReceivedBytesThreshold = 1  'Received Bytes Threshold
 
         spK.RtsEnable = False 'Rts Enable
         spK.StopBits = 1   'Stop Bits
@@ -243,14 +242,13 @@ Partial Public Class Tahsilat
         spK.PortName = SERI_PORT
         spK.BaudRate = SERI_HIZ
         spK.DataBits = 8  'Data Bits
-        spK.DiscardNull = False 'Discard Null
+        ' DiscardNull, ParityReplace and ReceivedBytesThreshold keep their defaults (False, 63, 1):
+        ' Mono's SerialPort throws NotImplementedException on setting them.
         spK.DtrEnable = False 'Dtr Disable
         spK.Handshake = Handshake.None 'Handshake
         spK.Parity = Parity.None 'Parity
-        spK.ParityReplace = 63  'Parity Replace
         spK.ReadBufferSize = 4096   'Read Buffer Size
         spK.ReadTimeout = System.IO.Ports.SerialPort.InfiniteTimeout  'Read Time Out
-        spK.ReceivedBytesThreshold = 1    'Received Bytes Threshold
 
         spK.RtsEnable = False 'Rts Enable
         spK.StopBits = 1   'Stop Bits
@@ -388,14 +386,13 @@ Partial Public Class Tahsilat
         spK.PortName = SERI_PORT
         spK.BaudRate = SERI_HIZ
         spK.DataBits = 8  'Data Bits
-        spK.DiscardNull = False 'Discard Null
+        ' DiscardNull, ParityReplace and ReceivedBytesThreshold keep their defaults (False, 63, 1):
+        ' Mono's SerialPort throws NotImplementedException on setting them.
         spK.DtrEnable = False 'Dtr Disable
         spK.Handshake = Handshake.None 'Handshake
         spK.Parity = Parity.None 'Parity
-        spK.ParityReplace = 63  'Parity Replace
         spK.ReadBufferSize = 4096   'Read Buffer Size
         spK.ReadTimeout = System.IO.Ports.SerialPort.InfiniteTimeout  'Read Time Out
-        spK.ReceivedBytesThreshold = 1    'Received Bytes Threshold
 
         spK.RtsEnable = False 'Rts Enable
         spK.StopBits = 1   'Stop Bits

@@ -270,6 +270,38 @@ Public Class TahsilatTests
             Yasla("Ekmek", 20, "SOL") & Yasla("1", 5, "SAG") & Yasla("10.00", 15, "SAG"), "", Yasla("Toplam:", 20, "SOL") & Yasla("10.00", 20, "SAG")}, Basilan)
     End Sub
 
+    ' A serial register (telnevik.ini's KDV mode): its stand-in (stubs/SeriKasa), started in a
+    ' folder of its own, writes kdvbarkod.ini there, which the program reads at login (KDV_BARKOD);
+    ' the confirmed receipt reaches the device as its department's code line and the amount in
+    ' hundredths.
+    <Fact>
+    Public Sub Seri_Yazarkasaya_Satis_Satirlari_Gider()
+        Dim Onceki = IO.Directory.GetCurrentDirectory(), Kip = PRM_KDVBAR
+        Dim Klasor = IO.Path.Combine(IO.Path.GetTempPath(), "telnevik-seri")
+        Dim Betik = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(TahsilatTests).Assembly.Location), "..", "..", "..", "..", "..", "stubs", "SeriKasa", "seri_kasa.sh")
+        IO.Directory.CreateDirectory(Klasor)
+        IO.File.Delete(IO.Path.Combine(Klasor, "seri_kasa.log"))
+        Process.Start("bash", """" & Betik & """ """ & Klasor & """").WaitForExit()
+        Dim T = Tahsilat_Ac()
+        IO.Directory.SetCurrentDirectory(Klasor)
+        Dim A As New Ana
+        A.KDV_BARKOD()
+        A.Dispose()
+        PRM_KDVBAR = "KDV" : T.CheckBox5.Checked = True
+        Cagir(T, "Label8_Click")
+        Dim Id = Onayla(T)
+        Dim Alinan As String() = {}
+        For I = 1 To 50
+            If IO.File.Exists("seri_kasa.log") Then Alinan = IO.File.ReadAllLines("seri_kasa.log")
+            If Alinan.Length >= 2 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Process.Start("bash", """" & Betik & """ stop """ & Klasor & """").WaitForExit()
+        Sil(Id)
+        IO.Directory.SetCurrentDirectory(Onceki) : PRM_KDVBAR = Kip : SERI_KASA = False
+        Assert.Equal({"1", " 1000"}, Alinan)
+    End Sub
+
     ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
     ' clicked with the mouse (xdotool, which also gives the window the input focus, as a window
     ' manager would): the focus stays in the note and the letter is typed there.
