@@ -20,7 +20,7 @@ INSERT INTO tbl_001_sube_banka (a_subeid, a_bankaid) VALUES (1, 1);
 INSERT INTO tbl_001_bankatakor (a_bankaid, a_taksay) VALUES (1, 3), (1, 6);
 INSERT INTO tbl_001_ambar (a_id, a_adi, a_negatif_izin) VALUES (1, 'Merkez Depo', 1);
 INSERT INTO tbl_001_personel (a_id, a_kod, a_adi, a_statu) VALUES (1, 'P01', 'Ali Kasiyer', 'Aktif');
-INSERT INTO tbl_001_maxid (a_tur, a_id, a_max) VALUES ('KART', 1, 3);
+INSERT INTO tbl_001_maxid (a_tur, a_id, a_max) VALUES ('KART', 1, 4);
 
 INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (1, 'TL', 'Türk Lirası'), (2, 'EUR', 'Euro'), (3, 'USD', 'Amerikan Doları');
 INSERT INTO tbl_dovkur (a_tarih, a_did, a_mbsatis, a_spsatis, a_x1satis, a_x2satis) VALUES
@@ -44,7 +44,14 @@ INSERT INTO tbl_001_stokdeg (a_ambid, a_id, a_giren, a_cikan, a_kalan) VALUES (1
 INSERT INTO tbl_001_cari (a_id, a_kod, a_adi, a_unvan1, a_akpas, a_puancarp, a_risklim, a_fadres1, a_fsehir, a_fulke, a_ftel) VALUES
   (1, 'C001', 'Peşin Müşteri', 'Peşin Müşteri', 'Aktif', 1, 0, '', 'İstanbul', 217, ''),
   (2, 'C002', 'Ahmet Yılmaz', 'Ahmet Yılmaz', 'Aktif', 1, 5000, 'Atatürk Cad. 1', 'İstanbul', 217, '02120000001'),
-  (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', 217, '03120000002');
+  (3, 'C003', 'Ayşe Kaya', 'Ayşe Kaya', 'Aktif', 1, 5000, 'Cumhuriyet Sok. 2', 'Ankara', 217, '03120000002'),
+  (4, 'C004', 'Mehmet Demir', 'Mehmet Demir', 'Aktif', 1, 50, 'İnönü Cad. 4', 'İstanbul', 217, '02120000004');
+-- The walk-in card carries the identity number a shop's walk-in card carries, so an invoice to
+-- a walk-in customer (the default document) can be printed on the register.
+UPDATE tbl_001_cari SET a_tckimlik = '11111111111' WHERE a_id = 1;
+-- Mehmet Demir buys on account and owes 40 of his limit of 50; his risk mode 2 refuses a sale
+-- that reaches the limit.
+UPDATE tbl_001_cari SET a_risk = 2, a_bakiye = 40, a_bbakiye = 40, a_bakiyetur = 'B' WHERE a_id = 4;
 
 -- Price list 1: Ahmet Yılmaz's sale prices at every branch, with a discount on bread.
 INSERT INTO tbl_001_fiyatliste (a_id, a_adi, a_alsat, a_sube_id) VALUES (1, 'Bayi Fiyatları', 'SAT', 0);
@@ -64,3 +71,24 @@ INSERT INTO l_sozluk (a_code, a_turkce, a_english, a_german) VALUES (1, 'Uyarı'
 -- printed on the register needs the customer's TCKN or VKN.
 INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (2, 'bnk101', 'POS Bankası', 1), (3, 'hdy01', 'Hediye Çeki', 1);
 UPDATE tbl_001_cari SET a_tckimlik = '12345678901' WHERE a_id = 3;
+
+-- Loyalty points are on (psis.a_durum 5478520): one point is worth 1 TL, bread earns 10 % of its
+-- amount in points, and Ayşe Kaya has 5 points from an earlier sale.
+INSERT INTO tbl_001_psis (a_durum, a_puan, a_ytl, a_puanyer) VALUES ('5478520', 1, 1, 0);
+UPDATE tbl_001_stok SET a_puan = 10 WHERE a_id = 1;
+INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_fattur, a_fatid, a_fattar, a_fattutar, a_fatodtur, a_kpuan, a_hpuan, a_kytl, a_hytl, a_bloke)
+  VALUES (3, 1, 1, 70, 0, '2026-01-02', 50, 0, 5, 0, 5, 0, 9);
+
+-- Printed receipts (dot matrix): the receipt, invoice and return print the rows of fis.sql (a
+-- file next to the program; Bfis.sql with merged lines) in a plain 40-column layout: number and
+-- date, customer, one line per item (name, quantity, amount), total.
+UPDATE tbl_001_01_maxid SET a_sablon = 'fis.sql' WHERE a_id IN (10, 12, 70);
+INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu) VALUES
+  (70, 'A', 1, 1, 20, 'SOL', 'Metin', 'fisno', 0, 40, '0', 0, 2, 0), (70, 'A', 1, 21, 20, 'SAG', 'Tarih', 'Tarih', 0, 40, '0', 0, 2, 0),
+  (70, 'A', 2, 1, 40, 'SOL', 'Metin', 'cari', 0, 40, '0', 0, 2, 0),
+  (70, 'B', 4, 1, 20, 'SOL', 'Metin', 'urun', 0, 40, '0', 0, 2, 0), (70, 'B', 4, 21, 5, 'SAG', 'Sayı', 'miktar', 0, 40, '0', 0, 2, 0),
+  (70, 'B', 4, 26, 15, 'SAG', 'Para', 'tutar', 0, 40, '0', 0, 2, 0),
+  (70, 'C', 6, 1, 20, 'SOL', 'Metin', 'Toplam:', 0, 40, '0', 0, 2, 0), (70, 'C', 6, 21, 20, 'SAG', 'Para', 'toplam', 0, 40, '0', 0, 2, 0);
+INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu)
+  SELECT T.a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu
+  FROM tbl_001_fisdiz CROSS JOIN (SELECT 10 AS a_id UNION SELECT 12) AS T WHERE tbl_001_fisdiz.a_id = 70;

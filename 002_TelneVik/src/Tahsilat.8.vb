@@ -26,7 +26,7 @@ Partial Public Class Tahsilat
         Dim DTS As Long = 0, i As Integer = 0, KapamaTuru As String = "0"
         Dim BTUT As Double = 0, KKarTutar As Double = 0, KKarToplam As Double = 0, BTutar As Double = 0, KKarKom As Double = 0
         Dim KKarKomToplam As Double = 0, Ktut As Double = 0, TSTUT As Double = 0, ISK As Double = 0, KDV As Double = 0, NTUT As Double = 0, ISKT As Double = 0, GISKT As Double = 0, KDVT As Double = 0
-        Dim TutarPos As Integer = 0, PuanTutar As Double = 0, Puan As Double = 0, PuanToplam As Double = 0, Puansira As Integer = 0
+        Dim TutarPos As Integer = 0, PuanTutar As Double = 0, PuanToplam As Double = 0, Puansira As Integer = 0
         Dim DTP As New DataTable
         Dim Puanid As Long = 0, HidName As Long = 0, Hidid As Long = 0
         Dim BGuncel As Double = 0
@@ -253,7 +253,9 @@ Partial Public Class Tahsilat
             Else
                 xFaturaDetay.Satir_Islem_Birim_Fiyati = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_fiyat") / (eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_kdvoran") / 100 + 1)
             End If
-            xFaturaDetay.Satir_Islem_Birim_Miktari = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_mik")
+            ' A return's lines were rung up with negative quantities; its document (12) holds
+            ' the quantities returned.
+            xFaturaDetay.Satir_Islem_Birim_Miktari = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_mik") * If(DTO = 12, -1, 1)
             xFaturaDetay.Satir_Islem_Birimi = eyaz.eyazdll4.NULA(GELEN.XGrid1, i, "a_birim")
             xFaturaDetay.Satir_Kdv_Orani = eyaz.eyazdll4.NULD(GELEN.XGrid1, i, "a_kdvoran")
             xFaturaDetay.Satir_Ozel_Iletisim_Vergi_Orani = 0
