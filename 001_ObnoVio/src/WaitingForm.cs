@@ -272,12 +272,15 @@ namespace ObnoVio
                     {
                         if (!formVisibleTaskInitialized)
                         {
+                            // A thread of its own, not a pool thread: with no free pool thread the
+                            // loop could start only after this checker had ended, and then nothing
+                            // closed that form.
                             formVisibleTask = new Task(() =>
                             {
                                 // The thread that owns the form.
                                 threadForm = Thread.CurrentThread;
                                 Application.Run(staticForm);
-                            });
+                            }, TaskCreationOptions.LongRunning);
                             formVisibleTask.Start();
                             formVisibleTaskInitialized = true;
                         }

@@ -231,6 +231,11 @@ namespace ObnoVio.Tests
     // waits until that thread has let go of it, so that no two threads draw at once.
     public class OdemeFormuTests : KasaTesti
     {
+        // Mono sets up its windowing with the first form. It is made here, on the test thread, so
+        // that WaitingForm's checker and a test's KartBilgi do not make that first form at once,
+        // which can leave the display unopened (or crash Mono) for the rest of the run.
+        static OdemeFormuTests() => new Form().Dispose();
+
         public override void Dispose()
         {
             WaitingForm.StopX();
@@ -240,6 +245,10 @@ namespace ObnoVio.Tests
         [Fact]
         public void WaitingForm_OpensAndCloses()
         {
+            // SybenoEntegrasyon's finalizer calls StopX. Those of earlier tests' objects run here,
+            // before Start, so that none of them stops the checker this test starts.
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
             WaitingForm.BodyText = "Ödeme bekleniyor...";
             WaitingForm.Start();
             WaitingForm.IsVisible = true;
