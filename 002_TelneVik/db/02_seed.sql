@@ -22,7 +22,9 @@ INSERT INTO tbl_001_ambar (a_id, a_adi, a_negatif_izin) VALUES (1, 'Merkez Depo'
 INSERT INTO tbl_001_personel (a_id, a_kod, a_adi, a_statu) VALUES (1, 'P01', 'Ali Kasiyer', 'Aktif');
 INSERT INTO tbl_001_maxid (a_tur, a_id, a_max) VALUES ('KART', 1, 4);
 
-INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (1, 'TL', 'Türk Lirası'), (2, 'EUR', 'Euro'), (3, 'USD', 'Amerikan Doları');
+-- A currency's name is the central bank's code: the rates screen (DOVIZFIY) takes a fetched rate
+-- by the name.
+INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (1, 'TL', 'Türk Lirası'), (2, 'EUR', 'EUR'), (3, 'USD', 'USD');
 INSERT INTO tbl_dovkur (a_tarih, a_did, a_mbsatis, a_spsatis, a_x1satis, a_x2satis) VALUES
   ('2026-01-02', 2, 36.5, 36.6, 36.6, 36.6), ('2026-01-02', 3, 31.2, 31.3, 31.3, 31.3);
 INSERT INTO tbl_kdvkisim (a_id, a_kod, a_adi, a_oran, a_key) VALUES (1, '1', 'KDV %1', 1, 1), (2, '2', 'KDV %10', 10, 2), (3, '3', 'KDV %20', 20, 3);

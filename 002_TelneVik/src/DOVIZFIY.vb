@@ -200,7 +200,8 @@ Public Class DOVIZFIY
         Dim strURL As String = ""
         Dim i As Integer = 0
         Try
-            strURL = "http://www.tcmb.gov.tr/kurlar/"
+            ' telnevik.ini's key 8 names another address serving the same files (stubs/Kurlar).
+            strURL = Prm_Oku(8) : If strURL = "" Then strURL = "http://www.tcmb.gov.tr/kurlar/"
             ' The file path comes from DateTimePicker1, not TextBox1. For 9 Nov 2004 it ends in
             ' 200411/09112004.xml.
             strURL = strURL & DateTimePicker1.Value.ToString("yyyyMM") & "/" & DateTimePicker1.Value.ToString("ddMMyyyy") & ".xml"

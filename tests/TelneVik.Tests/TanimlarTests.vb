@@ -84,7 +84,7 @@ Public Class TanimlarTests
         Dim D As New DOVIZFIY
         AddHandler D.Shown, Sub()
                                 D.B_BUL.PerformClick()
-                                D.gtablo.Select("a_adi = 'Euro'")(0)("a_spsatis") = 40.5
+                                D.gtablo.Select("a_adi = 'EUR'")(0)("a_spsatis") = 40.5
                                 D.B_KAYIT.PerformClick()
                                 D.B_CIK.PerformClick()
                             End Sub
