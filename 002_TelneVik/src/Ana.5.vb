@@ -235,12 +235,12 @@ Partial Public Class Ana
 
     End Sub
 
-    Private Sub PictureBox1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.DoubleClick
         ' Show is modeless, so each double-click opens another debug window.
         Dim FR As New A_SQL_DEBUG
         FR.Show()
     End Sub
-    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
 
 
         ' Only the right button asks the question. The dialog opens only on a yes answer.

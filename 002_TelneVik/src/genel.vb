@@ -1281,7 +1281,7 @@ Module genel
         MessageBox.Show("Dll İnternetten İndirildi. Programı Yeniden Çalıştırınız.", "eyazdll4.dll Güncellemesi")
     End Sub
 
-    Private Function Sifresiz_Baglanti(ByVal Baglanti As String) As String
+    Function Sifresiz_Baglanti(ByVal Baglanti As String) As String
         Try
             Dim SB As New SqlConnectionStringBuilder(Baglanti)
             If SB.Password <> "" Then SB.Password = "*****"
@@ -1318,6 +1318,7 @@ Module genel
             X.Hata_Id = X_SQL_HATASI.Hata_Id
             X.Hata_Kodu = X_SQL_HATASI.Hata_Kodu
             X.Hata_Metni = X_SQL_HATASI.Hata_Metni
+            X.Hata_Zaman = X_SQL_HATASI.Hata_Zaman
             X.Hata_SQL_Baglantisi = X_SQL_HATASI.Hata_SQL_Baglantisi
             X.Hata_SQL_Cumlesi = X_SQL_HATASI.Hata_SQL_Cumlesi
             X.Hata_SQL_Hata_SYNC = X_SQL_HATASI.Hata_SQL_Hata_SYNC
