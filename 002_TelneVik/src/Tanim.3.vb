@@ -8,7 +8,7 @@ Partial Public Class Tanim
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label9.Click, Lbl_Kaydet.Click
         Dim TC$ = "", TG$ = "", TK$ = ""
-        Dim DT As New DataTable, TEXTICERIK(7) As String, DT2 As DataTable
+        Dim DT As New DataTable, TEXTICERIK(9) As String, DT2 As DataTable
         Try
             If CheckBox4.Checked = True Then TEXTICERIK(0) = "1 Döviz Kullanımı = E" Else TEXTICERIK(0) = "1 Döviz Kullanımı = H"
             If CheckBox6.Checked = True Then TEXTICERIK(1) = "2 Barkodda Sıfırı (0) Atla = E" Else TEXTICERIK(1) = "2 Barkodda Sıfırı (0) Atla = H"
@@ -33,6 +33,9 @@ Partial Public Class Tanim
             TEXTICERIK(5) = ""
             If CheckBox13.Checked = True Then TEXTICERIK(6) = "6 Satış Personel Zorunluluğu = E" Else TEXTICERIK(6) = "6 Satış Personel Zorunluluğu = H"
             If CheckBox14.Checked = True Then TEXTICERIK(7) = "7 Barkod Zorunluluğu = E" Else TEXTICERIK(7) = "7 Barkod Zorunluluğu = H"
+            ' The addresses of the rates and of the update, set by hand, are kept.
+            TEXTICERIK(8) = "8 Kur Adresi = " & Prm_Oku(8)
+            TEXTICERIK(9) = "9 Güncelleme Adresi = " & Prm_Oku(9)
             File.WriteAllLines("telnevik.ini", TEXTICERIK, System.Text.Encoding.Default)
         Catch ex As Exception
         End Try
@@ -106,7 +109,8 @@ Partial Public Class Tanim
         Dim wClient As New WebClient()
         Dim ex3 As WebException
         Try
-            wClient.DownloadFile("http://guncelleme.example/dosyalar/TelneVik.rar", Application.StartupPath & "\TelneVik.rar")
+            ' telnevik.ini's key 9 names another folder holding the archive (stubs/Guncelleme).
+            wClient.DownloadFile(If(Prm_Oku(9) = "", "http://guncelleme.example/dosyalar/", Prm_Oku(9)) & "TelneVik.rar", Application.StartupPath & "\TelneVik.rar")
         Catch ex3
             MKUTU(ex3.Message, "T", "Uyarı")
             Exit Sub
@@ -135,7 +139,8 @@ Partial Public Class Tanim
         Catch ex As Exception
         End Try
         Try
-            System.Diagnostics.Process.Start("winrar.exe", " x " + Application.StartupPath & "\TelneVik.rar " & Application.StartupPath & "\")
+            ' The folder separator of the machine: Mono reads a backslash in the arguments as an escape.
+            System.Diagnostics.Process.Start("winrar.exe", (" x " + Application.StartupPath & "\TelneVik.rar " & Application.StartupPath & "\").Replace("\", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
         End Try
     End Sub
