@@ -15,6 +15,7 @@ install_packages() {
   command -v xvfb-run >/dev/null || need+=(xvfb xauth)
   command -v xdotool >/dev/null || need+=(xdotool)
   command -v socat >/dev/null || need+=(socat)
+  command -v python3 >/dev/null || need+=(python3)
   command -v dotnet >/dev/null || { echo "the .NET SDK (dotnet) is needed"; exit 1; }
   if [ ${#need[@]} -gt 0 ]; then
     apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null || exit 1

@@ -20,7 +20,7 @@ Partial Class A_SQL_DEBUG
         Me.DGV1.Columns.Add("Baglanti", "Bağlantı")
         Me.DGV1.Columns.Add("Cumle", "SQL Cümlesi")
         Me.DGV1.DefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.True
-        Me.DGV1.Columns(1).Width = 250 : Me.DGV1.Columns(2).Width = 250 : Me.DGV1.Columns(3).Width = 350
+        Me.DGV1.Columns(0).Width = 130 : Me.DGV1.Columns(1).Width = 220 : Me.DGV1.Columns(2).Width = 250 : Me.DGV1.Columns(3).Width = 350
         '
         'A_SQL_DEBUG
         '

@@ -50,6 +50,7 @@ Partial Class FIS_DIZ
         Me.Panel1.Controls.Add(Me.T_KURUS)
         Me.Panel1.Controls.Add(Me.LT_SSONU)
         Me.Panel1.Controls.Add(Me.T_SSONU)
+        Me.Panel1.AutoSize = True
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(900, 34)

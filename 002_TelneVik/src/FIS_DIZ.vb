@@ -24,6 +24,8 @@ Public Class FIS_DIZ
             DT.Columns.Remove(K)
         Next
         DGV1.DataSource = DT
+        Dim B = "Bölüm Satır Sütun Uzunluk Yasla Tip Alan".Split(" "c)
+        For I = 0 To B.Length - 1 : DGV1.Columns(I).HeaderText = B(I) : Next
     End Sub
 
     Private Sub B_EKLE_Click(sender As Object, e As EventArgs) Handles B_EKLE.Click

@@ -101,46 +101,47 @@ Partial Public Class Tanim
         Environment.Exit(Environment.ExitCode)
     End Sub
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lbl_Guncelle.Click
+        ' Paths with "/" and the files' own case: Mono's Kill and Rename find a file only so.
         FARE(Me, 1)
         Try
-            Kill(Application.StartupPath + "\TelneVik.rar")
+            Kill(Application.StartupPath + "/TelneVik.rar")
         Catch ex As Exception
         End Try
         Dim wClient As New WebClient()
         Dim ex3 As WebException
         Try
             ' telnevik.ini's key 9 names another folder holding the archive (stubs/Guncelleme).
-            wClient.DownloadFile(If(Prm_Oku(9) = "", "http://guncelleme.example/dosyalar/", Prm_Oku(9)) & "TelneVik.rar", Application.StartupPath & "\TelneVik.rar")
+            wClient.DownloadFile(If(Prm_Oku(9) = "", "http://guncelleme.example/dosyalar/", Prm_Oku(9)) & "TelneVik.rar", Application.StartupPath & "/TelneVik.rar")
         Catch ex3
             MKUTU(ex3.Message, "T", "Uyarı")
             Exit Sub
         End Try
         FARE(Me, 0)
         Try
-            Kill(Application.StartupPath & "\TelneVik.tmp")
-            Kill(Application.StartupPath & "\Yazarkasa.tmp")
-            Kill(Application.StartupPath & "\LannolixWorks.tmp")
-            Kill(Application.StartupPath & "\Sybeno.tmp")
-            Kill(Application.StartupPath & "\FastReport.Editor.tmp")
-            Kill(Application.StartupPath & "\FastReport.Install.tmp")
-            Kill(Application.StartupPath & "\FastReport.VSDesign.tmp")
-            Kill(Application.StartupPath & "\FastReport.Web.tmp")
+            Kill(Application.StartupPath & "/TelneVik.tmp")
+            Kill(Application.StartupPath & "/YazarKasa.tmp")
+            Kill(Application.StartupPath & "/LannolixWorks.tmp")
+            Kill(Application.StartupPath & "/Sybeno.tmp")
+            Kill(Application.StartupPath & "/FastReport.Editor.tmp")
+            Kill(Application.StartupPath & "/FastReport.Install.tmp")
+            Kill(Application.StartupPath & "/FastReport.VSDesign.tmp")
+            Kill(Application.StartupPath & "/FastReport.Web.tmp")
         Catch ex As Exception
         End Try
         Try
-            Rename(Application.StartupPath & "\TelneVik.Exe", Application.StartupPath & "\TelneVik.tmp")
-            Rename(Application.StartupPath & "\Yazarkasa.dll", Application.StartupPath & "\Yazarkasa.tmp")
-            Rename(Application.StartupPath & "\LannolixWorks.dll", Application.StartupPath & "\LannolixWorks.tmp")
-            Rename(Application.StartupPath & "\Sybeno.dll", Application.StartupPath & "\Sybeno.tmp")
-            Rename(Application.StartupPath & "\FastReport.Editor.dll", Application.StartupPath & "\FastReport.Editor.tmp")
-            Rename(Application.StartupPath & "\FastReport.Install.dll", Application.StartupPath & "\FastReport.Install.tmp")
-            Rename(Application.StartupPath & "\FastReport.VSDesign.dll", Application.StartupPath & "\FastReport.VSDesign.tmp")
-            Rename(Application.StartupPath & "\FastReport.Web.dll", Application.StartupPath & "\FastReport.Web.tmp")
+            Rename(Application.StartupPath & "/TelneVik.exe", Application.StartupPath & "/TelneVik.tmp")
+            Rename(Application.StartupPath & "/YazarKasa.dll", Application.StartupPath & "/YazarKasa.tmp")
+            Rename(Application.StartupPath & "/LannolixWorks.dll", Application.StartupPath & "/LannolixWorks.tmp")
+            Rename(Application.StartupPath & "/Sybeno.dll", Application.StartupPath & "/Sybeno.tmp")
+            Rename(Application.StartupPath & "/FastReport.Editor.dll", Application.StartupPath & "/FastReport.Editor.tmp")
+            Rename(Application.StartupPath & "/FastReport.Install.dll", Application.StartupPath & "/FastReport.Install.tmp")
+            Rename(Application.StartupPath & "/FastReport.VSDesign.dll", Application.StartupPath & "/FastReport.VSDesign.tmp")
+            Rename(Application.StartupPath & "/FastReport.Web.dll", Application.StartupPath & "/FastReport.Web.tmp")
         Catch ex As Exception
         End Try
         Try
-            ' The folder separator of the machine: Mono reads a backslash in the arguments as an escape.
-            System.Diagnostics.Process.Start("winrar.exe", (" x " + Application.StartupPath & "\TelneVik.rar " & Application.StartupPath & "\").Replace("\", IO.Path.DirectorySeparatorChar))
+            ' The machine's folder separator: winrar wants a backslash, Mono reads one as an escape.
+            System.Diagnostics.Process.Start("winrar.exe", (" x " + Application.StartupPath & "/TelneVik.rar " & Application.StartupPath & "/").Replace("/", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
         End Try
     End Sub
