@@ -92,3 +92,15 @@ INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla,
 INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu)
   SELECT T.a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu
   FROM tbl_001_fisdiz CROSS JOIN (SELECT 10 AS a_id UNION SELECT 12) AS T WHERE tbl_001_fisdiz.a_id = 70;
+
+-- Shifts: the branch's shift closes by transferring its cash to the head office's main till (no
+-- branch of its own; the branch's till picker lists it).
+INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi, a_sube_id) VALUES (2, 'K00', 'Ana Kasa', 0);
+INSERT INTO tbl_001_sube_kasa (a_subeid, a_kasaid) VALUES (1, 2);
+
+-- A saved report (Raporlar's Kayıtlı Raporlar): the stock list, with one criterion, the first
+-- group equal to Gıda, which Fr_Kriter edits.
+INSERT INTO tbl_fr_rapor (a_id, a_adi, a_fadi, a_file, a_g1_id, a_g2_id, a_sql) VALUES
+  (1, 'Stok Listesi', 'Stok Listesi', 'r_stok.frx', 0, 0, 'SELECT a_kod, a_adi, a_grup1, a_sfiyat, a_kalan FROM @tfrm@stok ORDER BY a_kod');
+INSERT INTO tbl_fr_rapkr (a_id, a_sira, a_tur, a_sanal, a_adi, a_kos, a_deg1, a_deg2, a_bag, a_bsql) VALUES
+  (1, 1, 'System.String', 'Grup', 'a_grup1', 'Eşit', 'Gıda', '', 'Ve', '');

@@ -1,4 +1,4 @@
-Imports System.Threading
+﻿Imports System.Threading
 Imports System.IO
 
 Imports System.Drawing.Printing
@@ -250,9 +250,10 @@ Partial Public Class Ana
                 End If
             End If
 
-            FileClose(1)
         Catch ex As Exception
 
+        Finally
+            FileClose(1)
         End Try
         eyazdll4.FARE(Me, 0)
     End Sub

@@ -304,4 +304,11 @@ Public Class VardiyaAc
         eyazdll4.KUL.tper = KAYLTAB
     End Sub
 
+    ''' <summary>
+    ''' Kaydet and Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through Modal_Gizle
+    ''' (Kartlar.2.vb).
+    ''' </summary>
+    Public Overloads Sub Dispose()
+        If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
+    End Sub
 End Class

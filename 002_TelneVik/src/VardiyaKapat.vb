@@ -16,7 +16,7 @@ Public Class VardiyaKapat
     Dim HMevcut(100) As Double
 
     Private Sub SimpleButton6_Click(sender As Object, e As EventArgs) Handles SimpleButton6.Click
-        MyBase.Dispose()
+        Dispose()
     End Sub
     Protected Overrides ReadOnly Property CreateParams As CreateParams
         Get
@@ -682,5 +682,13 @@ Public Class VardiyaKapat
         FR.Show()
         FARE(Me, 0)
 
+    End Sub
+
+    ''' <summary>
+    ''' Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through Modal_Gizle
+    ''' (Kartlar.2.vb).
+    ''' </summary>
+    Public Overloads Sub Dispose()
+        If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
     End Sub
 End Class
