@@ -23,7 +23,7 @@ Public Class TahsilatTests
     ' user 1) and the sale screen as F8_Hesap_Al hands it over, its grid holding one DTSatis-shaped
     ' row: the seeded bread, 10 TL at 1% VAT. The screen is shown (Load runs), for a receipt, with
     ' no register and no printing.
-    Private Shared Function Tahsilat_Ac(Optional ByVal Cari As Long = 1, Optional ByVal Ad As String = "Peşin Müşteri") As Tahsilat
+    Friend Shared Function Tahsilat_Ac(Optional ByVal Cari As Long = 1, Optional ByVal Ad As String = "Peşin Müşteri") As Tahsilat
         B_SQL = Baglanti : KUL.tfrm = "tbl_001_" : KUL.tper = "tbl_001_01_" : KUL.KOD = "1"
         LKASA1 = 1 : LBANKA1 = 1 : LBANKA2 = 2 : SUBE_LOCAL = 1 : SERI_KASA = False
         Dim DT As New DataTable
@@ -61,7 +61,7 @@ Public Class TahsilatTests
     End Function
 
     ' Takes the sale back as Onayla does when the register refuses it, with its points rows.
-    Private Shared Sub Sil(ByVal Id As Long, Optional ByVal Tur As Long = 70)
+    Friend Shared Sub Sil(ByVal Id As Long, Optional ByVal Tur As Long = 70)
         Dim K = SQL_TABLO("SELECT a_etur, a_eid FROM tbl_001_01_faturakapat WHERE a_ftur = " & Tur & " AND a_fid = " & Id)
         For I = 0 To K.Rows.Count - 1
             Call New eyaz.XBanka_Dekontlari().Dekont_Sil(NULN(K, I, "a_etur"), NULN(K, I, "a_eid"))
