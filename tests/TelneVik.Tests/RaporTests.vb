@@ -70,6 +70,11 @@ Public Class RaporTests
                                       V.DGV1.GridView1.SetRowCellValue(0, "a_acilisgtutar", 100)
                                       V.SimpleButton2.PerformClick()
                                   End Sub
+        ' The login's link to a register that refuses pairing has left flog.txt closed for vardiya.dat.
+        Dim Kip = PRM_KDVBAR
+        SERI_KASA = True : PRM_KDVBAR = "SYBENOKDV" : ObnoVio.GMPSmartDLL.Hata("FP3_StartPairingInit") = 2067
+        GetType(Ana).GetMethod("Sybeno_Baglan", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(A, Nothing)
+        SERI_KASA = False : PRM_KDVBAR = Kip
         Cagir(A, "Btn_VardiyaAc_Click")
         Assert.Equal(Id, VARDIYAID)
         Dim Fis = Sat()
