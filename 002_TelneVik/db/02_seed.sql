@@ -95,7 +95,7 @@ INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla,
 
 -- Shifts: the branch's shift closes by transferring its cash to the head office's main till (no
 -- branch of its own; the branch's till picker lists it).
-INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi, a_sube_id) VALUES (2, 'K00', 'Ana Kasa', 0);
+INSERT INTO tbl_001_kasa (a_id, a_kod, a_adi, a_sube_id) VALUES (2, 'K00', 'Şirket Kasası', 0);
 INSERT INTO tbl_001_sube_kasa (a_subeid, a_kasaid) VALUES (1, 2);
 
 -- A saved report (Raporlar's Kayıtlı Raporlar): the stock list, with one criterion, the first

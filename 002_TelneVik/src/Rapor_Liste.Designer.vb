@@ -73,7 +73,7 @@ Partial Class Rapor_Liste
         Me.PictureBox2.Location = New System.Drawing.Point(11, 5)
         Me.PictureBox2.Name = "PictureBox2"
         Me.PictureBox2.Size = New System.Drawing.Size(196, 68)
-        Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Normal
         Me.PictureBox2.TabIndex = 162
         Me.PictureBox2.TabStop = False
         '
@@ -83,7 +83,7 @@ Partial Class Rapor_Liste
         Me.PictureBox1.Location = New System.Drawing.Point(799, 5)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(196, 69)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Normal
         Me.PictureBox1.TabIndex = 162
         Me.PictureBox1.TabStop = False
         '

@@ -98,7 +98,7 @@ Public Class RaporTests
         Assert.Equal({"72 V 1 110", "72 V 2 50", "30 C 1 110", "30 C 2 50", "29 G 2 110", "29 G 1 50"},
             Satirlar("SELECT a_tur, a_gc, a_kasa_id, a_mebla FROM tbl_001_01_nakitgc WHERE a_islemno IN ('V - " & Id & "', 'V-T-" & Id & "') ORDER BY a_tur DESC, a_id"))
         Assert.Equal(CStr(Id + 1), File.ReadAllText("vardiya.dat").Trim())
-        Assert.Equal({"Raporlar/vkapat.frx", "Ana Kasa"}, {Rapor.Label1.Text, Rapor.R_VERI1.Rows(0)("a_kasa_adi")})
+        Assert.Equal({"Raporlar/vkapat.frx", "Şirket Kasası"}, {Rapor.Label1.Text, Rapor.R_VERI1.Rows(0)("a_kasa_adi")})
         VARDIYAID = 0
     End Sub
 
