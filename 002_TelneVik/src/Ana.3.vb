@@ -1,4 +1,4 @@
-﻿Imports System.Threading
+Imports System.Threading
 Imports System.IO
 
 Imports System.Drawing.Printing

@@ -1102,8 +1102,8 @@ Public Class Fr_Kriter
     End Sub
 
     ''' <summary>
-    ''' Vazgeç and Tamam end the dialog with Dispose(); inside ShowDialog that ends it through Modal_Gizle
-    ''' (Kartlar.2.vb).
+    ''' Vazgeç and Tamam end the dialog with Dispose(); inside ShowDialog that ends it through
+    ''' Modal_Gizle (Kartlar.2.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

@@ -305,8 +305,8 @@ Public Class VardiyaAc
     End Sub
 
     ''' <summary>
-    ''' Kaydet and Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through Modal_Gizle
-    ''' (Kartlar.2.vb).
+    ''' Vardiya Aç and Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through
+    ''' Modal_Gizle (Kartlar.2.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

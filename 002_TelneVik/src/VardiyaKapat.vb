@@ -685,8 +685,8 @@ Public Class VardiyaKapat
     End Sub
 
     ''' <summary>
-    ''' Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through Modal_Gizle
-    ''' (Kartlar.2.vb).
+    ''' Çıkış ends the dialog with Dispose(); inside ShowDialog that ends it through
+    ''' Modal_Gizle (Kartlar.2.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
