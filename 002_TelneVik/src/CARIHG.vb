@@ -180,4 +180,10 @@ Public Class CARIHG
         Next
     End Sub
 
+    ''' <summary>
+    ''' Seç (Button4) and Çıkış (Button3) end the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' </summary>
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
+    End Sub
 End Class
