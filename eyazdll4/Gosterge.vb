@@ -43,5 +43,10 @@ Partial Public Module eyazdll4
             stryazsay = 0
             Toplam.Text = Satirlar.Rows.Cast(Of DataGridViewRow).Sum(Function(R) Val(V_SIL(CStr(R.Cells(3).Value)))).ToString("N2")
         End Sub
+
+        ' The program keeps one display (MG) and shows it again at the next sale: closing hides it.
+        Private Sub Gosterge_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+            If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True : Hide()
+        End Sub
     End Class
 End Module
