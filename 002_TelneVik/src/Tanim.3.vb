@@ -169,6 +169,14 @@ Partial Public Class Tanim
         Dim TEMPLATE As New DOVIZFIY
         TEMPLATE.ShowDialog()
     End Sub
+    Private Sub Lbl_Ulke_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lbl_Ulke.Click
+        Dim TEMPLATE As New ULKE
+        TEMPLATE.Show()
+    End Sub
+    Private Sub Lbl_Il_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lbl_Il.Click
+        Dim TEMPLATE As New ulkeil
+        TEMPLATE.Show()
+    End Sub
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
     End Sub
 

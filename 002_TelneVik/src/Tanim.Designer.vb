@@ -121,6 +121,8 @@ Partial Class Tanim
         Me.Lbl_DovKur = New System.Windows.Forms.Label()
         Me.Lbl_Guncelle = New System.Windows.Forms.Label()
         Me.Lbl_Cikis = New System.Windows.Forms.Label()
+        Me.Lbl_Ulke = New System.Windows.Forms.Label()
+        Me.Lbl_Il = New System.Windows.Forms.Label()
         Me.SimpleButton1 = New DevExpress.XtraEditors.SimpleButton()
         Me.ButKlv1 = New TelneVik.ButKlv()
         Me.TabControl1.SuspendLayout()
@@ -1124,11 +1126,13 @@ Partial Class Tanim
         Me.Panel1.Controls.Add(Me.Lbl_DovKur)
         Me.Panel1.Controls.Add(Me.Lbl_Guncelle)
         Me.Panel1.Controls.Add(Me.Lbl_Cikis)
+        Me.Panel1.Controls.Add(Me.Lbl_Ulke)
+        Me.Panel1.Controls.Add(Me.Lbl_Il)
         Me.Panel1.Controls.Add(Me.SimpleButton1)
         Me.Panel1.Controls.Add(Me.ButKlv1)
         Me.Panel1.Location = New System.Drawing.Point(780, 10)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(330, 640)
+        Me.Panel1.Size = New System.Drawing.Size(330, 682)
         Me.Panel1.TabIndex = 110
         '
         'Lbl_Mtasarım
@@ -1186,20 +1190,43 @@ Partial Class Tanim
         Me.Lbl_Guncelle.Size = New System.Drawing.Size(310, 36)
         Me.Lbl_Guncelle.Text = "Güncelle"
         '
+        '
+        'Lbl_Ulke
+        '
+        Me.Lbl_Ulke.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Lbl_Ulke.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Bold)
+        Me.Lbl_Ulke.ForeColor = System.Drawing.Color.FromArgb(CType(CType(191, Byte), Integer), CType(CType(91, Byte), Integer), CType(CType(184, Byte), Integer))
+        Me.Lbl_Ulke.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Lbl_Ulke.Location = New System.Drawing.Point(10, 220)
+        Me.Lbl_Ulke.Name = "Lbl_Ulke"
+        Me.Lbl_Ulke.Size = New System.Drawing.Size(150, 36)
+        Me.Lbl_Ulke.Text = "Ülkeler"
+        '
+        'Lbl_Il
+        '
+        Me.Lbl_Il.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Lbl_Il.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Bold)
+        Me.Lbl_Il.ForeColor = System.Drawing.Color.FromArgb(CType(CType(191, Byte), Integer), CType(CType(91, Byte), Integer), CType(CType(184, Byte), Integer))
+        Me.Lbl_Il.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Lbl_Il.Location = New System.Drawing.Point(170, 220)
+        Me.Lbl_Il.Name = "Lbl_Il"
+        Me.Lbl_Il.Size = New System.Drawing.Size(150, 36)
+        Me.Lbl_Il.Text = "İl / İlçe"
+        '
         'Lbl_Cikis
         '
         Me.Lbl_Cikis.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Lbl_Cikis.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Bold)
         Me.Lbl_Cikis.ForeColor = System.Drawing.Color.FromArgb(CType(CType(191, Byte), Integer), CType(CType(91, Byte), Integer), CType(CType(184, Byte), Integer))
         Me.Lbl_Cikis.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Lbl_Cikis.Location = New System.Drawing.Point(10, 220)
+        Me.Lbl_Cikis.Location = New System.Drawing.Point(10, 262)
         Me.Lbl_Cikis.Name = "Lbl_Cikis"
         Me.Lbl_Cikis.Size = New System.Drawing.Size(310, 36)
         Me.Lbl_Cikis.Text = "Çıkış"
         '
         'SimpleButton1
         '
-        Me.SimpleButton1.Location = New System.Drawing.Point(10, 265)
+        Me.SimpleButton1.Location = New System.Drawing.Point(10, 307)
         Me.SimpleButton1.Name = "SimpleButton1"
         Me.SimpleButton1.Size = New System.Drawing.Size(310, 40)
         Me.SimpleButton1.TabIndex = 117
@@ -1207,7 +1234,7 @@ Partial Class Tanim
         '
         'ButKlv1
         '
-        Me.ButKlv1.Location = New System.Drawing.Point(8, 320)
+        Me.ButKlv1.Location = New System.Drawing.Point(8, 362)
         Me.ButKlv1.Name = "ButKlv1"
         Me.ButKlv1.Size = New System.Drawing.Size(315, 310)
         Me.ButKlv1.TabIndex = 118
@@ -1217,7 +1244,7 @@ Partial Class Tanim
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.White
-        Me.ClientSize = New System.Drawing.Size(1120, 660)
+        Me.ClientSize = New System.Drawing.Size(1120, 702)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Panel1)
         Me.Name = "Tanim"

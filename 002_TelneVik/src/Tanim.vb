@@ -32,6 +32,8 @@ Partial Public Class Tanim
     Friend WithEvents Lbl_Cikis As System.Windows.Forms.Label
     Friend WithEvents Lbl_DovKur As System.Windows.Forms.Label
     Friend WithEvents Lbl_HPanel As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Ulke As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Il As System.Windows.Forms.Label
     Friend WithEvents Lbl_Yetki As System.Windows.Forms.Label
     Friend WithEvents Lbl_Mtasarım As System.Windows.Forms.Label
     Friend WithEvents ComboBox10 As System.Windows.Forms.ComboBox

@@ -259,4 +259,11 @@ Public Class ULKE_Y
     Private Sub DG1_Navigate(ByVal sender As Object, ByVal ne As System.Windows.Forms.NavigateEventArgs) Handles DG1.Navigate
 
     End Sub
+
+    ''' <summary>
+    ''' Seç (XSEC) and Çık (XCIK) end the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' </summary>
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
+    End Sub
 End Class
