@@ -186,8 +186,8 @@ Public Class ulkeil
             ' a_id is 81, the new province gets 82.
             SIRANO = NULN(DT, 0, "EB") + 1
             SQL = ""
-            SQL = "INSERT INTO " & TABLO & " ( a_id, a_adi, a_sira, a_ulke )"
-            SQL = SQL & " SELECT " & SIRANO & " AS a_id, '" & Replace(Tmetin1.Metin.Text, "'", "''") & "' AS a_adi, " & Val(Tmetin2.Metin.Text) & " AS a_sira, " & ULKE & " AS a_ulke"
+            SQL = "INSERT INTO " & TABLO & " ( a_id, a_adi, a_sira )"
+            SQL = SQL & " SELECT " & SIRANO & " AS a_id, '" & Replace(Tmetin1.Metin.Text, "'", "''") & "' AS a_adi, " & Val(Tmetin2.Metin.Text) & " AS a_sira"
             SQL_KOS(SQL, False)
             Tmetin1.Focus()
             bransgoster()
