@@ -52,7 +52,6 @@ Partial Class Dinleyici
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Arayan Numaralar"
-        Me.TopMost = True
         Me.ResumeLayout(False)
     End Sub
 End Class

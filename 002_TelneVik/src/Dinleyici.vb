@@ -32,7 +32,7 @@ Partial Public Class Dinleyici
         Gelen = Satirlar(Satirlar.Length - 1)
         For I As Integer = 0 To Satirlar.Length - 2
             Dim P() As String = Satirlar(I).Split("="c)
-            If P.Length = 2 AndAlso Trim(P(0)) = "NMBR" Then Arama(Trim(P(1)))
+            If P.Length = 2 AndAlso P(0).Trim = "NMBR" Then Arama(P(1).Trim)
         Next
     End Sub
 
