@@ -59,7 +59,7 @@ INSERT INTO tbl_001_fiyatlistedet (a_lid, a_sid, a_fiyat, a_isk1) VALUES (1, 1, 
 UPDATE tbl_001_cari SET a_fliste = 1 WHERE a_id = 2;
 
 INSERT INTO tbl_001_01_maxid (a_id, a_adi, a_deger) VALUES (10, 'Satış Faturası', 0), (12, 'Satış İade Faturası', 0),
-  (23, 'Cari Alacak Dekontu', 0), (24, 'Cari Borç Dekontu', 0), (29, 'Kasa Tahsilat Fişi', 0), (30, 'Kasa Tediye Fişi', 0),
+  (23, 'Cari Alacak Dekontu', 0), (24, 'Cari Borç Dekontu', 0), (28, 'Banka Tediye Fişi', 0), (29, 'Kasa Tahsilat Fişi', 0), (30, 'Kasa Tediye Fişi', 0),
   (65, 'Kredi Kartı Satış Bankaya Yatan', 0), (70, 'Perakende Satış Fişi', 0), (72, 'Kasa Virman Fişi', 0),
   (74, 'Kredi Kartı Alış (Bankadan Ödeme)', 0);
 
