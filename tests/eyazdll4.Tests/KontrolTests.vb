@@ -71,4 +71,24 @@ Public Class KontrolTests
         Assert.Equal("14.12.2026", T.TextBox1.Text)
         Assert.Equal("2026-12-14", T.TarihUk)
     End Sub
+
+    ' The customer display shows the checkout's payments together below the lines (the discount's
+    ' 0.00 used to replace them), and closing it hides it: the program keeps one display (MG) and
+    ' shows it again at the next sale.
+    <Fact>
+    Public Sub Gosterge_Odemeleri_Birlikte_Gosterir_Kapaninca_Gizlenir()
+        Dim G As New Global.eyaz.eyazdll4.Gosterge
+        G.Show()
+        For Each M In {"E|1|1|8690000000012|S001|Ekmek|1|10|0.1|0|10", "TE|", "TN|0|     30.00|1|    30.00|0|", "TK|50|0", "HI|0.00"}
+            G.str(G.stryazsay) = M : G.stryazsay += 1
+        Next
+        For I = 1 To 10
+            Application.DoEvents() : Threading.Thread.Sleep(50)
+        Next
+        Dim Odeme = DirectCast(GetType(Global.eyaz.eyazdll4.Gosterge).GetField("Odeme", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(G), Label).Text
+        G.Close()
+        Assert.Equal("Nakit 30.00   Kart 50.00", Odeme)
+        Assert.False(G.IsDisposed Or G.Visible)
+        G.Dispose()
+    End Sub
 End Class
