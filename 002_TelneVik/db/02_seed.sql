@@ -71,6 +71,8 @@ INSERT INTO l_sozluk (a_code, a_turkce, a_english, a_german) VALUES (1, 'Uyarı'
 -- printed on the register needs the customer's TCKN or VKN.
 INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (2, 'bnk101', 'POS Bankası', 1), (3, 'hdy01', 'Hediye Çeki', 1);
 UPDATE tbl_001_cari SET a_tckimlik = '12345678901' WHERE a_id = 3;
+-- The customer card reads and writes the identity number in kimlik (type 2).
+INSERT INTO tbl_001_kimlik (a_id, a_tur, a_tckimlik) VALUES (1, 2, '11111111111'), (3, 2, '12345678901');
 
 -- Loyalty points are on (psis.a_durum 5478520): one point is worth 1 TL, bread earns 10 % of its
 -- amount in points, and Ayşe Kaya has 5 points from an earlier sale.

@@ -299,7 +299,7 @@ Public Class Info_1
                     Sorgu = ""
                     Sorgu = "UPDATE " & KUL.tfrm & "kimlik "
                     Sorgu &= " SET "
-                    Sorgu &= "a_tckimlik" & " = N'" & TextBox3.Text.Replace("'", "''") & "' as a_tckimlik"
+                    Sorgu &= "a_tckimlik" & " = N'" & TextBox3.Text.Replace("'", "''") & "' WHERE a_tur = 2 AND a_id = " & Val(K_ID.Tag)
                     If SQL_KOS(Sorgu, False) = False Then
                         Sorgu = ""
                         Sorgu = "INSERT INTO " & KUL.tfrm & "kimlik (a_id,a_tur,a_tckimlik)"

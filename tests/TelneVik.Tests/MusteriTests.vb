@@ -76,7 +76,7 @@ Public Class MusteriTests
 
     ' A call on the modem (its stand-in stubs/Modem, started in a folder of its own where it writes
     ' PORT.INI) is listed and opens the card of the seed customer with that phone; "..." picks her
-    ' group in CARIHG, which ends leaving the card usable.
+    ' group in CARIHG, which ends leaving the card usable, and Kaydet keeps her identity number.
     <Fact>
     Public Sub Arayan_Numara_Musteri_Kartini_Acar()
         Dim Onceki = IO.Directory.GetCurrentDirectory()
@@ -104,12 +104,14 @@ Public Class MusteriTests
         SQL_KOS("INSERT INTO tbl_001_carihg (a_adi, a_oran) VALUES ('Toptan', 5)")
         Y.Cevaplar("CARIHG") = Sub(F) DirectCast(F, CARIHG).Button4.PerformClick()
         I.SimpleButton1.PerformClick()
-        Dim Grup = I.TextBox21.Text, Acik = I.Enabled
+        Dim Acik = I.Enabled
+        I.Button1.PerformClick()
+        Dim Kayit = SQL_TABLO("SELECT a_hgrp, a_tckimlik FROM tbl_001_cari WHERE a_id = 3").Rows(0).ItemArray
         I.Dispose()
-        SQL_KOS("DELETE FROM tbl_001_carihg")
+        SQL_KOS("DELETE FROM tbl_001_carihg") : SQL_KOS("UPDATE tbl_001_cari SET a_hgrp = NULL WHERE a_id = 3")
         Assert.Equal({"03120000002"}, Arama)
         Assert.Equal("ESKİ KAYIT Ayşe Kaya", Kart)
-        Assert.Equal("Toptan", Grup)
+        Assert.Equal({"Toptan", "12345678901"}, Kayit)
         Assert.True(Acik)
     End Sub
 
