@@ -75,6 +75,7 @@ Public Class Info_1
             TextBox1.Text = NULA(dt0, 0, "a_vd")
             TextBox2.Text = NULA(dt0, 0, "a_vn")
             TextBox21.Text = NULA(dt0, 0, "a_hgrp")
+            ComboBox11.Text = NULA(dt0, 0, "a_ulke") : ComboBox1.Text = NULA(dt0, 0, "a_fsehir")
             ACK.Text = NULA(dt0, 0, "a_ack")
             TNsayi1.TextBox1.Text = NULD(dt0, 0, "a_puancarp")
             K_ID.Text = "ESKİ KAYIT"
@@ -165,6 +166,7 @@ Public Class Info_1
             ADRES2.Text = NULA(dt0, 0, "a_fadres2")
             ADRES3.Text = NULA(dt0, 0, "a_fadres3")
             TextBox21.Text = NULA(dt0, 0, "a_hgrp")
+            ComboBox11.Text = NULA(dt0, 0, "a_ulke") : ComboBox1.Text = NULA(dt0, 0, "a_fsehir")
             TextBox1.Text = NULA(dt0, 0, "a_vd")
             TextBox2.Text = NULA(dt0, 0, "a_vn")
             ACK.Text = NULA(dt0, 0, "a_ack")
@@ -219,10 +221,6 @@ Public Class Info_1
         DGV2.X_Kolon_Ekle("T", 3, "Tutarı", "a_tutar", 90, 90, "", "##.##,#0", 0, True, True, Color.WhiteSmoke, Color.DarkBlue, DataGridViewColumnSortMode.Automatic, F2)
         DGV2.X_Tasarim_Yukle()
 
-        ' The lookup runs on load only if TELEFON was filled before the form was shown.
-        If TELEFON.Text <> "" Then
-            Bul(TELEFON.Text)
-        End If
         TEL1.Focus()
 
         Sorgu = "Select a_id, a_adi"
@@ -236,6 +234,10 @@ Public Class Info_1
         ' ComboBox1 with that country's cities.
         ComboBox11.DataSource = dt
         ComboBox11.SelectedValue = 217
+        ' The lookup runs on load only if TELEFON was filled before the form was shown.
+        If TELEFON.Text <> "" Then
+            Bul(TELEFON.Text)
+        End If
         eyaz.eyazdll4.Lisan_Yukle("TelneVik", Me)
     End Sub
     ''' <summary>
