@@ -61,7 +61,7 @@ INSERT INTO tbl_001_fiyatlistedet (a_lid, a_sid, a_fiyat, a_isk1) VALUES (1, 1, 
 UPDATE tbl_001_cari SET a_fliste = 1 WHERE a_id = 2;
 
 INSERT INTO tbl_001_01_maxid (a_id, a_adi, a_deger) VALUES (10, 'Satış Faturası', 0), (12, 'Satış İade Faturası', 0),
-  (23, 'Cari Alacak Dekontu', 0), (24, 'Cari Borç Dekontu', 0), (29, 'Kasa Tahsilat Fişi', 0), (30, 'Kasa Tediye Fişi', 0),
+  (23, 'Cari Alacak Dekontu', 0), (24, 'Cari Borç Dekontu', 0), (28, 'Banka Tediye Fişi', 0), (29, 'Kasa Tahsilat Fişi', 0), (30, 'Kasa Tediye Fişi', 0),
   (65, 'Kredi Kartı Satış Bankaya Yatan', 0), (70, 'Perakende Satış Fişi', 0), (72, 'Kasa Virman Fişi', 0),
   (74, 'Kredi Kartı Alış (Bankadan Ödeme)', 0);
 
@@ -73,6 +73,8 @@ INSERT INTO l_sozluk (a_code, a_turkce, a_english, a_german) VALUES (1, 'Uyarı'
 -- printed on the register needs the customer's TCKN or VKN.
 INSERT INTO tbl_001_banka (a_id, a_kod, a_adi, a_hesgun) VALUES (2, 'bnk101', 'POS Bankası', 1), (3, 'hdy01', 'Hediye Çeki', 1);
 UPDATE tbl_001_cari SET a_tckimlik = '12345678901' WHERE a_id = 3;
+-- The customer card reads and writes the identity number in kimlik (type 2).
+INSERT INTO tbl_001_kimlik (a_id, a_tur, a_tckimlik) VALUES (1, 2, '11111111111'), (3, 2, '12345678901');
 
 -- Loyalty points are on (psis.a_durum 5478520): one point is worth 1 TL, bread earns 10 % of its
 -- amount in points, and Ayşe Kaya has 5 points from an earlier sale.
