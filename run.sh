@@ -45,7 +45,9 @@ run_tests() {
     [ -f "$d/bin/Debug/net48/$n.dll" ] && dlls+=("$d/bin/Debug/net48/$n.dll")
   done
   out=$(mktemp)
-  xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "${dlls[@]}" -parallel none -noappdomain 2>&1 | tee "$out"
+  # -noreset: a client that leaves (libgdiplus, xdotool) would make Xvfb reset, and on a busy
+  # machine the next connection can come while it resets and find no display.
+  xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" mono "$runner" "${dlls[@]}" -parallel none -noappdomain 2>&1 | tee "$out"
   local status=${PIPESTATUS[0]}
   while read -r t e f s; do
     passed=$((passed + t - e - f - s)); failed=$((failed + e + f))
