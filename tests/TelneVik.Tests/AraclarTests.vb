@@ -1,5 +1,4 @@
 Imports System.Diagnostics
-Imports System.Reflection
 Imports TelneVik
 
 ''' <summary>
@@ -23,10 +22,6 @@ Public Class AraclarTests
         IO.File.Delete("telnevik.ini")
         IO.Directory.SetCurrentDirectory(Klasor)
         Y.Dispose()
-    End Sub
-
-    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
-        Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
     ' Starts a stand-in of stubs/ and waits until it answers on the port.

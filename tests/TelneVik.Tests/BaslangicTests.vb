@@ -17,11 +17,6 @@ Public Class BaslangicTests
         Directory.SetCurrentDirectory(Onceki)
     End Sub
 
-    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
-        Dim M = Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic)
-        M.Invoke(Nesne, If(M.GetParameters().Length = 0, Nothing, New Object() {Nothing, EventArgs.Empty}))
-    End Sub
-
     ' The first run: Tanim is filled as a user fills it (database tab, firm, depot, till, bank,
     ' sale options) and saved. Its save ends by starting telnevik.exe, which is not in the
     ' folder, so it stops there instead of ending the process.
@@ -63,7 +58,7 @@ Public Class BaslangicTests
         KUL.KOD = ""
         A.TextBox1.Text = Kod
         A.TextBox2.Text = Sifre
-        A.GetType().GetMethod("programaGiris", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(A, Nothing)
+        Cagir(A, "programaGiris")
     End Sub
 
     <Fact>
@@ -178,6 +173,15 @@ Public Class BaslangicTests
         End Using
     End Sub
 End Class
+
+' Runs a form's private handler as its event would (sender Nothing, e), or with no arguments
+' when it takes none; the test classes share it.
+Friend Module Isleyici
+    Friend Sub Cagir(ByVal Nesne As Object, ByVal Ad As String, Optional ByVal E As EventArgs = Nothing)
+        Dim M = Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic)
+        M.Invoke(Nesne, If(M.GetParameters().Length = 0, Nothing, New Object() {Nothing, If(E, EventArgs.Empty)}))
+    End Sub
+End Module
 
 ' Answers the dialogs the code opens: ShowDialog runs a message loop on this thread, so a
 ' WinForms timer ticks inside it. A dialog with an answer in Cevaplar (by type name) gets it, the

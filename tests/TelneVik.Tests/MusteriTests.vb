@@ -1,5 +1,4 @@
 Imports System.Diagnostics
-Imports System.Reflection
 Imports TelneVik
 
 ''' <summary>
@@ -19,10 +18,6 @@ Public Class MusteriTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Y.Dispose()
-    End Sub
-
-    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String, Optional ByVal E As EventArgs = Nothing)
-        Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, If(E, EventArgs.Empty)})
     End Sub
 
     ' Ana's item as a user takes it: the customer's code and Enter, the amount, till or bank, Kaydet.

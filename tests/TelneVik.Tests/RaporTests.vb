@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports TelneVik
 
 ''' <summary>
@@ -24,10 +23,6 @@ Public Class RaporTests
         For Each F In Application.OpenForms.Cast(Of Form).Where(Function(X) TypeOf X IsNot Ana).ToList() : F.Dispose() : Next
         Directory.SetCurrentDirectory(Onceki)
         Y.Dispose()
-    End Sub
-
-    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
-        Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
     Private Shared Sub Merkez(ByVal Arg As String)
@@ -73,7 +68,7 @@ Public Class RaporTests
         ' The login's link to a register that refuses pairing has left flog.txt closed for vardiya.dat.
         Dim Kip = PRM_KDVBAR
         SERI_KASA = True : PRM_KDVBAR = "SYBENOKDV" : ObnoVio.GMPSmartDLL.Hata("FP3_StartPairingInit") = 2067
-        GetType(Ana).GetMethod("Sybeno_Baglan", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(A, Nothing)
+        Cagir(A, "Sybeno_Baglan")
         SERI_KASA = False : PRM_KDVBAR = Kip
         Cagir(A, "Btn_VardiyaAc_Click")
         Assert.Equal(Id, VARDIYAID)

@@ -1,5 +1,4 @@
 Imports System.Diagnostics
-Imports System.Reflection
 Imports TelneVik
 
 ''' <summary>
@@ -13,10 +12,6 @@ Public Class TahsilatTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Y.Dispose()
-    End Sub
-
-    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
-        GetType(Tahsilat).GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
     ' The program's settings after login (firm 001, period 01, till 1, banks 1 and 2, branch 1,
@@ -115,7 +110,7 @@ Public Class TahsilatTests
                                     M.Button1.PerformClick()
                                     If M.Visible Then M.Close()
                                 End Sub
-        GetType(Tahsilat).GetMethod("Label38_DoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(T, New Object() {Nothing, EventArgs.Empty})
+        Cagir(T, "Label38_DoubleClick")
         Y.Gorulen.Remove("musteri")
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports TelneVik
 
 ''' <summary>
@@ -19,10 +18,6 @@ Public Class TanimlarTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Y.Dispose()
-    End Sub
-
-    Private Shared Sub Cagir(ByVal Nesne As Object, ByVal Ad As String)
-        Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Nesne, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
     ' "F5 Yeni Müşteri" opens the card (its zero-width id column once threw), a new customer is
