@@ -260,5 +260,11 @@ Public Class FR_Goster
         Button4.PerformClick()
     End Sub
 
-
+    ''' <summary>
+    ''' Kapat and print mode end the dialog with Dispose(); inside ShowDialog that ends it through
+    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' </summary>
+    Public Overloads Sub Dispose()
+        If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
+    End Sub
 End Class

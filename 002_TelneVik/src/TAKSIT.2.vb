@@ -209,12 +209,12 @@ Partial Public Class TAKSIT
 
             SW = True
             XGrid1.GridView1.SetRowCellValue(Kalan_Sutun, "a_gun", BGUN)
-            XGrid1.GridView1.SetRowCellValue(Kalan_Sutun, "a_ttarih", SON)
+            XGrid1.GridView1.SetRowCellValue(Kalan_Sutun, "a_ttarih", NTAR)
             XGrid1.GridView1.SetRowCellValue(Kalan_Sutun, "a_borcu", ETUT)
             XGrid1.GridView1.SetRowCellValue(Kalan_Sutun, "a_odenen", 0)
             SW = False
 
-            ' SON advances only after the row is written, so row 0 falls on the start date.
+            ' Row i falls (i + 1) steps after the start date, the day its a_gun counts.
             SON = NTAR
             ETUTAR = ETUTAR + ETUT
             KALAN = TUTAR - ETUTAR
@@ -411,9 +411,11 @@ Partial Public Class TAKSIT
 
     ''' <summary>
     ''' Closing is cancelled and the form hidden instead. Load does not run again when a hidden form
-    ''' is shown again.
+    ''' is shown again. A dialog's closing only hides it already, and cancelling it would keep the
+    ''' dialog running hidden (Modal_Gizle, Kartlar.2.vb).
     ''' </summary>
     Private Sub TAKSIT_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If Modal Then Exit Sub
         Visible = False
         e.Cancel = True
     End Sub

@@ -73,4 +73,16 @@ Partial Public Class TAKSIT
         ' window handle and child controls.
         MyBase.Dispose(disposing)
     End Sub
+
+    ''' <summary>
+    ''' Çıkış, closing and a saved plan end the dialog by hiding it, a deleted plan by Dispose(); see
+    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' </summary>
+    Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
+        If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
+    End Sub
+
+    Public Overloads Sub Dispose()
+        If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
+    End Sub
 End Class
