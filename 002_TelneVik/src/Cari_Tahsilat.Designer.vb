@@ -28,6 +28,7 @@ Partial Class Cari_Tahsilat
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -55,6 +56,7 @@ Partial Class Cari_Tahsilat
         Me.Label8 = New System.Windows.Forms.Label()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
+        Me.Button4 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'Label1, TextBox1 (customer code; Enter finds it), Button1 (customer picker), Label2 (name; Tag = id)
@@ -142,7 +144,7 @@ Partial Class Cari_Tahsilat
         Me.Label8.Location = New System.Drawing.Point(12, 240)
         Me.Label8.Size = New System.Drawing.Size(578, 22)
         '
-        'Button2 (save), Button3 (close); the bottom left is free
+        'Button2 (save), Button3 (close); Button4 (the customer's instalments, TAKSIT_ODE) at the bottom left
         '
         Me.Button2.Location = New System.Drawing.Point(340, 280)
         Me.Button2.Size = New System.Drawing.Size(120, 40)
@@ -152,6 +154,10 @@ Partial Class Cari_Tahsilat
         Me.Button3.Size = New System.Drawing.Size(120, 40)
         Me.Button3.TabIndex = 7
         Me.Button3.Text = "Kapat"
+        Me.Button4.Location = New System.Drawing.Point(12, 280)
+        Me.Button4.Size = New System.Drawing.Size(160, 40)
+        Me.Button4.TabIndex = 8
+        Me.Button4.Text = "Taksit Tahsilatı"
         '
         'Cari_Tahsilat
         '
@@ -159,7 +165,7 @@ Partial Class Cari_Tahsilat
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(604, 334)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.TextBox1, Me.Button1, Me.Label2, Me.Label9, Me.Label3, Me.Label10, Me.Tsayi1,
-            Me.Label4, Me.Label5, Me.RadioButton1, Me.RadioButton2, Me.Label6, Me.Label11, Me.Label7, Me.Label12, Me.TextBox2, Me.Label8, Me.Button2, Me.Button3})
+            Me.Label4, Me.Label5, Me.RadioButton1, Me.RadioButton2, Me.Label6, Me.Label11, Me.Label7, Me.Label12, Me.TextBox2, Me.Label8, Me.Button2, Me.Button3, Me.Button4})
         Me.Font = New System.Drawing.Font("Tahoma", 9.75!)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False

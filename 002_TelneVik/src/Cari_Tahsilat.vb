@@ -10,6 +10,7 @@ Partial Public Class Cari_Tahsilat
 
     Private Sub Cari_Tahsilat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = If(TUR = "Tahsil", "Cari Tahsilat", "Cari Ödeme")
+        Button4.Visible = TUR = "Tahsil"
         RadioButton1_CheckedChanged(Nothing, Nothing)
         Label4_Click(Nothing, Nothing)
         eyaz.eyazdll4.Lisan_Yukle("TelneVik", Me)
@@ -101,6 +102,13 @@ Partial Public Class Cari_Tahsilat
         Label8.Text = VT_BILGI(KUL.tper & "maxid", "a_id", "a_adi", ETUR) & " " & ID & " : " & Format(FIS.V07_Tutar, "##,##0.00") & " TL " & Label6.Text
         Tsayi1.TextBox1.Text = "" : TextBox2.Text = ""
         Cari_Yukle(Val(Label2.Tag))
+    End Sub
+
+    ' Taksit Tahsilatı: TAKSIT_ODE collects into the till KUL.ID_KASA names, the settings' till
+    ' unless one is set, as the instalment sale sets it.
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        If KUL.ID_KASA = 0 Then KUL.ID_KASA = LKASA1
+        Dim T As New TAKSIT_ODE : T.ShowDialog() : T.Dispose()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

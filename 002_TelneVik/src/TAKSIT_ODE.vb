@@ -105,4 +105,12 @@ Partial Public Class TAKSIT_ODE
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' Çıkış (B_CIK) ends the dialog with Dispose(); inside ShowDialog that ends it through
+    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' </summary>
+    Public Overloads Sub Dispose()
+        If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
+    End Sub
+
 End Class
