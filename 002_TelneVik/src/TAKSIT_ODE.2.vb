@@ -1135,6 +1135,7 @@ Partial Public Class TAKSIT_ODE
         '
         'Panel4
         '
+        Me.Panel4.Controls.Add(Me.GroupBox1)
         Me.Panel4.Controls.Add(Me.SplitContainer1)
         Me.Panel4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel4.Location = New System.Drawing.Point(0, 200)
@@ -1173,7 +1174,6 @@ Partial Public Class TAKSIT_ODE
         '
         'SplitContainer2.Panel1
         '
-        Me.SplitContainer2.Panel1.Controls.Add(Me.GroupBox1)
         Me.SplitContainer2.Panel1.Controls.Add(Me.XGrid2)
         '
         'SplitContainer2.Panel2
@@ -1351,6 +1351,7 @@ Partial Public Class TAKSIT_ODE
         Me.XGrid1.DataSource = Nothing
         Me.XGrid1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.XGrid1.Location = New System.Drawing.Point(0, 0)
+        Me.XGrid1.GridControl1.ContextMenu = Me.ContextMenu1
         Me.XGrid1.Name = "XGrid1"
         Me.XGrid1.RowCount = 0
         Me.XGrid1.Size = New System.Drawing.Size(647, 381)

@@ -300,7 +300,8 @@ Partial Public Class TAKSIT_ODE
             sag("a_odenen") = Val(Trim(NULA(tablo, i, "a_odenen")))
             tablo1.Rows.Add(sag)
         Next i
-        DG1.DataSource = tablo1
+        ' Mono's DataGrid keeps the rows the table had when it was bound; bound again, it shows these.
+        DG1.DataSource = Nothing : DG1.DataSource = tablo1
     End Sub
 
     Sub TAKSIT_ODE_oku()
