@@ -417,7 +417,8 @@ Partial Public Class TAKSIT_ODE
 
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        Dim tablo_tahsilatlar As New DataTable
+        ' The customer's instalments as TAKSIT_ODE_oku lists them below.
+        Dim tablo_tahsilatlar As DataTable = tablo
         Dim tablo2 As New DataTable
 
         Dim onceki_borc As Double = 0
