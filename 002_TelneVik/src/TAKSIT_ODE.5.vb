@@ -233,7 +233,7 @@ Partial Public Class TAKSIT_ODE
         GroupBox1.Location = New Point(0, 0)
         ' The panel is placed over the grid at full panel height less 10, so it covers the
         ' installment list while the payments are shown.
-        GroupBox1.Size = New Size(336, Panel4.Height - 10)
+        GroupBox1.Size = New Size(GroupBox1.Width, Panel4.Height - 10)
         GroupBox1.Visible = True
         GroupBox1.BringToFront()
         TAKSIT_ODEDET_oku()
