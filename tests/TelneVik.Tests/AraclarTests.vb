@@ -130,13 +130,14 @@ Public Class AraclarTests
     End Sub
 
     ' A failing statement, collected by the error thread Ana starts, shows in the window of the
-    ' logo's double-click with its time and without the password.
+    ' logo's double-click with its time and without the password. The thread starts after the
+    ' statement: it reads the error's fields one by one while the library writes them.
     <Fact>
     Public Sub Hatali_Sql_Hata_Penceresinde_Gorunur()
-        SQL_TH = New Threading.Thread(AddressOf SQL_Hatalarini_Yakala) With {.IsBackground = True}
-        SQL_TH.Start()
         Dim Once = Now.AddSeconds(-1)
         SQL_TABLO("SELECT a_id FROM tbl_yok_tablo")
+        SQL_TH = New Threading.Thread(AddressOf SQL_Hatalarini_Yakala) With {.IsBackground = True}
+        SQL_TH.Start()
         For I = 1 To 30
             If SQL_RC.Count > 0 AndAlso SQL_RC.Last().Hata_SQL_Cumlesi.Contains("tbl_yok_tablo") Then Exit For
             Threading.Thread.Sleep(100)

@@ -117,9 +117,10 @@ Public Class TaksitOdeTests
     <Fact>
     Public Sub Cari_Notu_Gosterilir_Eklenir_Silinir()
         SQL_KOS("INSERT INTO tbl_001_01_nots (a_tur, a_id, a_not, a_uyar) VALUES (10, 9001, 'Ödemeyi geciktirir', 1)")
-        Dim Liste = ""
+        Dim Liste = "", Notlar As CARI_NOTLARI = Nothing
         Y.Cevaplar("CARI_NOTLARI") = Sub(F)
                                          Dim N = DirectCast(F, CARI_NOTLARI), DT = DirectCast(N.DG1.DataSource, DataTable)
+                                         Notlar = N
                                          Liste = N.C_ADI.Text & ": " & String.Join(" ", DT.Rows(0)("Belge_Tipi"), DT.Rows(0)("Notlar"), DT.Rows(0)("a_uyar"))
                                          N.RadioButton2.Checked = True : N.Button3.PerformClick() : N.Button1.PerformClick()
                                      End Sub
@@ -133,7 +134,8 @@ Public Class TaksitOdeTests
         T.Button10.PerformClick() : T.TextBox8.Text = "" : T.Button11.PerformClick()
         Sec(T)
         Dim Not2 = T.TextBox8.Text & " " & T.Button10.BackColor.Name
-        T.Dispose()
+        ' Ended, not disposed: Mono's finalizer of a form with an owner lays the owner out.
+        Notlar.Dispose() : T.Dispose()
         Assert.Equal({"CARI_NOTLARI"}, Y.Gorulen)
         Assert.Equal("Ayşe Kaya: Satış Faturası Ödemeyi geciktirir 1", Liste)
         Assert.True(Acik)

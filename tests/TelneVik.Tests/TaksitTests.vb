@@ -37,13 +37,14 @@ Public Class TaksitTests
         S.Label6.Tag = 3 : S.Label6.Text = "Ayşe Kaya"
         S.TextBox3.Text = "2" : S.TextBox2.Text = "8690000000043"
         Cagir(S, "TextBox2_KeyDown", New KeyEventArgs(Keys.Enter))
-        Dim Baski As FR_Goster = Nothing
+        Dim Baski As FR_Goster = Nothing, Taksit As TAKSIT = Nothing
         Y.Cevaplar("FR_Goster") = Sub(F)
                                       Baski = DirectCast(F, FR_Goster)
                                       F.Close()
                                   End Sub
         Y.Cevaplar("TAKSIT") = Sub(F)
                                    Dim T = DirectCast(F, TAKSIT)
+                                   Taksit = T
                                    T.TN_TakSay.TextBox1.Text = "3" : Cagir(T, "TN_TakSay_xEYAZ_LostFocus")
                                    T.TN_Pesin.TextBox1.Text = "20" : Cagir(T, "TN_Pesin_xEYAZ_LostFocus")
                                    T.Button1.PerformClick()
@@ -52,6 +53,8 @@ Public Class TaksitTests
                                    T.Button4.PerformClick()
                                End Sub
         Cagir(S, "SimpleButton8_Click")
+        ' Ended, not disposed: Mono's finalizer of a form with an owner lays the owner out.
+        Baski.Dispose() : Taksit.Dispose()
         Dim Id = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_caritaksit WHERE a_tur = 10 AND a_cari_id = 3"), 0, "M")
         Dim Ay = Function(A As Integer) Enumerable.Range(0, A).Aggregate(Today, Function(D, X) D.AddMonths(1))
         Dim Gun = Function(A As Integer) DateDiff(DateInterval.Day, Today, Ay(A)) & " " & TTAR.KTAR(Ay(A))
