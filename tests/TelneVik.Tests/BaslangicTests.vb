@@ -175,12 +175,17 @@ Public Class BaslangicTests
 End Class
 
 ' Runs a form's private handler as its event would (sender Nothing, e), or with no arguments
-' when it takes none; the test classes share it.
+' when it takes none, and reads a query's rows; the test classes share them.
 Friend Module Isleyici
     Friend Sub Cagir(ByVal Nesne As Object, ByVal Ad As String, Optional ByVal E As EventArgs = Nothing)
         Dim M = Nesne.GetType().GetMethod(Ad, BindingFlags.Instance Or BindingFlags.NonPublic)
         M.Invoke(Nesne, If(M.GetParameters().Length = 0, Nothing, New Object() {Nothing, If(E, EventArgs.Empty)}))
     End Sub
+
+    ' A query's rows, each as its values joined by spaces (dates as the program shows them).
+    Friend Function Satirlar(ByVal SQL As String) As String()
+        Return SQL_TABLO(SQL).Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray.Select(Function(V) If(TypeOf V Is Date, TTAR.KTAR(V), V)))).ToArray()
+    End Function
 End Module
 
 ' Answers the dialogs the code opens: ShowDialog runs a message loop on this thread, so a

@@ -127,7 +127,7 @@ Public Class MusteriTests
         Dim Secilen = U.KKON.Text & " " & U.TextBox2.Text, Acik = U.Enabled
         Dim IL = Application.OpenForms.OfType(Of ulkeil).Single()
         IL.Tmetin3.Metin.Text = "Çankaya" : IL.Tmetin4.Metin.Text = "1" : IL.Button6.PerformClick()
-        Dim Ilce = SQL_TABLO("SELECT S.a_adi, I.a_adi AS ilce FROM tbl_ilce I INNER JOIN tbl_sehir S ON S.a_id = I.a_bid").Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray()
+        Dim Ilce = Satirlar("SELECT S.a_adi, I.a_adi AS ilce FROM tbl_ilce I INNER JOIN tbl_sehir S ON S.a_id = I.a_bid")
         U.Dispose() : IL.Dispose() : T.Dispose()
         SQL_KOS("DELETE FROM tbl_ulke WHERE a_kod = 'DE'") : SQL_KOS("DELETE FROM tbl_ilce")
         Assert.Equal("ESKİ KAYIT Almanya", Secilen)

@@ -33,10 +33,6 @@ Public Class RaporTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    Private Shared Function Satirlar(ByVal SQL As String) As String()
-        Return SQL_TABLO(SQL).Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)).ToArray()
-    End Function
-
     ' A sale of bread (10, cash into till 1) confirmed in the checkout; its receipt id.
     Private Shared Function Sat() As Long
         Dim T = TahsilatTests.Tahsilat_Ac()

@@ -62,7 +62,7 @@ Public Class TaksitOdeTests
         Return {"SELECT a_sira, a_odenen, a_kalan FROM tbl_001_01_takdet WHERE a_id = 9001 ORDER BY a_sira",
                 "SELECT a_sira, a_osira, a_odenen, a_otur FROM tbl_001_01_takdetode WHERE a_id = 9001 ORDER BY a_sira",
                 "SELECT a_tur, a_mebla FROM tbl_001_01_nakitgc WHERE a_yer = 'TAKSIT' AND a_cari_id = 3 ORDER BY a_tur"}.Select(
-            Function(S) String.Join(" | ", SQL_TABLO(S).Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray)))).ToArray()
+            Function(S) String.Join(" | ", Satirlar(S))).ToArray()
     End Function
 
     ' Cari_Tahsilat's "Taksit Tahsilatı" opens TAKSIT_ODE on the settings' till; Ayşe Kaya pays 40

@@ -22,10 +22,6 @@ Public Class TaksitTests
         Y.Dispose()
     End Sub
 
-    Private Shared Function Satirlar(ByVal SQL As String) As String()
-        Return SQL_TABLO(SQL).Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray.Select(Function(V) If(TypeOf V Is Date, TTAR.KTAR(V), V)))).ToArray()
-    End Function
-
     ' Ayşe Kaya buys two notebooks (120) in instalments: 20 down in cash, three monthly instalments
     ' of 33.30 from today's date, the last one taking the rounding (33.40). Kaydet writes the sale's
     ' invoice (type 10), the plan (caritaksit, takdet) and the down payment's cash voucher, and the
