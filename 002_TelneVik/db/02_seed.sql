@@ -23,8 +23,8 @@ INSERT INTO tbl_001_personel (a_id, a_kod, a_adi, a_statu) VALUES (1, 'P01', 'Al
 INSERT INTO tbl_001_maxid (a_tur, a_id, a_max) VALUES ('KART', 1, 4);
 
 -- A currency's name is the central bank's code: the rates screen (DOVIZFIY) takes a fetched rate
--- by the name.
-INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (1, 'TL', 'Türk Lirası'), (2, 'EUR', 'EUR'), (3, 'USD', 'USD');
+-- by the name. The lira has id 0, the a_did the program writes for "no currency".
+INSERT INTO tbl_doviz (a_id, a_kod, a_adi) VALUES (0, 'TL', 'Türk Lirası'), (2, 'EUR', 'EUR'), (3, 'USD', 'USD');
 INSERT INTO tbl_dovkur (a_tarih, a_did, a_mbsatis, a_spsatis, a_x1satis, a_x2satis) VALUES
   ('2026-01-02', 2, 36.5, 36.6, 36.6, 36.6), ('2026-01-02', 3, 31.2, 31.3, 31.3, 31.3);
 INSERT INTO tbl_kdvkisim (a_id, a_kod, a_adi, a_oran, a_key) VALUES (1, '1', 'KDV %1', 1, 1), (2, '2', 'KDV %10', 10, 2), (3, '3', 'KDV %20', 20, 3);
@@ -60,10 +60,10 @@ INSERT INTO tbl_001_fiyatliste (a_id, a_adi, a_alsat, a_sube_id) VALUES (1, 'Bay
 INSERT INTO tbl_001_fiyatlistedet (a_lid, a_sid, a_fiyat, a_isk1) VALUES (1, 1, 9, 5), (1, 2, 32, 0);
 UPDATE tbl_001_cari SET a_fliste = 1 WHERE a_id = 2;
 
-INSERT INTO tbl_001_01_maxid (a_id, a_adi, a_deger) VALUES (10, 'Satış Faturası', 0), (12, 'Satış İade Faturası', 0),
+INSERT INTO tbl_001_01_maxid (a_id, a_adi, a_deger) VALUES (10, 'Satış Faturası', 0), (12, 'Satış İade Faturası', 0), (15, 'Gönderilen Proforma', 0),
   (23, 'Cari Alacak Dekontu', 0), (24, 'Cari Borç Dekontu', 0), (28, 'Banka Tediye Fişi', 0), (29, 'Kasa Tahsilat Fişi', 0), (30, 'Kasa Tediye Fişi', 0),
   (65, 'Kredi Kartı Satış Bankaya Yatan', 0), (70, 'Perakende Satış Fişi', 0), (72, 'Kasa Virman Fişi', 0),
-  (74, 'Kredi Kartı Alış (Bankadan Ödeme)', 0);
+  (73, 'Taksit Tahsilat Dekontu', 0), (74, 'Kredi Kartı Alış (Bankadan Ödeme)', 0);
 
 INSERT INTO l_sozluk (a_code, a_turkce, a_english, a_german) VALUES (1, 'Uyarı', 'Warning', 'Warnung'),
   (2, 'Bilgi', 'Information', 'Information'), (3, 'Kullanıcı Adı', 'User Name', 'Benutzername');
@@ -83,10 +83,10 @@ UPDATE tbl_001_stok SET a_puan = 10 WHERE a_id = 1;
 INSERT INTO tbl_001_puancari (a_cid, a_tip, a_sira, a_fattur, a_fatid, a_fattar, a_fattutar, a_fatodtur, a_kpuan, a_hpuan, a_kytl, a_hytl, a_bloke)
   VALUES (3, 1, 1, 70, 0, '2026-01-02', 50, 0, 5, 0, 5, 0, 9);
 
--- Printed receipts (dot matrix): the receipt, invoice and return print the rows of fis.sql (a
--- file next to the program; Bfis.sql with merged lines) in a plain 40-column layout: number and
--- date, customer, one line per item (name, quantity, amount), total.
-UPDATE tbl_001_01_maxid SET a_sablon = 'fis.sql' WHERE a_id IN (10, 12, 70);
+-- Printed receipts (dot matrix): the receipt, invoice, return and quotation print the rows of
+-- fis.sql (a file next to the program; Bfis.sql with merged lines) in a plain 40-column layout:
+-- number and date, customer, one line per item (name, quantity, amount), total.
+UPDATE tbl_001_01_maxid SET a_sablon = 'fis.sql' WHERE a_id IN (10, 12, 15, 70);
 INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu) VALUES
   (70, 'A', 1, 1, 20, 'SOL', 'Metin', 'fisno', 0, 40, '0', 0, 2, 0), (70, 'A', 1, 21, 20, 'SAG', 'Tarih', 'Tarih', 0, 40, '0', 0, 2, 0),
   (70, 'A', 2, 1, 40, 'SOL', 'Metin', 'cari', 0, 40, '0', 0, 2, 0),
@@ -95,7 +95,17 @@ INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla,
   (70, 'C', 6, 1, 20, 'SOL', 'Metin', 'Toplam:', 0, 40, '0', 0, 2, 0), (70, 'C', 6, 21, 20, 'SAG', 'Para', 'toplam', 0, 40, '0', 0, 2, 0);
 INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu)
   SELECT T.a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu
-  FROM tbl_001_fisdiz CROSS JOIN (SELECT 10 AS a_id UNION SELECT 12) AS T WHERE tbl_001_fisdiz.a_id = 70;
+  FROM tbl_001_fisdiz CROSS JOIN (SELECT 10 AS a_id UNION SELECT 12 UNION SELECT 15) AS T WHERE tbl_001_fisdiz.a_id = 70;
+-- The instalment receipt (TAKSIT_ODE's Dekont, type 73) prints taksit.sql over the payments it
+-- puts in tbl_gtaktahsil: date and customer, one line per instalment (due date, debt, paid, left),
+-- the total paid.
+UPDATE tbl_001_01_maxid SET a_sablon = 'taksit.sql' WHERE a_id = 73;
+INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu) VALUES
+  (73, 'A', 1, 1, 20, 'SOL', 'Metin', 'Taksit Tahsilatı', 0, 40, '0', 0, 2, 0), (73, 'A', 1, 21, 20, 'SAG', 'Tarih', 'Tarih', 0, 40, '0', 0, 2, 0),
+  (73, 'A', 2, 1, 40, 'SOL', 'Metin', 'cari', 0, 40, '0', 0, 2, 0),
+  (73, 'B', 4, 1, 10, 'SOL', 'Metin', 'vade', 0, 40, '0', 0, 2, 0), (73, 'B', 4, 11, 10, 'SAG', 'Para', 'borc', 0, 40, '0', 0, 2, 0),
+  (73, 'B', 4, 21, 10, 'SAG', 'Para', 'odenen', 0, 40, '0', 0, 2, 0), (73, 'B', 4, 31, 10, 'SAG', 'Para', 'kalan', 0, 40, '0', 0, 2, 0),
+  (73, 'C', 6, 1, 20, 'SOL', 'Metin', 'Toplam:', 0, 40, '0', 0, 2, 0), (73, 'C', 6, 21, 20, 'SAG', 'Para', 'toplam', 0, 40, '0', 0, 2, 0);
 
 -- Shifts: the branch's shift closes by transferring its cash to the head office's main till (no
 -- branch of its own; the branch's till picker lists it).

@@ -33,7 +33,7 @@ Public Class FIS_DIZ
     End Sub
 
     Private Sub B_SIL_Click(sender As Object, e As EventArgs) Handles B_SIL.Click
-        If DGV1.CurrentRow IsNot Nothing Then DGV1.Rows.RemoveAt(DGV1.CurrentRow.Index)
+        If DGV1.CurrentRow IsNot Nothing Then DirectCast(DGV1.CurrentRow.DataBoundItem, DataRowView).Row.Delete()
     End Sub
 
     Private Sub B_KAYIT_Click(sender As Object, e As EventArgs) Handles B_KAYIT.Click

@@ -46,6 +46,12 @@ Public Class Raporlar
         FR.R_TUR = "SQL"
         FR.R_ID = Val(ListBox1.SelectedValue)
         FR.R_DOSYA = NULA(ListBox1.DataSource, ListBox1.SelectedIndex, "a_file")
+        ' FR_Goster deletes an SQL report's layout when it closes, so it gets a copy of the stored one.
+        If IO.File.Exists(ryol & FR.R_DOSYA) Then
+            Dim KOPYA As String = Now.Ticks & "-" & FR.R_DOSYA
+            IO.File.Copy(ryol & FR.R_DOSYA, ryol & KOPYA)
+            FR.R_DOSYA = KOPYA
+        End If
         FR.Show()
     End Sub
 

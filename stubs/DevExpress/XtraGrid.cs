@@ -106,6 +106,7 @@ namespace DevExpress.XtraGrid.Columns
                 : h == HorzAlignment.Center ? DataGridViewContentAlignment.MiddleCenter : DataGridViewContentAlignment.MiddleLeft;
             st.Format = DisplayFormat.FormatString;
             Column.ReadOnly = !OptionsColumn.AllowEdit;
+            View?.FitRows();
         }
     }
 
@@ -229,7 +230,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         int focusedRow = GridControl.InvalidRowHandle;
         GridColumn focusedColumn;
         int rowHeight = -1;
-        bool syncing, setting;
+        bool syncing, setting, committing;
 
         public GridView()
         {
@@ -273,13 +274,17 @@ namespace DevExpress.XtraGrid.Views.Grid
         public int RowHeight
         {
             get => rowHeight;
-            set
-            {
-                rowHeight = value;
-                if (Grid == null || value <= 0) return;
-                Grid.RowTemplate.Height = value;
-                foreach (DataGridViewRow r in Grid.Rows) r.Height = value;
-            }
+            set { rowHeight = value; FitRows(); }
+        }
+
+        // Unset (-1), the rows fit the largest cell font, as the real grid's do: Mono draws no text
+        // in a cell whose font is taller than its row. 22 is DataGridView's own row height.
+        internal void FitRows()
+        {
+            if (Grid == null) return;
+            int h = rowHeight > 0 ? rowHeight : Math.Max(22, Columns.Select(c => c.AppearanceCell.Font?.Height + 4 ?? 0).DefaultIfEmpty().Max());
+            Grid.RowTemplate.Height = h;
+            foreach (DataGridViewRow r in Grid.Rows) r.Height = h;
         }
 
         // Setting clamps to the rows: a handle past the end focuses the last row.
@@ -297,6 +302,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public void SetRowCellValue(int rowHandle, string fieldName, object value)
         {
             if (!IsDataRow(rowHandle) || !list.Table.Columns.Contains(fieldName)) return;
+            CloseEditor();
             setting = true;
             try { list[rowHandle][fieldName] = value ?? DBNull.Value; }
             finally { setting = false; }
@@ -308,6 +314,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         public void AddNewRow()
         {
             if (list == null) return;
+            CloseEditor();
             var row = list.Table.NewRow();
             list.Table.Rows.Add(row);
             for (int i = list.Count - 1; i >= 0; i--)
@@ -316,6 +323,7 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         public void DeleteRow(int rowHandle)
         {
+            CloseEditor();
             if (IsDataRow(rowHandle)) list[rowHandle].Delete();
         }
 
@@ -344,11 +352,22 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         public void DeleteSelectedRows()
         {
+            CloseEditor();
             foreach (var drv in GetSelectedRows().Where(IsDataRow).Select(i => list[i]).ToList()) drv.Delete();
         }
 
         public void BeginInit() { }
         public void EndInit() { }
+
+        // Before code changes the rows, the open cell editor closes as the real grid's does: a typed
+        // value is kept, an untouched editor is left without writing (Mono's grid would write its
+        // text later into whichever row then stands there). Not while the grid itself commits.
+        void CloseEditor()
+        {
+            var g = Grid;
+            if (g == null || committing || !g.IsCurrentCellInEditMode) return;
+            if ((g.EditingControl as IDataGridViewEditingControl)?.EditingControlValueChanged == true) g.EndEdit(); else g.CancelEdit();
+        }
 
         bool IsDataRow(int rowHandle) => list != null && rowHandle >= 0 && rowHandle < list.Count;
 
@@ -365,8 +384,13 @@ namespace DevExpress.XtraGrid.Views.Grid
             g.CellValueChanged += (s, e) =>
             {
                 if (setting || e.RowIndex < 0 || e.ColumnIndex < 0) return;
-                CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(e.RowIndex, ColumnOf(e.ColumnIndex), g[e.ColumnIndex, e.RowIndex].Value));
+                committing = true;
+                try { CellValueChanged?.Invoke(this, new CellValueChangedEventArgs(e.RowIndex, ColumnOf(e.ColumnIndex), g[e.ColumnIndex, e.RowIndex].Value)); }
+                finally { committing = false; }
             };
+            // A value typed into a cell reaches the bound table at once; Mono's grid would keep the
+            // row in edit (its values only proposed) until another row is focused.
+            g.CellEndEdit += (s, e) => { if (IsDataRow(e.RowIndex)) list[e.RowIndex].EndEdit(); };
             g.CellFormatting += (s, e) =>
             {
                 if (e.RowIndex < 0 || RowCellStyle == null) return;

@@ -39,19 +39,9 @@ Public Class AraclarTests
         Return P
     End Function
 
-    ' Waits for a file a child process writes.
-    Private Shared Function Bekle(ByVal Klasor As String, ByVal Desen As String) As String()
-        Dim D As String() = {}
-        For I = 1 To 50
-            D = If(IO.Directory.Exists(Klasor), IO.Directory.GetFiles(Klasor, Desen), D)
-            If D.Length > 0 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Return D
-    End Function
-
-    ' "Matbu tasarım": the return's footer text and the page width are changed and
-    ' saved; the return printed on the dot-matrix printer next follows them.
+    ' "Matbu tasarım": the return's footer text and the page width are changed, its date field's
+    ' row is deleted (Satır Sil), and all is saved; the return printed on the dot-matrix printer
+    ' next follows them.
     <Fact>
     Public Sub Matbu_Tasarimda_Degisen_Satir_Baskiya_Gecer()
         Dim F As New FIS_DIZ
@@ -61,16 +51,21 @@ Public Class AraclarTests
         Dim R = DirectCast(F.DGV1.DataSource, DataTable).Select("a_alan = 'Toplam:'")(0)
         R("a_alan") = "GENEL TOPLAM"
         F.T_EGEN.Text = "30"
+        F.DGV1.CurrentCell = F.DGV1.Rows.Cast(Of DataGridViewRow).First(Function(X) X.Cells("a_alan").Value.ToString = "Tarih").Cells(0)
+        F.B_SIL.PerformClick()
         F.B_KAYIT.PerformClick()
         F.Dispose()
         Fatura_Bas("Dot", 12, 999999, False, True, "")
-        Dim Is_ = Bekle("basilan", "*-1-12-999999.txt")
+        Dim Is_ = Dosya_Bekle("basilan", "*-1-12-999999.txt")
+        Dim Alanlar = Satirlar("SELECT a_alan FROM tbl_001_fisdiz WHERE a_id = 12")
         Dim Basilan = If(Is_.Length > 0, IO.File.ReadAllLines(Is_(0)), Is_)
         For Each D In Is_ : IO.File.Delete(D) : Next
         SQL_KOS("DELETE FROM tbl_001_fisdiz WHERE a_id = 12")
         SQL_KOS("INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu)" &
                 " SELECT 12, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu FROM tbl_001_fisdiz WHERE a_id = 70")
         Assert.Equal("fis.sql 40 8", Onceki)
+        Assert.Equal(7, Alanlar.Length)
+        Assert.DoesNotContain("Tarih", Alanlar)
         Assert.Equal(Yasla("GENEL TOPLAM", 30, "SOL"), Basilan.Last())
         Assert.All(Basilan, Sub(S) Assert.True(S.Length <= 30))
     End Sub
@@ -120,7 +115,7 @@ Public Class AraclarTests
         Dim P = Baslat("sh", "Guncelleme/guncelleme.sh", 8087, Sunucu)
         Dim T As New Tanim
         Cagir(T, "Button10_Click")
-        Dim Acilan = Bekle(IO.Path.Combine(Application.StartupPath, "Guncel"), "surum.txt")
+        Dim Acilan = Dosya_Bekle(IO.Path.Combine(Application.StartupPath, "Guncel"), "surum.txt")
         P.Kill()
         Dim Surum = If(Acilan.Length > 0, IO.File.ReadAllText(Acilan(0)), "")
         IO.File.Delete(IO.Path.Combine(Application.StartupPath, "TelneVik.rar"))

@@ -186,6 +186,17 @@ Friend Module Isleyici
     Friend Function Satirlar(ByVal SQL As String) As String()
         Return SQL_TABLO(SQL).Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray.Select(Function(V) If(TypeOf V Is Date, TTAR.KTAR(V), V)))).ToArray()
     End Function
+
+    ' Waits for a file a child process writes (a print job of the printer stand-in).
+    Friend Function Dosya_Bekle(ByVal Klasor As String, ByVal Desen As String) As String()
+        Dim D As String() = {}
+        For I = 1 To 50
+            D = If(IO.Directory.Exists(Klasor), IO.Directory.GetFiles(Klasor, Desen), D)
+            If D.Length > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return D
+    End Function
 End Module
 
 ' Answers the dialogs the code opens: ShowDialog runs a message loop on this thread, so a

@@ -44,8 +44,9 @@ Public Class RaporTests
 
     ' Without vardiya.dat the OFFLINE program refuses the first shift. The back office opens it;
     ' Vardiya Aç takes it over with 100 in till 1, a sale of 10 runs in it, and Vardiya Kapat
-    ' counts 110, leaves 50 and sends the rest to the main till (K00), prints the close and opens
-    ' the next shift.
+    ' counts 110, leaves 50 (typed into the cells) and sends the rest to the main till (K00,
+    ' picked with the code cell's "..." while its editor is open), prints the close with the
+    ' amounts and opens the next shift.
     <Fact>
     Public Sub Vardiya_Devralinir_Satilir_Kapanir_Sonraki_Acilir()
         SQL_KOS("UPDATE tbl_001_vardiya SET a_durum = 'K' WHERE a_durum = 'A'")
@@ -71,30 +72,42 @@ Public Class RaporTests
         Dim Fis = Sat()
         Y.Cevaplar("VardiyaKapat") = Sub(F)
                                          Dim V = DirectCast(F, VardiyaKapat)
-                                         V.DGV1.GridView1.SetRowCellValue(0, "a_kasatutar", 110)
-                                         V.DGV1.GridView1.SetRowCellValue(0, "a_kalantutar", 50)
-                                         V.DGV1.GridView1.SetRowCellValue(0, "a_kasa_kod", "K00")
+                                         Dim G = DirectCast(V.DGV1.GridControl1.Controls(0), DataGridView)
+                                         For Each Hucre In {"a_kasatutar 110", "a_kalantutar 50"}
+                                             G.CurrentCell = G(G.Columns(Hucre.Split(" "c)(0)).Index, 0)
+                                             G.BeginEdit(True)
+                                             G.EditingControl.Text = Hucre.Split(" "c)(1)
+                                             G.EndEdit()
+                                         Next
+                                         Dim Dugme = G.Columns("a_kasa_kod")
+                                         G.CurrentCell = G(Dugme.Index, 0)
+                                         G.BeginEdit(True)
+                                         GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(G,
+                                             {New DataGridViewCellMouseEventArgs(Dugme.Index, 0, Dugme.Width - 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                                         G.EndEdit()
                                          V.SimpleButton2.PerformClick()
                                          V.SimpleButton1.PerformClick()
                                          V.SimpleButton6.PerformClick()
                                      End Sub
+        Y.Cevaplar("Kartlar") = Sub(F) DirectCast(F, Kartlar).Button2.PerformClick()
         Cagir(A, "Btn_VardiyaKapat_Click")
         Dim Rapor = Acik(Of FR_Goster)()
         A.Dispose()
         TahsilatTests.Sil(Fis)
-        Assert.Equal({"MessageBoxForm", "VardiyaAc", "MessageBoxForm", "VardiyaKapat", "MessageBoxForm"}, Y.Gorulen)
+        Assert.Equal({"MessageBoxForm", "VardiyaAc", "MessageBoxForm", "VardiyaKapat", "Kartlar", "MessageBoxForm"}, Y.Gorulen)
         Assert.Equal({"K 1", "A "}, Satirlar("SELECT a_durum, a_uid FROM tbl_001_vardiya WHERE a_id IN (" & Id & ", " & Id + 1 & ") ORDER BY a_id"))
         Assert.Equal({"1 100 0"}, Satirlar("SELECT a_kasa_id, a_acilisgtutar, a_acilisbtutar FROM tbl_001_vardiyaacilis WHERE a_var_id = " & Id & " AND a_kasa_id = 1"))
         Assert.Equal({"1 100 10 110 110 60 50 50 0 2"}, Satirlar("SELECT a_kasa_id, a_acilisgtutar, a_islemtutar, a_mevcuttutar, a_kapanisgtutar, a_gonderilentutar, a_kalantutar, a_hkalantutar, a_fark, a_dkasa_id FROM tbl_001_vardiyakapanis WHERE a_var_id = " & Id))
         Assert.Equal({"72 V 1 110", "72 V 2 50", "30 C 1 110", "30 C 2 50", "29 G 2 110", "29 G 1 50"},
             Satirlar("SELECT a_tur, a_gc, a_kasa_id, a_mebla FROM tbl_001_01_nakitgc WHERE a_islemno IN ('V - " & Id & "', 'V-T-" & Id & "') ORDER BY a_tur DESC, a_id"))
         Assert.Equal(CStr(Id + 1), File.ReadAllText("vardiya.dat").Trim())
-        Assert.Equal({"Raporlar/vkapat.frx", "Şirket Kasası"}, {Rapor.Label1.Text, Rapor.R_VERI1.Rows(0)("a_kasa_adi")})
+        Assert.Equal({"Raporlar/vkapat.frx", "110 50 2 Şirket Kasası"}, {Rapor.Label1.Text, String.Join(" ", {"a_kasatutar", "a_kalantutar", "a_kasa_id", "a_kasa_adi"}.Select(Function(K) Rapor.R_VERI1.Rows(0)(K, DataRowVersion.Current)))})
         VARDIYAID = 0
     End Sub
 
-    ' Raporlar's receipt list: today's sale is listed (not from tomorrow on), and reprinting it on
-    ' the dot-matrix printer (lines not merged) hands its lines to the printer stand-in.
+    ' Raporlar's receipt list: today's sale is listed (not from tomorrow on) with its cash payment,
+    ' and reprinting it on the dot-matrix printer (lines not merged) hands its lines to the printer
+    ' stand-in.
     <Fact>
     Public Sub Fis_Listesi_Tarihle_Listelenir_Ve_Yeniden_Basilir()
         Dim Id = Sat()
@@ -108,6 +121,7 @@ Public Class RaporTests
         Dim L = Acik(Of Rapor_Liste)()
         Dim Satir = Enumerable.Range(0, L.XGrid1.Rows.Count).Single(Function(I) L.XGrid1.X_NULN(I, "a_tur") = 70 AND L.XGrid1.X_NULN(I, "a_id") = Id)
         L.XGrid1.X_Secili_Satir = Satir
+        Dim Odemeler = Enumerable.Range(0, L.XGrid3.Rows.Count).Select(Function(I) String.Join(" ", {"a_evrak", "a_tutar", "Ref_Adi"}.Select(Function(K) L.XGrid3.X_NULA(I, K)))).ToArray()
         Cagir(L, "SimpleButton2_Click")
         L.Dot_Bas.Checked = True : L.Laz_Bas.Checked = False : L.CheckBox2.Checked = False
         Cagir(L, "SimpleButton3_Click")
@@ -121,11 +135,13 @@ Public Class RaporTests
         For Each D In Is_ : File.Delete(D) : Next
         TahsilatTests.Sil(Id)
         Assert.Equal(0, Yarin)
+        Assert.Equal({"Kasa Tahsil 10 Merkez Kasa"}, Odemeler)
         Assert.Equal(Yasla("Ekmek", 20, "SOL") & Yasla("1", 5, "SAG") & Yasla("10.00", 15, "SAG"), Basilan(3))
     End Sub
 
     ' The saved report Stok Listesi runs with its criterion (first group Gıda); its Kriter button
-    ' opens Fr_Kriter, and the criterion changed there (İçecek) runs the report again.
+    ' opens Fr_Kriter, and the criterion changed there (İçecek) runs the report again. Kapat
+    ' deletes the viewer's copy of the layout and leaves the stored one.
     <Fact>
     Public Sub Kayitli_Rapor_Kriteriyle_Calisir()
         Dim R As New Raporlar
@@ -141,11 +157,14 @@ Public Class RaporTests
                                   End Sub
         G.Button6.PerformClick()
         Dim Icecek = G.R_VERI.Rows.Cast(Of DataRow).Select(Function(X) X("a_kod")).ToArray()
+        Dim Kopya = G.Label1.Text
+        G.Button2.PerformClick()
         SQL_KOS("UPDATE tbl_fr_rapkr SET a_deg1 = 'Gıda' WHERE a_id = 1")
         Assert.Equal({"S001", "S002"}, Gida)
         Assert.Equal({"Fr_Kriter"}, Y.Gorulen)
         Assert.Equal({"S003"}, Icecek)
-        Assert.Equal("Raporlar/r_stok.frx", G.Label1.Text)
+        Assert.Equal({True, False}, {File.Exists("Raporlar/r_stok.frx"), File.Exists(Kopya)})
+        Assert.EndsWith("-r_stok.frx", Kopya)
     End Sub
 
     ' The back office changes the price of Maden Suyu (15 to 17.5): the next tick of Ana's price

@@ -55,14 +55,19 @@ Public Class SatisTests
         Assert.Equal("27.00", S.Label5.Text)
     End Sub
 
+    ' The line is voided while its name cell's editor is open: the void is logged, the line goes,
+    ' and the next line keeps its own name when the grid's editing ends.
     <Fact>
     Public Sub Urun_Iptali_Secili_Satiri_Kaydeder_Ve_Siler()
         Okut("1", "8690000000012")
         Okut("1", "8690000000043")
-        S.XGrid1.X_Secili_Satir = 1
+        Dim G = DirectCast(S.XGrid1.GridControl1.Controls(0), DataGridView)
+        G.CurrentCell = G(G.Columns.Cast(Of DataGridViewColumn).First(Function(K) K.DataPropertyName = "a_adi").Index, 0)
+        G.BeginEdit(True)
         Cagir("UrunIptal")
-        Assert.Equal(4L, NULN(SQL_TABLO("SELECT a_stok_id FROM jet_kaylog ORDER BY a_id DESC"), 0, "a_stok_id"))
-        Assert.Equal("Ekmek", NULA(S.XGrid1, 0, "a_adi"))
+        G.EndEdit()
+        Assert.Equal(1L, NULN(SQL_TABLO("SELECT a_stok_id FROM jet_kaylog ORDER BY a_id DESC"), 0, "a_stok_id"))
+        Assert.Equal("Defter", NULA(S.XGrid1, 0, "a_adi"))
         Assert.Equal(1, S.XGrid1.Rows.Count)
     End Sub
 
@@ -93,20 +98,28 @@ Public Class SatisTests
     End Sub
 
     ' "Teklif Yaz" writes the sale as a type 15 document with its lines, unapproved: no stock
-    ' moves, and the sale stays on screen.
+    ' moves, and the sale stays on screen. With the dot-matrix printer on it prints its lines.
     <Fact>
     Public Sub Teklif_Satirlariyla_Yazilir_Stok_Oynamaz()
         Okut("2", "8690000000012")
         Okut("1", "8690000000036")
         Dim Stok = Function() NULD(SQL_TABLO("SELECT a_kalan FROM tbl_001_stokdeg WHERE a_ambid = 1 AND a_id = 1"), 0, "a_kalan")
         Dim Once = Stok()
+        Dim Klasor = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(IO.Path.GetDirectoryName(GetType(SatisTests).Assembly.Location))
+        PRM_YAZICIDOT = True
         Using Y As New Yanitlayici
             S.btn_TeklifYaz.PerformClick()
         End Using
+        PRM_YAZICIDOT = False
         Dim Id = NULN(SQL_TABLO("SELECT MAX(a_id) AS M FROM tbl_001_01_stkhmas WHERE a_tur = 15"), 0, "M")
         Dim Baslik = SQL_TABLO("SELECT a_cari_id, a_tuttop FROM tbl_001_01_stkhmas WHERE a_tur = 15 AND a_id = " & Id)
         Dim Satirlar = SQL_TABLO("SELECT a_stok_id, a_mik FROM tbl_001_01_stkhdet WHERE a_tur = 15 AND a_id = " & Id & " ORDER BY a_sira")
         Dim Kesin = NULN(SQL_TABLO("SELECT a_kesin FROM tbl_001_01_stkcmas WHERE a_tur = 15 AND a_id = " & Id), 0, "a_kesin")
+        Dim Is_ = Dosya_Bekle("basilan", "*-1-15-" & Id & ".txt")
+        Dim Basilan = If(Is_.Length > 0, IO.File.ReadAllLines(Is_(0)), Is_)
+        For Each D In Is_ : IO.File.Delete(D) : Next
+        IO.Directory.SetCurrentDirectory(Klasor)
         For Each T In {"stkhdet", "stkhmas", "stkcmas"}
             SQL_KOS("DELETE FROM tbl_001_01_" & T & " WHERE a_tur = 15 AND a_id = " & Id)
         Next
@@ -116,6 +129,7 @@ Public Class SatisTests
         Assert.Equal(0L, Kesin)
         Assert.Equal(Once, Stok())
         Assert.Equal(2, S.XGrid1.Rows.Count)
+        Assert.Equal(Yasla("Maden Suyu", 20, "SOL") & Yasla("1", 5, "SAG") & Yasla("15.00", 15, "SAG"), Basilan(4))
     End Sub
 
     ' The group panel: a group button opens its items, an item's button rings it up.

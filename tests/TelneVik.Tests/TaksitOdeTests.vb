@@ -66,9 +66,9 @@ Public Class TaksitOdeTests
     End Function
 
     ' Cari_Tahsilat's "Taksit Tahsilatı" opens TAKSIT_ODE on the settings' till; Ayşe Kaya pays 40
-    ' of her first instalment in cash and all of the second by bank, the receipt goes to the
-    ' printer stand-in, "İptal" on the second instalment takes its payment back, and Çıkış ends the
-    ' dialog leaving Cari_Tahsilat usable.
+    ' of her first instalment in cash and all of the second by bank, the receipt and the dot-matrix
+    ' voucher (Dekont) go to the printer stand-in, "İptal" on the second instalment takes its
+    ' payment back, and Çıkış ends the dialog leaving Cari_Tahsilat usable.
     <Fact>
     Public Sub Taksit_Kismen_Ve_Tamamen_Odenir_Odeme_Iptal_Edilir()
         Dim Hata As Exception = Nothing, Kasa = "", Odeme As String() = Nothing, Iptal As String() = Nothing
@@ -82,6 +82,7 @@ Public Class TaksitOdeTests
                                            Ode(T, 1, 100)
                                            Odeme = Durum()
                                            T.Button7.PerformClick()
+                                           T.Button18.PerformClick()
                                            T.XGrid1.X_Secili_Satir = 1 : T.XGrid1.GridControl1.ContextMenu.MenuItems(0).PerformClick() : T.DG1.Select(0) : T.Button5.PerformClick()
                                            Iptal = Durum()
                                        Catch ex As Exception
@@ -101,7 +102,9 @@ Public Class TaksitOdeTests
             Threading.Thread.Sleep(100)
         Next
         Dim Fis = If(Basilan.Length > 0, IO.File.ReadAllLines(Basilan(0)), Basilan)
-        For Each D In Basilan : IO.File.Delete(D) : Next
+        Dim Dekontlar = Dosya_Bekle("basilan", "*-1-73-1.txt")
+        Dim Dekont = If(Dekontlar.Length > 0, IO.File.ReadAllLines(Dekontlar(0)), Dekontlar)
+        For Each D In Basilan.Concat(Dekontlar) : IO.File.Delete(D) : Next
         Assert.Null(Hata)
         Assert.Equal("Merkez Kasa", Kasa)
         Assert.True(Acik)
@@ -109,6 +112,7 @@ Public Class TaksitOdeTests
         Assert.Equal({"0 40 60 | 1 0 100 | 2 0 100", "0 1 40 29", "29 40"}, Iptal)
         Assert.Contains("Musteri Adi   : Ayse Kaya", Fis)
         Assert.Contains(Fis, Function(S) S.StartsWith("    0 " & TTAR.KTAR(Today)) And S.EndsWith(" 40.00         60.00 TL"))
+        Assert.Equal({"Ayse Kaya", TTAR.KTAR(Today) & "    100.00     40.00     60.00", TTAR.KTAR(Today.AddMonths(1)) & "    100.00    100.00         0"}, {Dekont(1).Trim(), Dekont(3), Dekont(4)})
     End Sub
 
     ' Picking a customer with a warning note on one of his documents (no screen of this program
