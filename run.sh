@@ -14,6 +14,7 @@ install_packages() {
   [ -e /usr/lib/mono/gac/System.Windows.Forms ] || need+=(libmono-system-windows-forms4.0-cil)
   command -v xvfb-run >/dev/null || need+=(xvfb xauth)
   command -v xdotool >/dev/null || need+=(xdotool)
+  command -v setxkbmap >/dev/null || need+=(x11-xkb-utils)
   command -v socat >/dev/null || need+=(socat)
   command -v python3 >/dev/null || need+=(python3)
   command -v dotnet >/dev/null || { echo "the .NET SDK (dotnet) is needed"; exit 1; }
@@ -45,9 +46,10 @@ run_tests() {
     [ -f "$d/bin/Debug/net48/$n.dll" ] && dlls+=("$d/bin/Debug/net48/$n.dll")
   done
   out=$(mktemp)
-  # -noreset: a client that leaves (libgdiplus, xdotool) would make Xvfb reset, and on a busy
-  # machine the next connection can come while it resets and find no display.
-  xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" mono "$runner" "${dlls[@]}" -parallel none -noappdomain 2>&1 | tee "$out"
+  # -noreset: a client that leaves (libgdiplus, xdotool, setxkbmap) would make Xvfb reset, and on
+  # a busy machine the next connection can come while it resets and find no display. The X
+  # server has the shop's Turkish keyboard layout, where SendKeys finds Ü, Ö and Ç.
+  xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" sh -c 'setxkbmap tr; exec "$@"' sh mono "$runner" "${dlls[@]}" -parallel none -noappdomain 2>&1 | tee "$out"
   local status=${PIPESTATUS[0]}
   while read -r t e f s; do
     passed=$((passed + t - e - f - s)); failed=$((failed + e + f))
@@ -81,7 +83,9 @@ start_program() {
   [ -n "${DISPLAY:-}" ] && exec mono TelneVik.exe
   # A bare X server has no window manager; without one Mono's SendKeys (on-screen keypads) types nothing.
   command -v openbox >/dev/null || { apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends openbox >/dev/null; }
-  exec xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'openbox >/dev/null 2>&1 & exec mono TelneVik.exe'
+  # A shop in Turkey types on a Turkish keyboard: the X server gets that layout, where Mono's
+  # SendKeys (the note keyboard) finds Ü, Ö and Ç (-noreset keeps it after setxkbmap leaves).
+  exec xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" sh -c 'setxkbmap tr; openbox >/dev/null 2>&1 & exec mono TelneVik.exe'
 }
 
 case "${1:-}" in

@@ -248,4 +248,23 @@ Public Class klavyenumpadsiz
         ' later.
         Me.Hide()
     End Sub
+
+    ''' <summary>
+    ''' Mono's SendKeys cannot send a character above U+00FF (its X11 key table has 256 entries and
+    ''' throws), so Ş, Ğ and İ go straight into the focused text box, as typing them would; every
+    ''' other key goes to the framework's SendKeys, which finds it on the X server's Turkish layout.
+    ''' </summary>
+    Private Class SendKeys
+        Public Shared Sub Send(ByVal Tuslar As String)
+            If AscW(Tuslar) <= 255 Then
+                Global.System.Windows.Forms.SendKeys.Send(Tuslar)
+                Exit Sub
+            End If
+            Dim C As Control = Form.ActiveForm
+            Do While TypeOf C Is ContainerControl AndAlso DirectCast(C, ContainerControl).ActiveControl IsNot Nothing
+                C = DirectCast(C, ContainerControl).ActiveControl
+            Loop
+            If TypeOf C Is TextBoxBase Then DirectCast(C, TextBoxBase).SelectedText = Tuslar
+        End Sub
+    End Class
 End Class

@@ -297,9 +297,9 @@ Public Class TahsilatTests
         Assert.Equal({"1", " 1000"}, Alinan)
     End Sub
 
-    ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A" key is
-    ' clicked with the mouse (xdotool, which also gives the window the input focus, as a window
-    ' manager would): the focus stays in the note and the letter is typed there.
+    ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A", "Ü" and
+    ' "Ş" keys are clicked with the mouse (xdotool, which also gives the window the input focus, as
+    ' a window manager would): the focus stays in the note and the letters are typed there.
     <Fact>
     Public Sub Not_Kutusu_Klavyesi_Nota_Yazar()
         Dim T = Tahsilat_Ac()
@@ -308,12 +308,13 @@ Public Class TahsilatTests
         T.TextBox2.Metin.Focus()
         Bekle()
         Assert.True(T.Klavyenumpadsiz1.Visible)
-        Dim A = T.Klavyenumpadsiz1.BTA
-        Dim P = A.PointToScreen(New Drawing.Point(A.Width \ 2, A.Height \ 2))
-        Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
-        Bekle()
+        For Each Tus In {T.Klavyenumpadsiz1.BTA, T.Klavyenumpadsiz1.BTU1, T.Klavyenumpadsiz1.BTS1}
+            Dim P = Tus.PointToScreen(New Drawing.Point(Tus.Width \ 2, Tus.Height \ 2))
+            Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
+            Bekle()
+        Next
         Assert.True(T.TextBox2.Metin.Focused)
-        Assert.Equal("A", T.TextBox2.Metin.Text)
+        Assert.Equal("AÜŞ", T.TextBox2.Metin.Text)
         T.Dispose()
     End Sub
 
