@@ -71,7 +71,8 @@ Partial Public Class Cari_Tahsilat
             Dim KART As New Kartlar
             KART.KTUR = "DOVIZ"
             KART.ShowDialog()
-            If KART.K_ID > 0 Then Label4.Tag = KART.K_ID : Label4.Text = KART.K_AD
+            ' A choice has a name (the lira's id is 0); closing leaves K_AD empty.
+            If KART.K_AD <> "" Then Label4.Tag = KART.K_ID : Label4.Text = KART.K_AD
             KART.Dispose()
         End If
         Label5.Text = "Kur : " & doviz_kuru(Val(Label4.Tag), TTAR.TARIH)
