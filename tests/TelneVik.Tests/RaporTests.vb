@@ -125,12 +125,7 @@ Public Class RaporTests
         Cagir(L, "SimpleButton2_Click")
         L.Dot_Bas.Checked = True : L.Laz_Bas.Checked = False : L.CheckBox2.Checked = False
         Cagir(L, "SimpleButton3_Click")
-        Dim Is_ As String() = {}
-        For I = 1 To 50
-            Is_ = If(Directory.Exists("basilan"), Directory.GetFiles("basilan", "*-1-70-" & Id & ".txt"), Is_)
-            If Is_.Length > 0 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        Dim Is_ = Dosya_Bekle("basilan", "*-1-70-" & Id & ".txt")
         Dim Basilan = If(Is_.Length > 0, File.ReadAllLines(Is_(0)), Is_)
         For Each D In Is_ : File.Delete(D) : Next
         TahsilatTests.Sil(Id)

@@ -251,12 +251,7 @@ Public Class TahsilatTests
         T.CheckBox1.Checked = True : T.Dot_Bas.Checked = True : T.Laz_Bas.Checked = False
         Cagir(T, "Label8_Click")
         Dim Id = Onayla(T)
-        Dim Is_ As String() = {}
-        For I = 1 To 50
-            Is_ = If(IO.Directory.Exists("basilan"), IO.Directory.GetFiles("basilan", "*-1-70-" & Id & ".txt"), Is_)
-            If Is_.Length > 0 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        Dim Is_ = Dosya_Bekle("basilan", "*-1-70-" & Id & ".txt")
         Dim Basilan = If(Is_.Length > 0, IO.File.ReadAllLines(Is_(0)), Is_)
         For Each D In Is_ : IO.File.Delete(D) : Next
         Sil(Id)

@@ -95,12 +95,7 @@ Public Class TaksitOdeTests
         C.Button4.PerformClick()
         Dim Acik = C.Enabled
         C.Dispose()
-        Dim Basilan As String() = {}
-        For I = 1 To 50
-            Basilan = If(IO.Directory.Exists("basilan"), IO.Directory.GetFiles("basilan", "*-OUT.TXT"), Basilan)
-            If Basilan.Length > 0 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        Dim Basilan = Dosya_Bekle("basilan", "*-OUT.TXT")
         Dim Fis = If(Basilan.Length > 0, IO.File.ReadAllLines(Basilan(0)), Basilan)
         Dim Dekontlar = Dosya_Bekle("basilan", "*-1-73-1.txt")
         Dim Dekont = If(Dekontlar.Length > 0, IO.File.ReadAllLines(Dekontlar(0)), Dekontlar)
