@@ -442,8 +442,11 @@ namespace DevExpress.XtraGrid.Views.Grid
             SetFocus(focusedRow, focusedColumn, false);
         }
 
-        // The grid may still be updating its rows here, so only the view's focus is clamped.
-        void ListChanged(object sender, ListChangedEventArgs e) => SetFocus(focusedRow, focusedColumn, true);
+        // The grid may still be updating its rows here, so only the view's focus is clamped. A row
+        // deleted above the focused one moves the focus up with its row, as in the real grid (Mono's
+        // grid moves its current cell to the row below before it removes the focused row).
+        void ListChanged(object sender, ListChangedEventArgs e) =>
+            SetFocus(e.ListChangedType == ListChangedType.ItemDeleted && e.NewIndex < focusedRow ? focusedRow - 1 : focusedRow, focusedColumn, true);
 
         GridColumn ColumnOf(int columnIndex) => columnIndex < 0 ? null : Columns.FirstOrDefault(c => c.Column.Index == columnIndex && c.Column.DataGridView == Grid);
 

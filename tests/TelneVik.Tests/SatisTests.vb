@@ -71,6 +71,25 @@ Public Class SatisTests
         Assert.Equal(1, S.XGrid1.Rows.Count)
     End Sub
 
+    ' After a void the line that took its place is the focused one: its name edited, a second void
+    ' logs and removes it, not the line below.
+    <Fact>
+    Public Sub Ikinci_Iptal_Yerine_Gelen_Satiri_Siler()
+        For Each B In {"8690000000036", "8690000000043", "8690000000012", "8690000000029"} : Okut("1", B) : Next
+        Dim G = DirectCast(S.XGrid1.GridControl1.Controls(0), DataGridView)
+        Dim Ad = G.Columns.Cast(Of DataGridViewColumn).First(Function(K) K.DataPropertyName = "a_adi").Index
+        G.CurrentCell = G(Ad, 1)
+        G.BeginEdit(True)
+        Cagir("UrunIptal")
+        G.CurrentCell = G(Ad, 1)
+        G.BeginEdit(True)
+        G.EditingControl.Text = "abc"
+        Cagir("UrunIptal")
+        Dim Kayit = SQL_TABLO("SELECT a_stok_id FROM jet_kaylog ORDER BY a_id DESC")
+        Assert.Equal({1L, 4L}, {0, 1}.Select(Function(I) NULN(Kayit, I, "a_stok_id")).ToArray())
+        Assert.Equal({"Maden Suyu", "Süt 1 L"}, {0, 1}.Select(Function(I) NULA(S.XGrid1, I, "a_adi")).ToArray())
+    End Sub
+
     ' A voided line's number is not given again: after the first line goes, the next is 3.
     <Fact>
     Public Sub Iptalden_Sonra_Satir_Numarasi_Tekrarlanmaz()
