@@ -321,10 +321,18 @@ namespace DevExpress.XtraGrid.Views.Grid
                 if (list[i].Row == row) { SetFocus(i, focusedColumn, false); break; }
         }
 
+        // Mono's grid keeps only its current cell selected when a row goes; the real grid's selection
+        // stays with its rows, whose handles below the deleted one move up by one.
         public void DeleteRow(int rowHandle)
         {
             CloseEditor();
-            if (IsDataRow(rowHandle)) list[rowHandle].Delete();
+            if (!IsDataRow(rowHandle)) return;
+            var kept = Grid?.SelectedCells.Cast<DataGridViewCell>().Where(c => c.RowIndex != rowHandle)
+                .Select(c => (c.ColumnIndex, Row: c.RowIndex > rowHandle ? c.RowIndex - 1 : c.RowIndex)).ToList();
+            list[rowHandle].Delete();
+            if (kept == null || !OptionsSelection.MultiSelect) return;
+            Grid.ClearSelection();
+            foreach (var (column, row) in kept) if (row < Grid.Rows.Count) Grid[column, row].Selected = true;
         }
 
         // Only with OptionsSelection.MultiSelect; otherwise the focused row is the selection.
@@ -418,6 +426,18 @@ namespace DevExpress.XtraGrid.Views.Grid
             {
                 if (e.RowIndex >= 0 && e.ColumnIndex >= 0 && ColumnOf(e.ColumnIndex)?.ColumnEdit is RepositoryItemButtonEdit be
                     && e.X >= g.Columns[e.ColumnIndex].Width - 18) be.OnButtonClick(this);
+            };
+            // Ctrl+click adds the cell to the selection or takes it out, as in the real grid. Mono's
+            // grid, bound to a list, first moves the list's position, which selects the new current
+            // cell alone, and then switches the clicked cell: the rest of the selection was lost.
+            List<DataGridViewCell> kept = null;
+            g.MouseDown += (s, e) => kept = (Control.ModifierKeys & Keys.Control) != 0 && g.MultiSelect ? g.SelectedCells.Cast<DataGridViewCell>().ToList() : null;
+            g.CellMouseDown += (s, e) =>
+            {
+                if (kept == null) return;
+                g.ClearSelection();
+                foreach (var c in kept) c.Selected = true;
+                kept = null;
             };
             g.KeyDown += (s, e) => KeyDown?.Invoke(this, e);
             g.Click += (s, e) => Click?.Invoke(this, e);

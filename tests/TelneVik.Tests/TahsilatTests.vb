@@ -314,7 +314,7 @@ Public Class TahsilatTests
     End Sub
 
     ' Lets the X server's focus and mouse events arrive.
-    Private Shared Sub Bekle()
+    Friend Shared Sub Bekle()
         For I = 1 To 20
             Application.DoEvents()
             Threading.Thread.Sleep(10)

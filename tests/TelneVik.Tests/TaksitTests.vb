@@ -86,4 +86,39 @@ Public Class TaksitTests
         T.Dispose()
         Assert.Equal({15, 30, 45, 60}.Select(Function(G, I) G & " " & TTAR.KTAR(Today.AddDays(G)) & " " & If(I = 3, 18, 14)).ToArray(), Plan)
     End Sub
+
+    ' Satırı Sil with the first and the last of four unpaid instalments selected (a click on the
+    ' first's date, Ctrl and a click on the last's, with the mouse through xdotool) removes both;
+    ' the two between stay.
+    <Fact>
+    Public Sub Satiri_Sil_Secili_Iki_Taksiti_Siler()
+        Dim T As New TAKSIT With {.EV_TARIH = TTAR.TARIH}
+        T.L_BORC_TOPLAMI.Text = "92.00"
+        T.Show()
+        T.TN_TakSay.TextBox1.Text = "4" : Cagir(T, "TN_TakSay_xEYAZ_LostFocus")
+        T.Button1.PerformClick()
+        Dim Tarihler = Function() Enumerable.Range(0, T.XGrid1.RowCount).Select(Function(I) TTAR.KTAR(T.XGrid1.X_NULA(I, "a_ttarih"))).ToArray()
+        Dim Once = Tarihler()
+        Dim G = T.XGrid1.GridControl1.Controls.OfType(Of DataGridView).Single()
+        Dim Tarih = G.Columns.Cast(Of DataGridViewColumn).Single(Function(K) K.DataPropertyName = "a_ttarih").Index
+        Dim Tikla = Sub(Satir As Integer)
+                        Dim R = G.GetCellDisplayRectangle(Tarih, Satir, False)
+                        Dim P = G.PointToScreen(New Drawing.Point(R.X + R.Width \ 2, R.Y + R.Height \ 2))
+                        Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
+                        TahsilatTests.Bekle()
+                    End Sub
+        Process.Start("xdotool", "windowfocus --sync " & T.Handle.ToInt64).WaitForExit()
+        TahsilatTests.Bekle()
+        Tikla(0)
+        ' Ctrl goes down, and the form sees it, before the second click; the form sees it go up.
+        Process.Start("xdotool", "keydown ctrl").WaitForExit()
+        TahsilatTests.Bekle()
+        Tikla(3)
+        Process.Start("xdotool", "keyup ctrl").WaitForExit()
+        TahsilatTests.Bekle()
+        T.Button5.PerformClick()
+        Dim Kalan = Tarihler()
+        T.Dispose()
+        Assert.Equal({Once(1), Once(2)}, Kalan)
+    End Sub
 End Class
