@@ -327,10 +327,10 @@ namespace DevExpress.XtraGrid.Views.Grid
         {
             CloseEditor();
             if (!IsDataRow(rowHandle)) return;
-            var kept = Grid?.SelectedCells.Cast<DataGridViewCell>().Where(c => c.RowIndex != rowHandle)
-                .Select(c => (c.ColumnIndex, Row: c.RowIndex > rowHandle ? c.RowIndex - 1 : c.RowIndex)).ToList();
+            var kept = OptionsSelection.MultiSelect ? Grid?.SelectedCells.Cast<DataGridViewCell>().Where(c => c.RowIndex != rowHandle)
+                .Select(c => (c.ColumnIndex, Row: c.RowIndex > rowHandle ? c.RowIndex - 1 : c.RowIndex)).ToList() : null;
             list[rowHandle].Delete();
-            if (kept == null || !OptionsSelection.MultiSelect) return;
+            if (kept == null) return;
             Grid.ClearSelection();
             foreach (var (column, row) in kept) if (row < Grid.Rows.Count) Grid[column, row].Selected = true;
         }

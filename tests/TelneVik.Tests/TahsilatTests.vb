@@ -304,13 +304,17 @@ Public Class TahsilatTests
         Bekle()
         Assert.True(T.Klavyenumpadsiz1.Visible)
         For Each Tus In {T.Klavyenumpadsiz1.BTA, T.Klavyenumpadsiz1.BTU1, T.Klavyenumpadsiz1.BTS1}
-            Dim P = Tus.PointToScreen(New Drawing.Point(Tus.Width \ 2, Tus.Height \ 2))
-            Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
-            Bekle()
+            Tikla(Tus.PointToScreen(New Drawing.Point(Tus.Width \ 2, Tus.Height \ 2)))
         Next
         Assert.True(T.TextBox2.Metin.Focused)
         Assert.Equal("AÜŞ", T.TextBox2.Metin.Text)
         T.Dispose()
+    End Sub
+
+    ' A mouse click at a point of the screen (xdotool), and its events let arrive.
+    Friend Shared Sub Tikla(ByVal P As Drawing.Point)
+        Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
+        Bekle()
     End Sub
 
     ' Lets the X server's focus and mouse events arrive.

@@ -103,9 +103,7 @@ Public Class TaksitTests
         Dim Tarih = G.Columns.Cast(Of DataGridViewColumn).Single(Function(K) K.DataPropertyName = "a_ttarih").Index
         Dim Tikla = Sub(Satir As Integer)
                         Dim R = G.GetCellDisplayRectangle(Tarih, Satir, False)
-                        Dim P = G.PointToScreen(New Drawing.Point(R.X + R.Width \ 2, R.Y + R.Height \ 2))
-                        Process.Start("xdotool", "mousemove --sync " & P.X & " " & P.Y & " click 1").WaitForExit()
-                        TahsilatTests.Bekle()
+                        TahsilatTests.Tikla(G.PointToScreen(New Drawing.Point(R.X + R.Width \ 2, R.Y + R.Height \ 2)))
                     End Sub
         Process.Start("xdotool", "windowfocus --sync " & T.Handle.ToInt64).WaitForExit()
         TahsilatTests.Bekle()
