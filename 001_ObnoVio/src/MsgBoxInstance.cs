@@ -34,7 +34,7 @@ namespace ObnoVio
 
         public object Call(string name)
         {
-            return Call(name, null);
+            return Call(name, new object[4]);
         }
     }
 }
