@@ -221,7 +221,7 @@ namespace ObnoVio
                     uint nInvoiceTotalAmount = ticket.TotalReceiptAmount + ticket.KatkiPayiAmount;
                     if (ticket.KasaAvansAmount != 0) nInvoiceTotalAmount = ticket.KasaAvansAmount;
                     else if (ticket.invoiceAmount != 0) nInvoiceTotalAmount = ticket.invoiceAmount;
-                    if (ticket.TotalReceiptAmount >= nInvoiceTotalAmount)
+                    if (ticket.TotalReceiptReversedPayment >= nInvoiceTotalAmount)
                     {
                         retVal = GMPSmartDLL.FP3_PrintTotalsAndPayments(CurrentInterface, GetTransactionHandle(CurrentInterface), TIMEOUT_DEFAULT); //Print ticket totals and payments
                         if (retVal != (uint)SybenoTanimKodu.TRAN_RESULT_OK && retVal != (uint)SybenoTanimKodu.RESUME)
@@ -495,6 +495,9 @@ namespace ObnoVio
 
             if (GMPSmartDLL.FP3_Close(CurrentInterface, SybenoGenel.GetTransactionHandle(CurrentInterface), TIMEOUT_DEFAULT) != 0)
                 return SybenoDonusKodu.HataOlustu;
+
+            Array.Clear(uniqueId, 0, uniqueId.Length);
+            DeleteTrxHandles(CurrentInterface, GetTransactionHandle(CurrentInterface));
 
             return SybenoDonusKodu.Ok;
         }
