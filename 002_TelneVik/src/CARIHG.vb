@@ -181,7 +181,7 @@ Public Class CARIHG
     End Sub
 
     ''' <summary>
-    ''' Seç (Button4) and Çıkış (Button3) end the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' Seç (Button4) and Çıkış (Button3) end the dialog by hiding it; see Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)

@@ -186,7 +186,7 @@ Public Class CARI_NOTLARI
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' ControlBox is off in the designer, so this button is the form's only close path; inside
-        ' ShowDialog (UYARI_KONTROL) it ends the dialog through Modal_Gizle (Kartlar.2.vb).
+        ' ShowDialog (UYARI_KONTROL) it ends the dialog through Modal_Gizle (Kartlar.ModalGizleme.vb).
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()
     End Sub
 

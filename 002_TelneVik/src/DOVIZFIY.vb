@@ -104,7 +104,7 @@ Public Class DOVIZFIY
         Next
     End Sub
     ''' <summary>
-    ''' Çıkış ends the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' Çıkış ends the dialog by hiding it; see Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)

@@ -262,7 +262,7 @@ Public Class FR_Goster
 
     ''' <summary>
     ''' Kapat and print mode end the dialog with Dispose(); inside ShowDialog that ends it through
-    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

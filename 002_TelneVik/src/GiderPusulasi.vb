@@ -42,7 +42,7 @@ Public Class GiderPusulasi
     End Sub
 
     ''' <summary>
-    ''' Tamam and Vazgeç end the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' Tamam and Vazgeç end the dialog by hiding it; see Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)

@@ -55,7 +55,7 @@ Public Class GrupSatis
 
     ''' <summary>
     ''' Kaydet and Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through
-    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

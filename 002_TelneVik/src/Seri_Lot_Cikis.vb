@@ -619,7 +619,7 @@ Public Class Seri_Lot_Cikis
 #End Region
 
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
-        ' The picker ends by hiding itself; see Modal_Gizle (Kartlar.2.vb).
+        ' The picker ends by hiding itself; see Modal_Gizle (Kartlar.ModalGizleme.vb).
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
     End Sub
 

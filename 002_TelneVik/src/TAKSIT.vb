@@ -76,7 +76,7 @@ Partial Public Class TAKSIT
 
     ''' <summary>
     ''' Çıkış, closing and a saved plan end the dialog by hiding it, a deleted plan by Dispose(); see
-    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)

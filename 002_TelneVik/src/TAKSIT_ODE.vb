@@ -107,7 +107,7 @@ Partial Public Class TAKSIT_ODE
 
     ''' <summary>
     ''' Çıkış (B_CIK) ends the dialog with Dispose(); inside ShowDialog that ends it through
-    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

@@ -261,7 +261,7 @@ Public Class ULKE_Y
     End Sub
 
     ''' <summary>
-    ''' Seç (XSEC) and Çık (XCIK) end the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' Seç (XSEC) and Çık (XCIK) end the dialog by hiding it; see Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)

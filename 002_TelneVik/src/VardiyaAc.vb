@@ -306,7 +306,7 @@ Public Class VardiyaAc
 
     ''' <summary>
     ''' Vardiya Aç and Çıkış end the dialog with Dispose(); inside ShowDialog that ends it through
-    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

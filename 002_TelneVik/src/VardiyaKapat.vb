@@ -686,7 +686,7 @@ Public Class VardiyaKapat
 
     ''' <summary>
     ''' Çıkış ends the dialog with Dispose(); inside ShowDialog that ends it through
-    ''' Modal_Gizle (Kartlar.2.vb).
+    ''' Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Public Overloads Sub Dispose()
         If Not Modal_Gizle(Me, False) Then MyBase.Dispose()

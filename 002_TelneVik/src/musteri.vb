@@ -50,7 +50,7 @@ Public Class musteri
     End Sub
 
     ''' <summary>
-    ''' A pick ends the dialog by hiding it; see Modal_Gizle (Kartlar.2.vb).
+    ''' A pick ends the dialog by hiding it; see Modal_Gizle (Kartlar.ModalGizleme.vb).
     ''' </summary>
     Protected Overrides Sub SetVisibleCore(ByVal value As Boolean)
         If Not Modal_Gizle(Me, value) Then MyBase.SetVisibleCore(value)
