@@ -1,5 +1,5 @@
 ' eyazdll4's languages: the dictionary L_SOZLUK (a_code, a_turkce and one column per language),
-' the captions of each form in L_LISAN (Ana.4.vb x_Lisan_Cevrimi builds both) and the dictionary
+' the captions of each form in L_LISAN (Ana.LisanCevrimi.vb x_Lisan_Cevrimi builds both) and the dictionary
 ' window A_SOZLUK.
 Imports System.Text.RegularExpressions
 

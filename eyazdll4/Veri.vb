@@ -18,7 +18,7 @@ Partial Public Module eyazdll4
     Public X_SQL_HATASI As New SQL_Hatalari
     Private Hata_Sayaci As Integer = 0
 
-    ' The central database: the one database here, as the local one is (Ana.2.vb L_SQL = B_SQL).
+    ' The central database: the one database here, as the local one is (Ana.Acilis.vb L_SQL = B_SQL).
     Public ReadOnly Property T_SQL As String
         Get
             Return B_SQL
