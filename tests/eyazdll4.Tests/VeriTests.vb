@@ -47,7 +47,7 @@ Public Class VeriTests
         ' Kartlar.vb: CONVERT and + on text.
         DT = SQL_TABLO("SELECT a_taksay as a_id,  'TAK - ' + CONVERT(nvarchar(10), a_taksay) AS a_adi FROM tbl_001_bankatakor WHERE(a_bankaid = 1) ORDER BY a_taksay", "T", False, False, False)
         Assert.Equal("TAK - 3", DT.Rows(0)("a_adi"))
-        ' SATIS.3.vb: INSERT and SELECT SCOPE_IDENTITY() in one string give the new row's id.
+        ' Satis.Butonlar.vb: INSERT and SELECT SCOPE_IDENTITY() in one string give the new row's id.
         DT = SQL_TABLO_2005(BAG, "INSERT INTO jet_kaylog(a_userid, a_stok_id, a_miktar, a_fiyat) VALUES ( 1, 3, 2, 15) SELECT SCOPE_IDENTITY() AS DEGER ", "T", False, False, False, False)
         Dim ID As Long = CLng(DT.Rows(0)("DEGER"))
         Assert.Equal("3", VT_BILGI("jet_kaylog", "a_id", "a_stok_id", ID))

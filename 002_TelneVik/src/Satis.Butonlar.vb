@@ -427,7 +427,7 @@ Partial Public Class Satis
     End Sub
 
 
-    ' Hovering over a bottom label gives it Ana's menu colour and shows its picture, as Ana.7.vb
+    ' Hovering over a bottom label gives it Ana's menu colour and shows its picture, as Ana.TeraziBarkoduVeMenu.vb
     ' does for its menu.
     Private Sub Alt_Etiket_MouseHover(sender As Object, e As EventArgs) Handles Label28.Enter, Label28.MouseHover, Label29.Enter, Label29.MouseHover, Label30.Enter, Label30.MouseHover
         sender.ForeColor = Drawing.ColorTranslator.FromHtml("#bf5bb8")
