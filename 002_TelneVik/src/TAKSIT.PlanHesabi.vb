@@ -412,7 +412,7 @@ Partial Public Class TAKSIT
     ''' <summary>
     ''' Closing is cancelled and the form hidden instead. Load does not run again when a hidden form
     ''' is shown again. A dialog's closing only hides it already, and cancelling it would keep the
-    ''' dialog running hidden (Modal_Gizle, Kartlar.2.vb).
+    ''' dialog running hidden (Modal_Gizle, Kartlar.ModalGizleme.vb).
     ''' </summary>
     Private Sub TAKSIT_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Modal Then Exit Sub
