@@ -141,6 +141,7 @@ Partial Public Class Ana
         Dim TAB As New DataTable
         For I = 1 To 22
             If I = 87 Then Continue For
+            If frs(I) Is Nothing Then Continue For
 
             ' Show raises the form's Load event, so controls added there at run time are
             ' present when the tree is walked below.
@@ -355,9 +356,9 @@ Partial Public Class Ana
         ' Encoding.Default is the machine's ANSI code page, so Turkish letters come through
         ' only when the files and the machine share it.
         yol = System.IO.File.ReadAllLines("D:\PROJELER\TELNEVIK\VB.TXT", System.Text.Encoding.Default)
-        For II = 0 To yol.GetUpperBound(0) - 1
+        For II = 0 To yol.GetUpperBound(0)
             satir = System.IO.File.ReadAllLines("D:\PROJELER\TELNEVIK\" & yol(II).ToString(), System.Text.Encoding.Default)
-            For III = 0 To satir.GetUpperBound(0) - 1
+            For III = 0 To satir.GetUpperBound(0)
                 satir_bir = satir(III).ToString
                 ' Only the first Sozlukde_Bul( on a line is read. Adding 14 skips the
                 ' 13-character call name and the opening quote, so the text must be a literal
@@ -409,9 +410,9 @@ Partial Public Class Ana
             satir_iki = ""
 
             yol = System.IO.File.ReadAllLines("D:\PROJELER\TELNEVIK\VB.TXT", System.Text.Encoding.Default)
-            For II = 0 To yol.GetUpperBound(0) - 1
+            For II = 0 To yol.GetUpperBound(0)
                 satir = System.IO.File.ReadAllLines("D:\PROJELER\TELNEVIK\" & yol(II).ToString(), System.Text.Encoding.Default)
-                For III = 0 To satir.GetUpperBound(0) - 1
+                For III = 0 To satir.GetUpperBound(0)
                     satir_bir = satir(III).ToString
                     ' Everything from each match to the end of the line is kept. A line
                     ' holding two of these calls is written once per call, and each copy holds
@@ -447,11 +448,12 @@ Partial Public Class Ana
         code = NULN(TAB, 0, "eb") + 1
         Dim bulduk As Boolean = False
         yol = System.IO.File.ReadAllLines("C:\VB1.TXT", System.Text.Encoding.Default)
-        For II = 0 To yol.GetUpperBound(0) - 1
+        For II = 0 To yol.GetUpperBound(0)
 
             satir_bir = yol(II).ToString
 
             fark2 = ""
+            bulduk = False
             ' bulduk flips on every double quote. Characters between an opening and a closing
             ' quote build fark2, and the quotes themselves are left out. Every literal on a
             ' captured line becomes a dictionary entry, including titles and other arguments,
