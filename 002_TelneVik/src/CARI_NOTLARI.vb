@@ -234,11 +234,11 @@ Public Class CARI_NOTLARI
         Dim UYARI As Int64 = 0
         SORGU = ""
         Try
-            ' When no row can be read, a_tur and a_id stay 0 and the update below still runs with
-            ' those values.
+            ' When no row can be read, nothing is updated.
             a_tur = DG1.Item(DG1.CurrentRowIndex, 0)
             a_id = DG1.Item(DG1.CurrentRowIndex, 1)
         Catch ex As Exception
+            Exit Sub
         End Try
         ' When neither button is checked, UYARI stays 0.
         If RadioButton1.Checked = True Then UYARI = 1
