@@ -56,8 +56,8 @@ Public Class FR_Goster
  
 
     ''' <summary>
-    ''' Edits made in the designer only show after the report is prepared and shown again. Designer
-    ''' errors are reported, but prepare and show errors are ignored.
+    ''' Edits made in the designer only show after the report is prepared and shown again. Designer,
+    ''' prepare and show errors are reported.
     ''' </summary>
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Dim dosya As String = ""
@@ -70,17 +70,20 @@ Public Class FR_Goster
         Try
             FReport.Prepare()
         Catch ex As Exception
+            MKUTU(ex.Message, "T", (Sozlukde_Bul("Uyarı", L_LISAN)))
+            Exit Sub
         End Try
         Try
             FReport.ShowPrepared()
         Catch ex As Exception
+            MKUTU(ex.Message, "T", (Sozlukde_Bul("Uyarı", L_LISAN)))
         End Try
     End Sub
 
     Private Sub FR_Goster_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If R_TUR = "SQL" Then
             Try
-                Kill(PreviewControl1.Text)
+                Kill(Label1.Text)
             Catch ex As Exception
 
             End Try
@@ -97,6 +100,7 @@ Public Class FR_Goster
         PreviewControl1.UIStyle = FastReport.Utils.UIStyle.Office2003
         ' Builds the report at once, before the language texts are loaded.
         Button4.PerformClick()
+        If Me.IsDisposed Then Exit Sub
         Lisan_Yukle("TelneVik", Me)
     End Sub
 
@@ -231,14 +235,17 @@ Public Class FR_Goster
             FReport.RegisterData(R_VERI, "VERI")
             FReport.RegisterData(R_VERI1, "VERI1")
         End If
-        ' Prepare and show errors are ignored, so a failure leaves the preview empty or unchanged.
+        ' Prepare and show errors are reported; a failed prepare stops here, so nothing is printed.
         Try
             FReport.Prepare()
         Catch ex As Exception
+            MKUTU(ex.Message, "T", (Sozlukde_Bul("Uyarı", L_LISAN)))
+            Exit Sub
         End Try
         Try
             FReport.ShowPrepared()
         Catch ex As Exception
+            MKUTU(ex.Message, "T", (Sozlukde_Bul("Uyarı", L_LISAN)))
         End Try
         ' In print mode the report goes to the printer with no dialog. Because Load calls this
         ' handler, the form is gone right after printing.
@@ -256,6 +263,7 @@ Public Class FR_Goster
         Dim rapor As New Fr_Kriter
         rapor.RAPOR_ID = R_ID
         rapor.ShowDialog()
+        rapor.Dispose()
         ' Reruns the whole load and bind after the criteria dialog closes.
         Button4.PerformClick()
     End Sub
