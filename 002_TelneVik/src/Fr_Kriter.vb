@@ -166,6 +166,7 @@ Public Class Fr_Kriter
                     SQL = eyaz.eyazdll4.SQL_Donusum(SQL)
                     DTDD = eyaz.eyazdll4.SQL_TABLO(SQL, "T", False, False, False)
 
+                    RemoveHandler CBv1.SelectedIndexChanged, AddressOf CBv1_SelectedIndexChanged
                     CBv1.DataSource = DTDD
                     CBv1.Left = c.Left
                     CBv1.Top = c.Top
@@ -176,10 +177,11 @@ Public Class Fr_Kriter
                     CBv1.Visible = True
 
                     Try
-                        CBv1.Text = eyaz.eyazdll4.NULA(DGV1, DGV1.CurrentCell.RowIndex, DGV1.Columns(DGV1.CurrentCell.ColumnIndex).Name)
+                        CBv1.SelectedValue = eyaz.eyazdll4.NULA(DGV1, DGV1.CurrentCell.RowIndex, DGV1.Columns(DGV1.CurrentCell.ColumnIndex).Name)
                     Catch ex As Exception
 
                     End Try
+                    AddHandler CBv1.SelectedIndexChanged, AddressOf CBv1_SelectedIndexChanged
 
 
                     CBv1.Focus()
@@ -264,6 +266,7 @@ Public Class Fr_Kriter
         End If
 
         SSTR = ""
+        SUZELT = SUZELT.Replace(Chr(13), " ").Replace(Chr(10), " ").Replace(Chr(9), " ")
 
         ' The text splits on spaces only. A token is flushed at each space, so the last token is
         ' checked after the loop.
@@ -271,8 +274,8 @@ Public Class Fr_Kriter
             If Mid(SUZELT, [IS], 1) <> " " Then
                 SSTR = SSTR + Mid(SUZELT, [IS], 1)
             Else
-                ' Line breaks are dropped and tabs become spaces inside the token; neither splits
-                ' it.
+                ' Line breaks and tabs were already turned into spaces before the loop, so they
+                ' split tokens too.
                 SSTR = Trim(SSTR)
                 SSTR = SSTR.Replace(Chr(10), "")
                 SSTR = SSTR.Replace(Chr(13), "")
@@ -547,7 +550,7 @@ Public Class Fr_Kriter
         ' Lookup queries in a_bsql must return a column named a_kod, as the sample on Label3
         ' shows. Its value, not the shown text, is what gets written to the cell.
         CBv1.ValueMember = "a_kod"
-        CBv1.SelectedValue = "a_adi"
+        CBv1.DisplayMember = "a_adi"
 
         Dim Izgara1 As New eyaz.eyazdll4.IZGARA2
         Dim BASLIK As Font = New Font("Arial", 8, FontStyle.Bold)
