@@ -39,6 +39,13 @@ Public Class Kartlar
     ''' Bank whose instalment counts are listed after TAKSİT is tapped.
     ''' </summary>
     Public Banka_ID As Integer = 0
+    ''' <summary>
+    ''' Single font shared by all buttons, released when the form is disposed.
+    ''' </summary>
+    Private Fnt3 As New Font("Arial", 10, FontStyle.Regular)
+    Private Sub Kartlar_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        Fnt3.Dispose()
+    End Sub
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
             Dim cp As CreateParams = MyBase.CreateParams
@@ -402,7 +409,6 @@ Public Class Kartlar
             Dgm.Text = NULA(Me.DTX, Sifir - 1, "a_adi")
             ' The row id is kept in Tag and read back by X_Click as the chosen K_ID.
             Dgm.Tag = NULA(Me.DTX, Sifir - 1, "a_id")
-            Dim Fnt3 As New Font("Arial", 10, FontStyle.Regular)
             Dgm.Font = Fnt3
             Dgm.BackColor = Color.Transparent
             ISiC += 1
