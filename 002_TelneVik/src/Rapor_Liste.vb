@@ -44,8 +44,8 @@ Public Class Rapor_Liste
         SQL += " mas.a_kod, "
         SQL += " mas.a_bno, "
         SQL += " mas.a_tarih, "
-        SQL += " CASE cari.a_kod WHEN NULL THEN 'SİLİNMİŞ KOD' ELSE cari.a_kod END AS Cari_Kodu, "
-        SQL += " CASE cari.a_adi WHEN NULL THEN 'SİLİNMİŞ AD' ELSE cari.a_adi END AS Cari_Adi ,"
+        SQL += " CASE WHEN cari.a_kod IS NULL THEN 'SİLİNMİŞ KOD' ELSE cari.a_kod END AS Cari_Kodu, "
+        SQL += " CASE WHEN cari.a_adi IS NULL THEN 'SİLİNMİŞ AD' ELSE cari.a_adi END AS Cari_Adi ,"
         SQL += " depo.a_adi AS Depo_Adi, "
         SQL += " mas.a_isktop, "
         SQL += " mas.a_kdvtop, "
@@ -131,8 +131,8 @@ Public Class Rapor_Liste
         ' Aliased back to a_tarih so the grid column bound to a_tarih shows date and time
         ' together.
         SQL += " mas.a_tarih + ' ' + mas.a_ctime as a_tarih, "
-        SQL += " CASE cari.a_kod WHEN NULL THEN 'SİLİNMİŞ KOD' ELSE cari.a_kod END AS Cari_Kodu, "
-        SQL += " CASE cari.a_adi WHEN NULL THEN 'SİLİNMİŞ AD' ELSE cari.a_adi END AS Cari_Adi ,"
+        SQL += " CASE WHEN cari.a_kod IS NULL THEN 'SİLİNMİŞ KOD' ELSE cari.a_kod END AS Cari_Kodu, "
+        SQL += " CASE WHEN cari.a_adi IS NULL THEN 'SİLİNMİŞ AD' ELSE cari.a_adi END AS Cari_Adi ,"
         SQL += " depo.a_adi AS Depo_Adi, "
         SQL += " mas.a_isktop, "
         SQL += " mas.a_kdvtop, "
