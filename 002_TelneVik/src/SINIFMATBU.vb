@@ -170,7 +170,7 @@ Public Class sinifmatbu
         Catch ex As Exception
             Return ""
         End Try
-        V = V.Replace(KUL.tper, KUL.tper)
+        V = V.Replace("tbl_001_01_", KUL.tper)
         V = V.Replace("tbl_001_", KUL.tfrm)
         ' Str puts a leading space before non-negative numbers, which Trim removes: 5 becomes "5".
         V = V.Replace("<#01fisturu#>", Trim(Str(tur)))
@@ -716,7 +716,7 @@ Public Class sinifmatbu
         D = SQL_DATA(mid, tur, id)
         If D = "" Then SORU(Sozlukde_Bul("Uyarı", L_LISAN), Sozlukde_Bul("Evrağa ait kayıt kaynağı dosyası boş.", L_LISAN), "T") : Exit Sub
         DT = SQL_TABLO(D, "e_yaz", False, False, False)
-        If DT.Rows.Count < 0 Then
+        If DT.Rows.Count <= 0 Then
             SORU(Sozlukde_Bul("Uyarı", L_LISAN), Sozlukde_Bul("Yazdırılacak bilgi bulunamadı", L_LISAN), "T") : DT.Dispose() : Exit Sub
         End If
         sc = ""
@@ -782,7 +782,8 @@ Public Class sinifmatbu
             FileClose(1)
             Shell(cikti & " " & KUL.KOD & "-" & tur & "-" & id & ".txt", AppWinStyle.Hide)
         Catch ex As Exception
-
+            Try : FileClose(1) : Catch ex2 As Exception : End Try
+            SORU(Sozlukde_Bul("Uyarı", L_LISAN), ex.Message, "T")
         End Try
 
     End Sub
@@ -803,7 +804,7 @@ Public Class sinifmatbu
         Catch ex As Exception
             Return ""
         End Try
-        V = V.Replace(KUL.tper, KUL.tper)
+        V = V.Replace("tbl_001_01_", KUL.tper)
         V = V.Replace("tbl_001_", KUL.tfrm)
         ' Single quotes are doubled so the value can sit inside a quoted SQL literal in the
         ' template.
@@ -827,7 +828,7 @@ Public Class sinifmatbu
         D = SQL_DATA2(mid, turx, id)
         If D = "" Then SORU(Sozlukde_Bul("Uyarı", L_LISAN), Sozlukde_Bul("Evrağa ait kayıt kaynağı dosyası boş.", L_LISAN), "T") : Exit Sub
         DT = SQL_TABLO(D, "e_yaz", False, False, False)
-        If DT.Rows.Count < 0 Then
+        If DT.Rows.Count <= 0 Then
             SORU(Sozlukde_Bul("Uyarı", L_LISAN), Sozlukde_Bul("Yazdırılacak bilgi bulunamadı", L_LISAN), "T") : DT.Dispose() : Exit Sub
         End If
         sc = ""
@@ -884,6 +885,8 @@ Public Class sinifmatbu
                 Shell("yaz.bat" & " " & KUL.KOD & "-" & 76 & "-" & id & ".txt", AppWinStyle.Hide)
             End If
         Catch ex As Exception
+            Try : FileClose(1) : Catch ex2 As Exception : End Try
+            SORU(Sozlukde_Bul("Uyarı", L_LISAN), ex.Message, "T")
         End Try
 
     End Sub

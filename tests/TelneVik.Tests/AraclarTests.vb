@@ -55,11 +55,15 @@ Public Class AraclarTests
         F.B_SIL.PerformClick()
         F.B_KAYIT.PerformClick()
         F.Dispose()
+        SQL_KOS("INSERT INTO tbl_001_01_stkhmas (a_tur, a_id, a_kod, a_cari_id, a_tarih, a_tuttop) VALUES (12, 999999, 'I999999', 3, CURDATE(), 10)")
+        SQL_KOS("INSERT INTO tbl_001_01_stkhdet (a_tur, a_id, a_sira, a_ack, a_mik, a_tutar) VALUES (12, 999999, 1, 'Ekmek', 1, 10)")
         Fatura_Bas("Dot", 12, 999999, False, True, "")
         Dim Is_ = Dosya_Bekle("basilan", "*-1-12-999999.txt")
         Dim Alanlar = Satirlar("SELECT a_alan FROM tbl_001_fisdiz WHERE a_id = 12")
         Dim Basilan = If(Is_.Length > 0, IO.File.ReadAllLines(Is_(0)), Is_)
         For Each D In Is_ : IO.File.Delete(D) : Next
+        SQL_KOS("DELETE FROM tbl_001_01_stkhdet WHERE a_tur = 12 AND a_id = 999999")
+        SQL_KOS("DELETE FROM tbl_001_01_stkhmas WHERE a_tur = 12 AND a_id = 999999")
         SQL_KOS("DELETE FROM tbl_001_fisdiz WHERE a_id = 12")
         SQL_KOS("INSERT INTO tbl_001_fisdiz (a_id, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu)" &
                 " SELECT 12, a_bolum, a_satir, a_sutun, a_uzunluk, a_yasla, a_tip, a_alan, a_eboy, a_egen, a_efont, a_sifir, a_kurus, a_ssonu FROM tbl_001_fisdiz WHERE a_id = 70")
