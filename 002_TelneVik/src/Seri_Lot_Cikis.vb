@@ -19,6 +19,7 @@ Public Class Seri_Lot_Cikis
     Public PB As Integer = 0
     Public PS As Integer = 0
     Public Banka_ID As Integer = 0
+    Private ReadOnly Buton_Font As New Font("Arial", 10, FontStyle.Regular)
 
 #Region "GİZLENECEK BUTONLAR"
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
@@ -370,8 +371,7 @@ Public Class Seri_Lot_Cikis
             ' re-reading the culture-formatted number shown in the text.
             DX.Tag = NULD(DTX, X - 1, "a_kalan")
 
-            Dim k As New Font("Arial", 10, FontStyle.Regular)
-            DX.Font = k
+            DX.Font = Buton_Font
             DX.BackColor = Color.Transparent
             Z += 1
         Next
