@@ -101,8 +101,8 @@ Partial Public Class TAKSIT
             O_NET += KOY
         Next
 
-        ' With an empty grid the division below is skipped and placeholders are shown.
-        If XGrid1.RowCount <= 0 Then
+        ' With an empty grid or a zero total the division below is skipped and placeholders are shown.
+        If XGrid1.RowCount <= 0 OrElse O_NET = 0 Then
             L_ORT_VGUN.Text = "0"
             L_ORT_VTAR.Text = "../../...."
             Exit Sub
@@ -222,13 +222,13 @@ Partial Public Class TAKSIT
 
         Call Toplam_Hesapla()
         'kalan hesapla
-        ANA_BORC = Val(V_SIL(L_BORC_TOPLAMI.Text))
+        ANA_BORC = Val(V_SIL(L_BORC_TOPLAMI.Text)) + Val(V_SIL(L_Vade_Farki.Text))
         ODENEN_TOPLAM = Val(V_SIL(L_Kal_Top.Text))
         KALAN2 = ANA_BORC - (TN_Pesin.D_Deger() + ODENEN_TOPLAM)
 
         ' The difference goes to the last row so the down payment plus the plan equals the sale
-        ' debt. Example: debt 1000, down 100 and three rows of 250 give 150, so the last row
-        ' becomes 400.
+        ' debt plus the deferral difference. Example: debt 1000, down 100 and three rows of 250
+        ' give 150, so the last row becomes 400.
         If KALAN2 <> 0 Then
             SW = True
             XGrid1.GridView1.SetRowCellValue(XGrid1.RowCount - 1, "a_borcu", XGrid1.X_NULD(XGrid1.RowCount - 1, "a_borcu") + KALAN2)
@@ -343,7 +343,9 @@ Partial Public Class TAKSIT
     ''' </summary>
     Public Sub SATIR_EKLE(ByVal ADET As Integer)
 
+        eb_sira = XGrid1.GridView1.RowCount
         For Adt = 1 To ADET
+            eb_sira = eb_sira + 1
             SW = True
             XGrid1.GridView1.AddNewRow()
             XGrid1.GridView1.SetRowCellValue(XGrid1.GridView1.RowCount - 1, "sira", eb_sira)
@@ -353,7 +355,7 @@ Partial Public Class TAKSIT
             XGrid1.GridView1.SetRowCellValue(XGrid1.GridView1.RowCount - 1, "a_odenen", 0)
             SW = False
         Next
-        XGrid1.GridView1.FocusedRowHandle = XGrid1.GridView1.RowCount
+        XGrid1.GridView1.FocusedRowHandle = XGrid1.GridView1.RowCount - 1
         XGrid1.GridView1.FocusedColumn = XGrid1.GridView1.Columns("a_gun")
 
 
