@@ -341,8 +341,8 @@ XX:
                 ' The maturity difference is posted only when it differs from the value kept in
                 ' the Tag. The Tag is updated after posting, so saving again with the same value
                 ' posts nothing.
-                If Val(L_Vade_Farki.Text) <> 0 Or Val(L_Vade_Farki.Tag) <> 0 Then
-                    If Val(L_Vade_Farki.Text) <> Val(L_Vade_Farki.Tag) Then
+                If Val(V_SIL(L_Vade_Farki.Text)) <> 0 Or Val(V_SIL(L_Vade_Farki.Tag)) <> 0 Then
+                    If Val(V_SIL(L_Vade_Farki.Text)) <> Val(V_SIL(L_Vade_Farki.Tag)) Then
 
                         SQLCMD = "SELECT     a_tur, a_id, a_yer, a_yertur, a_yerid"
                         SQLCMD += " FROM " & KUL.tper & "nakitgc"
