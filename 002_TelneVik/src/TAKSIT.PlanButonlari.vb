@@ -178,7 +178,7 @@ Partial Public Class TAKSIT
             " Cari.a_kef1_adr3 AS Kefil1Adres3, Cari.a_kef1_baba AS Kefil1BabaAdi, Cari.a_kef1_ana AS Kefil1AnneAdi, Cari.a_kef1_dyer AS Kefil1DogumYeri, " + _
             " Cari.a_kef1_dtar AS Kefil1DogumTarihi, Cari.a_kef2_tck AS Kefil2TCKimlikNo, Cari.a_kef2_adi AS Kefil2Adi, Cari.a_kef2_tlf AS Kefil2Telefon, " + _
             " Cari.a_kef2_gsm AS Kefil2Gsm, Cari.a_kef2_adr1 AS Kefil2Adres1, Cari.a_kef2_adr2 AS Kefil2Adres2, Cari.a_kef2_adr3 AS Kefil2Adres3, " + _
-            " Cari.a_kef2_baba AS Kefil1BabaAdi, Cari.a_kef2_ana AS Kefil1AnneAdi, Cari.a_kef2_dyer AS Kefil1DogumYeri, Cari.a_kef2_dtar AS Kefil1DogumTarihi"
+            " Cari.a_kef2_baba AS Kefil2BabaAdi, Cari.a_kef2_ana AS Kefil2AnneAdi, Cari.a_kef2_dyer AS Kefil2DogumYeri, Cari.a_kef2_dtar AS Kefil2DogumTarihi"
 
             SQLsorgu = SQLsorgu + " FROM " + KUL.tper + "sipmas AS sipmas INNER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tper + "sipdet AS sipdet ON sipmas.a_tur = sipdet.a_tur AND sipmas.a_id = sipdet.a_id INNER JOIN"
@@ -188,10 +188,10 @@ Partial Public Class TAKSIT
             SQLsorgu = SQLsorgu + " " + KUL.tfrm + "ambar AS Ambar1 ON sipmas.a_ambar_id = Ambar1.a_id INNER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tfrm + "ambar AS Ambar2 ON sipdet.a_ambar_id = Ambar2.a_id LEFT OUTER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tper + "nots AS nots ON sipmas.a_tur = nots.a_tur AND sipmas.a_id = nots.a_id LEFT OUTER JOIN"
-            SQLsorgu = SQLsorgu + " " + KUL.tfrm + "kimlik AS Kimlik ON sipmas.a_cari_id = Kimlik.a_id"
-            ' Kimlik.a_tur=2 sits in WHERE, not in the join. A document whose customer has no
-            ' kimlik row with a_tur 2 therefore yields no rows in dr2.
-            SQLsorgu = SQLsorgu + " WHERE (sipmas.a_tur = " & Val(FTUR.Tag) & ") AND (sipmas.a_id = " & Val(K_ID.Tag) & ") AND Kimlik.a_tur=2"
+            SQLsorgu = SQLsorgu + " " + KUL.tfrm + "kimlik AS Kimlik ON sipmas.a_cari_id = Kimlik.a_id AND Kimlik.a_tur=2"
+            ' Kimlik.a_tur=2 sits in the join, not in WHERE. A document whose customer has no
+            ' kimlik row with a_tur 2 therefore still yields its rows in dr2.
+            SQLsorgu = SQLsorgu + " WHERE (sipmas.a_tur = " & Val(FTUR.Tag) & ") AND (sipmas.a_id = " & Val(K_ID.Tag) & ")"
 
             dr2 = SQL_TABLO(SQLsorgu, "VERI", True, True, True)
         Else
@@ -213,7 +213,7 @@ Partial Public Class TAKSIT
             SQLsorgu = SQLsorgu + " Cari.a_kef1_adr3 AS Kefil1Adres3, Cari.a_kef1_baba AS Kefil1BabaAdi, Cari.a_kef1_ana AS Kefil1AnneAdi, Cari.a_kef1_dyer AS Kefil1DogumYeri, "
             SQLsorgu = SQLsorgu + " Cari.a_kef1_dtar AS Kefil1DogumTarihi, Cari.a_kef2_tck AS Kefil2TCKimlikNo, Cari.a_kef2_adi AS Kefil2Adi, Cari.a_kef2_tlf AS Kefil2Telefon, "
             SQLsorgu = SQLsorgu + " Cari.a_kef2_gsm AS Kefil2Gsm, Cari.a_kef2_adr1 AS Kefil2Adres1, Cari.a_kef2_adr2 AS Kefil2Adres2, Cari.a_kef2_adr3 AS Kefil2Adres3, "
-            SQLsorgu = SQLsorgu + " Cari.a_kef2_baba AS Kefil1BabaAdi, Cari.a_kef2_ana AS Kefil1AnneAdi, Cari.a_kef2_dyer AS Kefil1DogumYeri, Cari.a_kef2_dtar AS Kefil1DogumTarihi"
+            SQLsorgu = SQLsorgu + " Cari.a_kef2_baba AS Kefil2BabaAdi, Cari.a_kef2_ana AS Kefil2AnneAdi, Cari.a_kef2_dyer AS Kefil2DogumYeri, Cari.a_kef2_dtar AS Kefil2DogumTarihi"
             SQLsorgu = SQLsorgu + " FROM " + KUL.tper + "stkhmas AS HMas INNER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tper + "stkhdet AS HDet ON HMas.a_gc = HDet.a_gc AND HMas.a_tur = HDet.a_tur AND HMas.a_id = HDet.a_id INNER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tfrm + "ambar AS Ambar ON HMas.a_ambar_id = Ambar.a_id INNER JOIN"
@@ -221,8 +221,8 @@ Partial Public Class TAKSIT
             SQLsorgu = SQLsorgu + " " + KUL.tfrm + "stok AS Stok ON HDet.a_stok_id = Stok.a_id INNER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tper + "maxid AS Maxid ON HMas.a_tur = Maxid.a_id INNER JOIN"
             SQLsorgu = SQLsorgu + " " + KUL.tfrm + "ambar AS Ambar2 ON HDet.a_ambar_id = Ambar2.a_id LEFT OUTER JOIN"
-            SQLsorgu = SQLsorgu + " " + KUL.tfrm + "kimlik AS Kimlik ON HMas.a_cari_id = Kimlik.a_id"
-            SQLsorgu = SQLsorgu + " WHERE (HMas.a_tur = " & Val(FTUR.Tag) & ") AND (HMas.a_id = " & Val(K_ID.Tag) & ") AND Kimlik.a_tur=2"
+            SQLsorgu = SQLsorgu + " " + KUL.tfrm + "kimlik AS Kimlik ON HMas.a_cari_id = Kimlik.a_id AND Kimlik.a_tur=2"
+            SQLsorgu = SQLsorgu + " WHERE (HMas.a_tur = " & Val(FTUR.Tag) & ") AND (HMas.a_id = " & Val(K_ID.Tag) & ")"
             dr2 = SQL_TABLO(SQLsorgu, "VERI", True, True, True)
         End If
         FR_G.R_TUR = "DATA2"
@@ -248,7 +248,7 @@ Partial Public Class TAKSIT
 
         ' Any exception ends the loop without a message, and the totals are recalculated anyway.
         Try
-            For i = 0 To XGrid1.RowCount - 1
+            For i = XGrid1.RowCount - 1 To 0 Step -1
                 If XGrid1.Rows(i).Selected = True Then
                     ' Rows with a nonzero paid amount are kept even when selected.
                     If XGrid1.X_NULD(i, "a_odenen") = 0 Then
@@ -301,7 +301,7 @@ Partial Public Class TAKSIT
 
     Private Sub Label19_LostFocus(sender As System.Object, e As System.EventArgs) Handles L_Vade_Farki.LostFocus
         ' This reformats a hand-typed charge to two decimals.
-        L_Vade_Farki.Text = Format(Val(L_Vade_Farki.Text), "###,###.00")
+        L_Vade_Farki.Text = Format(Val(V_SIL(L_Vade_Farki.Text)), "###,###.00")
 
     End Sub
 

@@ -72,6 +72,17 @@ Public Class TaksitTests
         Assert.Equal({"r_taksit2.frx", "3", "Defter"}, {Baski.R_DOSYA, CStr(Baski.R_VERI.Rows.Count), CStr(Baski.R_VERI1.Rows(0)("StokAdi"))})
     End Sub
 
+    ' A deferral charge of a thousand or more keeps its value when its box is left.
+    <Fact>
+    Public Sub Vade_Farki_Kutudan_Cikinca_Binlikleriyle_Kalir()
+        Dim T As New TAKSIT
+        T.L_Vade_Farki.Text = "1,234.50"
+        Cagir(T, "Label19_LostFocus")
+        Dim Farki = T.L_Vade_Farki.Text
+        T.Dispose()
+        Assert.Equal("1,234.50", Farki)
+    End Sub
+
     ' Every 15 days at a fixed 14 a time: four instalments at 15, 30, 45 and 60 days, and the last
     ' takes what the fixed amount leaves of the 60 (18).
     <Fact>
