@@ -149,6 +149,7 @@ Partial Public Class TAKSIT_ODE
         columnstyle(8).NullText = ""
         columnstyle(8).Alignment = HorizontalAlignment.Right
         columnstyle(8).Format = "###,###.00"
+        styles.GridColumnStyles.Add(columnstyle(8))
 
         columnstyle(8) = New DataGridTextBoxColumn
 
@@ -352,7 +353,7 @@ Partial Public Class TAKSIT_ODE
         For Dongu2 = 0 To tablo_A.Rows.Count - 1
             Borcu2 = Borcu2 + NULD(tablo_A, Dongu2, "a_borcu")
         Next
-        If Borcu2 <> Borcu Then
+        If kurus(Borcu2, 2) <> kurus(Borcu, 2) Then
 
             If MKUTU("Eski Borç : " & Borcu & vbNewLine & _
                      "Yeni Borç : " & Borcu2 & vbNewLine & _
