@@ -251,7 +251,11 @@ Partial Public Class TAKSIT_ODE
                     VARSAYILAN_HESAP = VARSAYILAN_HESAP & " N'" & TTAR.TR2UK(NULA(ODK_NO_TABLO, A_DEKONT, "a_ttarih")) & "',"
                     VARSAYILAN_HESAP = VARSAYILAN_HESAP & " N'" & TbTarih3.TarihUk & "',"
                     VARSAYILAN_HESAP = VARSAYILAN_HESAP & " " & KALAN & ","
-                    VARSAYILAN_HESAP = VARSAYILAN_HESAP & " N'N',"
+                    If ComboBox1.Text = Sozlukde_Bul("Banka", L_LISAN) Then
+                        VARSAYILAN_HESAP = VARSAYILAN_HESAP & " N'B',"
+                    Else
+                        VARSAYILAN_HESAP = VARSAYILAN_HESAP & " N'N',"
+                    End If
                     VARSAYILAN_HESAP = VARSAYILAN_HESAP & " N'" & "')"
 
                     If SQL_KOS(VARSAYILAN_HESAP) Then
@@ -264,7 +268,11 @@ Partial Public Class TAKSIT_ODE
                         ' earlier partial payments are kept. Example: with 20 already paid and 60
                         ' owed, applying 50 gives 70 paid and 10 owed.
                         SQL = SQL & " a_odenen = " & NULD(ODK_NO_TABLO, A_DEKONT, "a_odenen") + KALAN & ", "
-                        SQL = SQL & " a_odetur = N'N', "
+                        If ComboBox1.Text = Sozlukde_Bul("Banka", L_LISAN) Then
+                            SQL = SQL & " a_odetur = N'B', "
+                        Else
+                            SQL = SQL & " a_odetur = N'N', "
+                        End If
                         SQL = SQL & " a_kalan = " & NULD(ODK_NO_TABLO, A_DEKONT, "a_kalan") - KALAN & ", "
                         SQL = SQL & " a_ack =  N'" & "',"
                         SQL = SQL & " a_fisno =  " & SIRA & ""
