@@ -429,7 +429,7 @@ Partial Public Class TAKSIT_ODE
                     Exit Sub
                 End If
 
-                If Val(e.Value) > XGrid1.X_NULD(XGrid1.X_Secili_Satir, "a_kalan") Then
+                If Val(e.Value) > XGrid1.X_NULD(XGrid1.X_Secili_Satir, "a_borcu") - XGrid1.X_NULD(XGrid1.X_Secili_Satir, "a_odenen") Then
                     EYAZDLL4.SORU("Dikkat!!!", "Kalan Tutardan Büyük Bir değer Giremezsiniz!!!", "T")
                     SW = True
                     XGrid1.GridView1.SetRowCellValue(e.RowHandle, "a_sodenen", 0)
