@@ -197,15 +197,16 @@ Partial Public Class TAKSIT_ODE
         Next
 
         ' Restructured and manually added rows use a_tur = 1000000 + customer id, so customer 42
-        ' gives 1000042. yenibas is one above the highest a_id under that type.
+        ' gives 1000042. yenibas is one above the highest a_id under that type, negated or not.
         m7 = 1000000 + Val(TextBox6.Tag)
         sql = ""
-        sql = "SELECT MAX(a_id) AS EB"
+        sql = "SELECT MAX(ABS(a_id)) AS EB"
         sql = sql & " FROM " & KUL.tper & "takdet"
-        sql = sql & " WHERE(a_tur = " & m7 & ")"
+        sql = sql & " WHERE(a_tur = " & m7 & " OR a_tur = " & -m7 & ")"
         tbl = SQL_TABLO(sql, "T", False, False, False)
         yenibas = NULN(tbl, 0, "EB") + 1
         yenisira = 1
+        If m4 < m6 Then m6 = m4
 
 ' Each pass books one instalment of m6, due one month after the previous one and starting at the
 ' TbTarih4 date. When the remainder m4 drops below m6, no small last row is inserted. Instead the

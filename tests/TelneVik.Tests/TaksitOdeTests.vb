@@ -110,6 +110,22 @@ Public Class TaksitOdeTests
         Assert.Equal({"Ayse Kaya", TTAR.KTAR(Today) & "    100.00     40.00     60.00", TTAR.KTAR(Today.AddMonths(1)) & "    100.00    100.00         0"}, {Dekont(1).Trim(), Dekont(3), Dekont(4)})
     End Sub
 
+    ' Borç yapılandırma: Ayşe Kaya's 300 left holds a deferral difference of 50 (her plan's total is
+    ' 250); an instalment of 300, no more than what is left, puts the 250 into one new instalment.
+    <Fact>
+    Public Sub Borc_Yapilandirmasi_Kalan_Borcu_Yeni_Taksitlere_Koyar()
+        SQL_KOS("UPDATE tbl_001_caritaksit SET a_tutar = 250 WHERE a_id = 9001")
+        Dim T As New TAKSIT_ODE
+        T.Show()
+        Sec(T)
+        T.Label34.Text = "300.00" : T.Tsayi2.TextBox1.Text = "300" : T.TbTarih4.TextBox1.Text = TTAR.TARIH
+        Cagir(T, "SimpleButton3_Click")
+        T.Dispose()
+        Dim Yeni = Satirlar("SELECT a_borcu, a_kalan FROM tbl_001_01_takdet WHERE a_tur = 1000003")
+        SQL_KOS("DELETE FROM tbl_001_01_takdet WHERE a_cari = 3")
+        Assert.Equal({"250 250"}, Yeni)
+    End Sub
+
     ' Picking a customer with a warning note on one of his documents (no screen of this program
     ' writes one) brings up CARI_NOTLARI, which lists it and switches its warning off, so it does
     ' not come up again; Notlar keeps a note on his card, shown when he is picked, until emptied.
