@@ -112,7 +112,7 @@ Partial Public Class Tahsilat
             Tsayi9.YUK_GIT = Tsayi4
 
             Tsayi7.ENT_GIT = Tsayi8
-            Tsayi7.YUK_GIT = Tsayi6
+            Tsayi7.YUK_GIT = Tsayi9
 
             Tsayi8.ENT_GIT = Tsayi11
             Tsayi8.YUK_GIT = Tsayi7
@@ -388,6 +388,7 @@ Partial Public Class Tahsilat
             If Tsayi4.D_Deger > Val(V_SIL(L_Kalan.Text)) And Val(V_SIL(L_Kalan.Text)) > 0 Then
                 MKUTU("Kalan Ödeme Tutarından Büyük Kredi Kartı İşlemi Giremezsiniz", "T", "Uyarı")
                 Tsayi4.TextBox1.Text = 0
+                Hesapla()
                 Exit Sub
             End If
         Else
