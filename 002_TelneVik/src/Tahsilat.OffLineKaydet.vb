@@ -52,7 +52,8 @@ Partial Public Class Tahsilat
 
         ' Keeps the current connection string and table prefixes, then swaps in the local ones.
         ' Every statement below that is built from KUL.tfrm or KUL.tper uses the _L prefixes. The
-        ' kept values are put back just before the invoice ID is returned.
+        ' kept values are put back just before the invoice ID is returned, or when the invoice
+        ' cannot be saved.
         B = eyazdll4.B_SQL
         eyazdll4.B_SQL = eyazdll4.L_SQL
         FR = eyazdll4.KUL.tfrm
@@ -101,11 +102,12 @@ Partial Public Class Tahsilat
                 NET_TUT = NET_TUT + KDV_TUT
                 NET_TUT = kurus(NET_TUT, 2)
                 GELEN.XGrid1.GridView1.SetRowCellValue(A, "a_net", NET_TUT)
+                FTHOPNET = FTHOPNET + NET_TUT
                 GELEN.SW = False
             Next
         Else
-            ' The FTHOP totals are summed only in this branch. When an overall discount is applied
-            ' they stay 0, so the invoice total later written to puancari as a_fattutar is 0.
+            ' The FTHOP totals are summed here. When an overall discount is applied only FTHOPNET
+            ' is summed, in the loop above, and it is written to puancari as a_fattutar.
             For A = 0 To GELEN.XGrid1.Rows.Count - 1
                 FTHOPNET = FTHOPNET + NULD(GELEN.XGrid1, A, "a_net")
                 FTHOPISK = FTHOPISK + NULD(GELEN.XGrid1, A, "a_isktut")
@@ -244,6 +246,9 @@ Partial Public Class Tahsilat
         FID = FTR.Fatura_Ekle
         If FID = 0 Then
             MKUTU("Hata : " + FTR.Hata_text, "T", "Uyarı")
+            eyazdll4.B_SQL = B
+            eyazdll4.KUL.tfrm = FR
+            eyazdll4.KUL.tper = VT
         Else
             ' The invoice is approved before serial and lot exits are written against FT and FID,
             ' because both calls need the saved ID.
@@ -343,6 +348,7 @@ Partial Public Class Tahsilat
                         ACK = ACK & " " & FT & " as a_fattur,"
                         ACK = ACK + " " + FID.ToString + " asa_fatid,"
                         ACK = ACK + " N'" + TTAR.TR2UK(TTAR.TARIH) + "' as a_fattar,"
+                        ACK = ACK & " " & FTHOPNET & " as a_fattutar,"
                         ACK += " 0 as a_fatodtur,"
                         ACK += " 0 as a_kpuan,"
                         ' Spent points = amount * PPUAN / PYTL. For example, 5 with PPUAN 100 and
@@ -525,7 +531,7 @@ Partial Public Class Tahsilat
                 If Tsayi9.D_Deger <> 0 Then
                     BNKTUR = 65
                     BNKMID = 0
-                    BNKTUT = genel.Vade_Tahsil_TarihiBul(Val(Label27.Tag), TTAR.TARIH)  ' bankaya yattığında vade tarihi alıyoruz.
+                    BNKTUT = genel.Vade_Tahsil_TarihiBul(Val(Label46.Tag), TTAR.TARIH)  ' bankaya yattığında vade tarihi alıyoruz.
                     Dim BNKTAH_GO As New XBanka_Dekontlari
                     BNKTAH_GO.V00_id = BNKMID
                     BNKTAH_GO.V00_tur = BNKTUR
