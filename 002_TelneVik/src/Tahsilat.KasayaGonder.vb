@@ -55,8 +55,9 @@ Partial Public Class Tahsilat
             If Tsayi9.D_Deger > Val(V_SIL(L_Kalan.Text)) And Val(V_SIL(L_Kalan.Text)) > 0 Then
                 MKUTU("Kalan Ödeme Tutarından Büyük Kredi Kartı İşlemi Giremezsiniz", "T", "Uyarı")
                 Tsayi9.TextBox1.Text = 0
-                ' An amount that is too large is reset to 0. The Return skips the second display
-                ' and Hesapla, so totals are not recalculated for this change.
+                ' An amount that is too large is reset to 0. The Return skips the second display;
+                ' Hesapla runs first so totals are recalculated for this change.
+                Hesapla()
                 Return
             End If
         Else
@@ -172,45 +173,48 @@ Partial Public Class Tahsilat
 
         ' The port is opened before the query runs, and both timeouts are infinite. With no
         ' handshake, a stalled device blocks WriteLine and the UI thread.
-        spK.Open()
-        SQL_KOMUT = ""
-        SQL_KOMUT = "SELECT Stok.a_ykasa, SUM(DET.a_tutar) AS a_tutar"
-        SQL_KOMUT = SQL_KOMUT & " FROM   "
-        SQL_KOMUT = SQL_KOMUT & " " & KUL.tper & "stkhdet AS DET INNER JOIN"
-        SQL_KOMUT = SQL_KOMUT & " " & KUL.tfrm & "stok AS Stok ON DET.a_stok_id = Stok.a_id"
+        Try
+            spK.Open()
+            SQL_KOMUT = ""
+            SQL_KOMUT = "SELECT Stok.a_ykasa, SUM(DET.a_tutar) AS a_tutar"
+            SQL_KOMUT = SQL_KOMUT & " FROM   "
+            SQL_KOMUT = SQL_KOMUT & " " & KUL.tper & "stkhdet AS DET INNER JOIN"
+            SQL_KOMUT = SQL_KOMUT & " " & KUL.tfrm & "stok AS Stok ON DET.a_stok_id = Stok.a_id"
 
-        SQL_KOMUT = SQL_KOMUT & " WHERE  (DET.a_tur = " & TUR & ") AND (DET.a_id = " & ID & ")"
-        SQL_KOMUT = SQL_KOMUT & " GROUP BY Stok.a_ykasa"
-        ' Groups whose total is zero or negative never reach the register. The check inside the
-        ' loop also drops empty codes.
-        SQL_KOMUT = SQL_KOMUT & " HAVING (SUM(DET.a_tutar) > 0)"
-        B_BARKOD = SQL_TABLO(SQL_KOMUT, "T", False, False, False)
+            SQL_KOMUT = SQL_KOMUT & " WHERE  (DET.a_tur = " & TUR & ") AND (DET.a_id = " & ID & ")"
+            SQL_KOMUT = SQL_KOMUT & " GROUP BY Stok.a_ykasa"
+            ' Groups whose total is zero or negative never reach the register. The check inside the
+            ' loop also drops empty codes.
+            SQL_KOMUT = SQL_KOMUT & " HAVING (SUM(DET.a_tutar) > 0)"
+            B_BARKOD = SQL_TABLO(SQL_KOMUT, "T", False, False, False)
 
-        For i As Integer = 0 To B_BARKOD.Rows.Count - 1
-            barkod = NULA(B_BARKOD, i, "a_ykasa")
-            If Trim(barkod) <> "" Then
-                If NULD(B_BARKOD, i, "a_tutar") > 0 Then
-                    ' Two lines go out per code group, the code and then its amount. The SERI_SURE
-                    ' pause after each line gives the register time to take it.
-                    spK.WriteLine(barkod)
-                    Threading.Thread.Sleep(SERI_SURE)
-                    T_U = NULD(B_BARKOD, i, "a_tutar")
-                    ' The register takes amounts in hundredths, so 12.34 becomes 1234. Str adds a
-                    ' leading space, which goes on the line unchanged.
-                    T_U = T_U * 100
-                    ms = CInt(T_U)
-                    sok = Str(ms)
-                    spK.WriteLine(sok)
-                    Threading.Thread.Sleep(SERI_SURE)
+            For i As Integer = 0 To B_BARKOD.Rows.Count - 1
+                barkod = NULA(B_BARKOD, i, "a_ykasa")
+                If Trim(barkod) <> "" Then
+                    If NULD(B_BARKOD, i, "a_tutar") > 0 Then
+                        ' Two lines go out per code group, the code and then its amount. The SERI_SURE
+                        ' pause after each line gives the register time to take it.
+                        spK.WriteLine(barkod)
+                        Threading.Thread.Sleep(SERI_SURE)
+                        T_U = NULD(B_BARKOD, i, "a_tutar")
+                        ' The register takes amounts in hundredths, so 12.34 becomes 1234. Str adds a
+                        ' leading space, which goes on the line unchanged.
+                        T_U = T_U * 100
+                        ms = CInt(T_U)
+                        sok = Str(ms)
+                        spK.WriteLine(sok)
+                        Threading.Thread.Sleep(SERI_SURE)
+                    End If
                 End If
+            Next
+        Finally
+            spK.Close()
+            If B_DURUM = "ONLINE" Then
+                B_SQL = B_SQL_F
+                KUL.tfrm = B_KUL_TFRM_F
+                KUL.tper = B_KUL_TPER_F
             End If
-        Next
-        spK.Close()
-        If B_DURUM = "ONLINE" Then
-            B_SQL = B_SQL_F
-            KUL.tfrm = B_KUL_TFRM_F
-            KUL.tper = B_KUL_TPER_F
-        End If
+        End Try
         Return
 
 
@@ -303,13 +307,15 @@ Partial Public Class Tahsilat
         End If
 
 
-        ' Port errors are only shown in a message box. The function returns True either way.
+        ' Port errors are shown in a message box and the function then returns False.
         Try
             spK.Open()
             spK.WriteLine(SP_STR)
             spK.Close()
         Catch ex As Exception
             MKUTU("Hata : " & ex.Message, "T", "Hata")
+            spK.Close()
+            Return False
         End Try
 
         Return True
@@ -398,41 +404,49 @@ Partial Public Class Tahsilat
         spK.StopBits = 1   'Stop Bits
         spK.WriteBufferSize = 2048  'Write Buffer Size
         spK.WriteTimeout = System.IO.Ports.SerialPort.InfiniteTimeout  'write Time Out
-        spK.Open()
+        Try
+            spK.Open()
 
-        For i As Integer = 0 To B_BARKOD.Rows.Count - 1
-            barkod = NULA(B_BARKOD, i, "a_barkod")
-            If Trim(barkod) <> "" Then
-                If NULD(B_BARKOD, i, "a_tutar") > 0 Then
-                    barkod_no = NULD(B_BARKOD, i, "a_mik")
-
-                    ' Each unit is sent as its own barcode and unit-price pair. Quantity 3 with
-                    ' total 30.00 sends the barcode three times, each followed by " 1000".
-                    For barkod_say = 1 To barkod_no
-                        ' A zero quantity stops before the division below.
-                        If NULD(B_BARKOD, i, "a_mik") = 0 Then
-                            Exit For
+            For i As Integer = 0 To B_BARKOD.Rows.Count - 1
+                barkod = NULA(B_BARKOD, i, "a_barkod")
+                If Trim(barkod) <> "" Then
+                    If NULD(B_BARKOD, i, "a_tutar") > 0 Then
+                        barkod_no = NULD(B_BARKOD, i, "a_mik")
+                        If NULD(B_BARKOD, i, "a_mik") <> Int(NULD(B_BARKOD, i, "a_mik")) Then
+                            barkod_no = 1
                         End If
-                        spK.WriteLine(barkod)
-                        Threading.Thread.Sleep(SERI_SURE)
-                        ' Unit price is the grouped total divided by the whole-number quantity,
-                        ' times 100, and CInt rounds it to an integer.
-                        m2 = NULD(B_BARKOD, i, "a_tutar") / Int(NULD(B_BARKOD, i, "a_mik"))
-                        m2 = m2 * 100
-                        ms = CInt(m2)
-                        sok = Str(ms)
-                        spK.WriteLine(sok)
-                        Threading.Thread.Sleep(SERI_SURE)
-                    Next
+
+                        ' Each unit is sent as its own barcode and unit-price pair. Quantity 3 with
+                        ' total 30.00 sends the barcode three times, each followed by " 1000".
+                        ' A fractional quantity is sent once with its full total.
+                        For barkod_say = 1 To barkod_no
+                            ' A zero quantity stops before the division below.
+                            If NULD(B_BARKOD, i, "a_mik") = 0 Then
+                                Exit For
+                            End If
+                            spK.WriteLine(barkod)
+                            Threading.Thread.Sleep(SERI_SURE)
+                            ' Unit price is the grouped total divided by the number of units sent,
+                            ' times 100, and CInt rounds it to an integer.
+                            m2 = NULD(B_BARKOD, i, "a_tutar") / barkod_no
+                            m2 = m2 * 100
+                            ms = CInt(m2)
+                            sok = Str(ms)
+                            spK.WriteLine(sok)
+                            Threading.Thread.Sleep(SERI_SURE)
+                        Next
+                    End If
                 End If
+            Next
+        Finally
+            spK.Close()
+            If B_DURUM = "ONLINE" Then
+                B_SQL = B_SQL_F
+                KUL.tfrm = B_KUL_TFRM_F
+                KUL.tper = B_KUL_TPER_F
             End If
-        Next
-        spK.Close()
-        If B_DURUM = "ONLINE" Then
-            B_SQL = B_SQL_F
-            KUL.tfrm = B_KUL_TFRM_F
-            KUL.tper = B_KUL_TPER_F
-        End If
+        End Try
+        Return True
 
     End Function
 End Class

@@ -263,7 +263,7 @@ Public Class TahsilatTests
     ' A serial register (telnevik.ini's KDV mode): its stand-in (stubs/SeriKasa), started in a
     ' folder of its own, writes kdvbarkod.ini there, which the program reads at login (KDV_BARKOD);
     ' the confirmed receipt reaches the device as its department's code line and the amount in
-    ' hundredths.
+    ' hundredths; in BARKOD mode, 1.5 of an item goes once, as its barcode and its whole total.
     <Fact>
     Public Sub Seri_Yazarkasaya_Satis_Satirlari_Gider()
         Dim Onceki = IO.Directory.GetCurrentDirectory(), Kip = PRM_KDVBAR
@@ -280,16 +280,22 @@ Public Class TahsilatTests
         PRM_KDVBAR = "KDV" : T.CheckBox5.Checked = True
         Cagir(T, "Label8_Click")
         Dim Id = Onayla(T)
+        Dim T2 = Tahsilat_Ac()
+        Dim Satir = DirectCast(T2.GELEN.XGrid1.DataSource, DataTable).Rows(0)
+        Satir("a_mik") = 1.5 : Satir("a_tutar") = 15 : T2.L_Tutar.Text = "15.00"
+        PRM_KDVBAR = "BARKOD" : T2.CheckBox5.Checked = True
+        Cagir(T2, "Label8_Click")
+        Dim Id2 = Onayla(T2)
         Dim Alinan As String() = {}
         For I = 1 To 50
             If IO.File.Exists("seri_kasa.log") Then Alinan = IO.File.ReadAllLines("seri_kasa.log")
-            If Alinan.Length >= 2 Then Exit For
+            If Alinan.Length >= 4 Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Process.Start("bash", """" & Betik & """ stop """ & Klasor & """").WaitForExit()
-        Sil(Id)
+        Sil(Id) : Sil(Id2)
         IO.Directory.SetCurrentDirectory(Onceki) : PRM_KDVBAR = Kip : SERI_KASA = False
-        Assert.Equal({"1", " 1000"}, Alinan)
+        Assert.Equal({"1", " 1000", "8690000000012", " 1500"}, Alinan)
     End Sub
 
     ' The note box brings up the program's on-screen keyboard (klavyenumpadsiz); its "A", "Ü" and
