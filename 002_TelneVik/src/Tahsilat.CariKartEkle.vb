@@ -207,7 +207,7 @@ Partial Public Class Tahsilat
                 SQL &= " a_bakiye  = " & NULD(TBL, sy, "a_bakiye") & " , "
                 SQL &= " a_bakiyetur = '" & NULA(TBL, sy, "a_bakiyetur") & "', "
                 SQL &= " a_bloke   = " & NULN(TBL, sy, "a_bloke") & ", "
-                SQL &= " a_ack2    = '" & NULA(TBL, sy, "a_ack2") & "', "
+                SQL &= " a_ack2    = N'" & NULA(TBL, sy, "a_ack2") & "', "
                 SQL &= " a_grup1   = N'" & NULA(TBL, sy, "a_grup1") & "', "
                 SQL &= " a_grup2   = N'" & NULA(TBL, sy, "a_grup2") & "', "
                 SQL &= " a_grup3   = N'" & NULA(TBL, sy, "a_grup3") & "', "
