@@ -59,7 +59,7 @@ Partial Public Class Tahsilat
                     End If
                     ' Only the first three letters are compared, so "YCKBANK" becomes "yck"; codes
                     ' shorter than three letters were already rejected above.
-                    If BKM1.Length > 3 Then
+                    If BKM1.Length >= 3 Then
                         BKM1 = BKM1.Substring(0, 3).ToLower
                     End If
                     ' A meal-voucher bank in the first slot rules out ListBox1 entries and a
@@ -71,7 +71,7 @@ Partial Public Class Tahsilat
                         End If
                         ' BKM2 may be trimmed again further down; after one trim it is three
                         ' characters, so a second trim changes nothing.
-                        If BKM2.Length > 3 Then
+                        If BKM2.Length >= 3 Then
                             BKM2 = BKM2.Substring(0, 3).ToLower
                         End If
                         If BKM2 <> "yck" And Tsayi9.D_Deger <> 0 Then
@@ -85,7 +85,7 @@ Partial Public Class Tahsilat
                         eyazdll4.MKUTU("Ödeme almaya çalıştığınız bankanın(" & Label46.Text & ") Banka Kodu sisteme (BKM-ID) tanımlanmamış ya da eksik bilgi içeriyor. Ödeme iptal edilecek ! Ticari Set programından banka tanımını kontrol ediniz. ", "T", "Hata")
                         Exit Sub
                     End If
-                    If BKM2.Length > 3 Then
+                    If BKM2.Length >= 3 Then
                         BKM2 = BKM2.Substring(0, 3).ToLower
                     End If
                     ' Mirror of the first-slot rule, so the check holds whichever slot carries the
@@ -95,7 +95,7 @@ Partial Public Class Tahsilat
                             eyazdll4.MKUTU("Yemek çeki seçili iken kredi kartı ve / veya nakit tahsilatı yapılamaz.", "T", "Hata")
                             Exit Sub
                         End If
-                        If BKM1.Length > 3 Then
+                        If BKM1.Length >= 3 Then
                             BKM1 = BKM1.Substring(0, 3).ToLower
                         End If
                         If BKM1 <> "yck" And Tsayi4.D_Deger <> 0 Then
@@ -111,21 +111,22 @@ Partial Public Class Tahsilat
         End Try
         ' Returns on a fiscal register need expense voucher details before approval.
         If (SERI_KASA Or PRM_KDVBAR.StartsWith("SYBENO")) And CheckBox5.Checked = True And FormTur = "IADE" Then
-            Dim ALTPRM As New GiderPusulasi
-            ALTPRM.ShowDialog()
-            ' A Tag of "0" from the dialog cancels the whole payment, and Onayla is not called.
-            If ALTPRM.Tag = "0" Then
-                Exit Sub
-            Else
-                _GPAdres = ALTPRM.txtAdres.Metin.Text
-                _GPAdSoyad = ALTPRM.txtAdSoyad.Metin.Text
-                _GPSeriNo = ALTPRM.txtFSeri.Metin.Text
-                _GPSira = ALTPRM.txtFSira.Metin.Text
-                _GPUnvan = ALTPRM.txtUnvan.Metin.Text
-                ' The stopaj value must fit 0 to 32767: Convert.ToUInt16 throws below 0, and
-                ' storing into Int16 overflows above 32767.
-                _GPStopaj = Convert.ToUInt16(ALTPRM.txtStopaj.D_Deger)
-            End If
+            Using ALTPRM As New GiderPusulasi
+                ALTPRM.ShowDialog()
+                ' A Tag of "0" from the dialog cancels the whole payment, and Onayla is not called.
+                If ALTPRM.Tag = "0" Then
+                    Exit Sub
+                Else
+                    _GPAdres = ALTPRM.txtAdres.Metin.Text
+                    _GPAdSoyad = ALTPRM.txtAdSoyad.Metin.Text
+                    _GPSeriNo = ALTPRM.txtFSeri.Metin.Text
+                    _GPSira = ALTPRM.txtFSira.Metin.Text
+                    _GPUnvan = ALTPRM.txtUnvan.Metin.Text
+                    ' The stopaj value must fit 0 to 32767: Convert.ToUInt16 throws below 0, and
+                    ' storing into Int16 overflows above 32767.
+                    _GPStopaj = Convert.ToUInt16(ALTPRM.txtStopaj.D_Deger)
+                End If
+            End Using
         End If
         Onayla()
     End Sub
