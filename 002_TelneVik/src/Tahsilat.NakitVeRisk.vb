@@ -77,9 +77,9 @@ Partial Public Class Tahsilat
                 ' column.
                 sl = "TN|" & ListBox1.SelectedItem.Substring(ListBox1.SelectedItem.Length - 2, 2) & "|"
                 sl = sl & ListBox1.SelectedItem.Substring(15, 8) & "|"
-                sl = sl & ListBox1.SelectedItem.Substring(23, 10) & "|"
+                sl = sl & ListBox1.SelectedItem.Substring(22, 10) & "|"
                 ' The TL amount is sent negated so the customer display subtracts this line.
-                sl = sl & "-" & Trim(ListBox1.SelectedItem.Substring(33, 8)) & "|"
+                sl = sl & "-" & Trim(ListBox1.SelectedItem.Substring(32, 9)) & "|"
                 sl = sl & ListBox1.SelectedItem.Substring(ListBox1.SelectedItem.Length - 2, 2) & "|"
                 ' The line is removed before hesapla so the totals are recomputed without it.
                 ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
@@ -273,10 +273,11 @@ Partial Public Class Tahsilat
     Private Sub RB_Fis_CheckedChanged(sender As Object, e As EventArgs) Handles RB_Fis.CheckedChanged
         If RB_Fis.Checked = True And Efatura = True Then
             ' Setting Checked here raises the RB_Fatura handler, which applies its own
-            ' branch-account rule.
+            ' branch-account rule. For the branch's own account after loading it is not set, or the
+            ' two handlers would keep switching each other.
             RB_Fis.Checked = False
             MKUTU("E-Fatura kullancılarına Satış Fişi kesilemez.", "T", "UYARI")
-            RB_Fatura.Checked = True
+            If IlkYukle = True Or Val(Label38.Tag) <> SUBECARI Then RB_Fatura.Checked = True
         End If
     End Sub
 
