@@ -103,7 +103,7 @@ Partial Public Class Tanim
         us = us & " FROM tbl_firma "
         us = us & " ORDER BY a_adi"
         Dt_tx = eyaz.SQL_TABLO(CON_OFF, us, "T", False, False, False)
-        dt_off = eyaz.SQL_TABLO(CON_ONN, us, "T", False, False, False)
+        If CON_ONN <> "" Then dt_off = eyaz.SQL_TABLO(CON_ONN, us, "T", False, False, False)
         ' With no company rows the wizard does not move on, so the next step never runs without a
         ' company list.
         If Dt_tx.Rows.Count = 0 Then
