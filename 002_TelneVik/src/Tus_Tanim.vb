@@ -326,13 +326,13 @@ Public Class Tus_Tanim
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         Dim d1 As New ColorDialog
-        d1.ShowDialog()
+        If d1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Label11.ForeColor = d1.Color
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim d1 As New ColorDialog
-        d1.ShowDialog()
+        If d1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Label12.BackColor = d1.Color
     End Sub
 
