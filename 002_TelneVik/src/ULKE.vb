@@ -27,8 +27,11 @@ Public Class ULKE
         K_ID.Tag = ""
 
         If Trim(TextBox1.Text) = "" Then
-            ' An empty code field is filled with the next free number and no lookup runs, so KKON
-            ' keeps whatever state it had.
+            ' An empty code field is filled with the next free number and no lookup runs, so the
+            ' form goes to new-record state.
+            KKON.Text = X_YENI_KAYIT
+            KKON.ForeColor = Color.Green
+            K_ID.Text = ""
             TextBox1.Text = MAX_ULKE()
             Exit Sub
         End If

@@ -125,12 +125,17 @@ Public Class MusteriTests
                                End Sub
         U.B_ARA.PerformClick()
         Dim Secilen = U.KKON.Text & " " & U.TextBox2.Text, Acik = U.Enabled
+        ' An emptied code after a lookup starts a new country; the one found stays.
+        U.TextBox1.Text = "" : U.B_BUL.PerformClick()
+        U.TextBox2.Text = "Fransa" : U.B_KAYIT.PerformClick()
+        Dim Ulkeler = Satirlar("SELECT a_adi FROM tbl_ulke WHERE a_adi IN ('Almanya', 'Fransa') ORDER BY a_adi")
         Dim IL = Application.OpenForms.OfType(Of ulkeil).Single()
         IL.Tmetin3.Metin.Text = "Çankaya" : IL.Tmetin4.Metin.Text = "1" : IL.Button6.PerformClick()
         Dim Ilce = Satirlar("SELECT S.a_adi, I.a_adi AS ilce FROM tbl_ilce I INNER JOIN tbl_sehir S ON S.a_id = I.a_bid")
         U.Dispose() : IL.Dispose() : T.Dispose()
-        SQL_KOS("DELETE FROM tbl_ulke WHERE a_kod = 'DE'") : SQL_KOS("DELETE FROM tbl_ilce")
+        SQL_KOS("DELETE FROM tbl_ulke WHERE a_adi IN ('Almanya', 'Fransa')") : SQL_KOS("DELETE FROM tbl_ilce")
         Assert.Equal("ESKİ KAYIT Almanya", Secilen)
+        Assert.Equal({"Almanya", "Fransa"}, Ulkeler)
         Assert.True(Acik)
         Assert.Equal({"Ankara Çankaya"}, Ilce)
     End Sub
