@@ -391,7 +391,7 @@ Public Class VardiyaKapat
             SQL += " " & VKASA & " AS a_kasa_id, "
 
             SQL += " 'V-T-" & VARDIYAID & "' AS a_islemno, "
-            SQL += " N'V-T" & VARDIYAID & "' AS a_belgeno, "
+            SQL += " N'V-T-" & VARDIYAID & "' AS a_belgeno, "
             SQL += "  " & VKASA & "  AS a_ref_id, "
 
 
