@@ -141,7 +141,8 @@ Partial Public Class Tanim
         End Try
         Try
             ' The machine's folder separator: winrar wants a backslash, Mono reads one as an escape.
-            System.Diagnostics.Process.Start("winrar.exe", (" x " + Application.StartupPath & "/TelneVik.rar " & Application.StartupPath & "/").Replace("/", IO.Path.DirectorySeparatorChar))
+            ' The paths are quoted for folders with spaces; the doubled separator keeps the last quote.
+            System.Diagnostics.Process.Start("winrar.exe", (" x """ + Application.StartupPath & "/TelneVik.rar"" """ & Application.StartupPath & "//""").Replace("/", IO.Path.DirectorySeparatorChar))
         Catch ex As Exception
         End Try
     End Sub

@@ -377,8 +377,10 @@ Module genel
                 TTT = SQL_TABLO(SQL)
                 If TTT.Rows.Count > 0 Then
                     FIYAT_BUL = NULD(TTT, 0, "Fiyat") + NULD(TTT, 0, "Fiyat") / 100 * NULN(TTT, 0, "a_fcarp")
-                    If NULN(TTT, 0, "a_sfkurid") <> 0 Then
-                        FIYAT_BUL = FIYAT_BUL * doviz_kuru(NULN(TTT, 0, "a_sfkurid"), TARIH)
+                    If doviz_cevrimi Then
+                        If NULN(TTT, 0, "a_sfkurid") <> 0 Then
+                            FIYAT_BUL = FIYAT_BUL * doviz_kuru(NULN(TTT, 0, "a_sfkurid"), TARIH)
+                        End If
                     End If
                 End If
             Case "9"
@@ -732,7 +734,7 @@ Module genel
             Case "-Ay" : TARIH_FILTE_OKU = DateAdd(DateInterval.Month, BS_GunSay * -1, CDate(TARIH_FILTE_OKU))
             Case "+Yıl" : TARIH_FILTE_OKU = DateAdd(DateInterval.Year, BS_GunSay, CDate(TARIH_FILTE_OKU))
             Case "-Yıl" : TARIH_FILTE_OKU = DateAdd(DateInterval.Year, BS_GunSay * -1, CDate(TARIH_FILTE_OKU))
-            Case Else : Return TTAR.TARIH()
+            Case Else : Return TARIH_FILTE_OKU
         End Select
     End Function
 
@@ -816,7 +818,7 @@ Module genel
         Verno2 = Diagnostics.FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).FileBuildPart
         VersionNumber = Diagnostics.FileVersionInfo.GetVersionInfo(Reflection.Assembly.GetExecutingAssembly.Location).ProductVersion
 
-        Return Str(Verno) & "." & Str(Verno1) & "." & Str(Verno2)
+        Return CStr(Verno) & "." & CStr(Verno1) & "." & CStr(Verno2)
     End Function
 
     Function demo(ByVal modul As String) As Boolean
@@ -1272,7 +1274,8 @@ Module genel
         End Try
         Rename(Dosya_Yolu & "eyazdll4.dll", Dosya_Yolu & "eyazdll4.tmp")
         Try
-            Process.Start("winrar.exe", " x " & Dosya_Yolu & "eyazdll4.rar " & Dosya_Yolu)
+            Dim Hedef As String = If(Dosya_Yolu = "", "", " """ & Dosya_Yolu & "\""")
+            Process.Start("winrar.exe", " x """ & Dosya_Yolu & "eyazdll4.rar""" & Hedef)
         Catch ex As Exception
             MsgBox("HATA : " & ex.Message)
             Exit Sub
@@ -1449,23 +1452,33 @@ Module genel
             If Sat_Birlestir Then
                 If VAR_MI("bfis.sql") Then
                     SQL = System.IO.File.ReadAllText("bfis.sql")
-                    SQL = SQL.Replace("tbl_001_", KUL.tfrm)
                     SQL = SQL.Replace("tbl_001_01_", KUL.tper)
+                    SQL = SQL.Replace("tbl_001_", KUL.tfrm)
                     SQL = SQL.Replace("<#01fisturu#>", TUR)
                     SQL = SQL.Replace("<#02fisnosu#>", ID)
                 Else
                     MKUTU("Tasarım SQL Cümlesi Bulunamadı", "T", "Uyarı")
+                    If B_DURUM = "ONLINE" Then
+                        B_SQL = B_T_SQL
+                        KUL.tfrm = B_T_FISLER
+                        KUL.tper = B_T_STOKLAR
+                    End If
                     Exit Sub
                 End If
             Else
                 If VAR_MI("fis.sql") Then
                     SQL = System.IO.File.ReadAllText("fis.sql")
-                    SQL = SQL.Replace("tbl_001_", KUL.tfrm)
                     SQL = SQL.Replace("tbl_001_01_", KUL.tper)
+                    SQL = SQL.Replace("tbl_001_", KUL.tfrm)
                     SQL = SQL.Replace("<#01fisturu#>", TUR)
                     SQL = SQL.Replace("<#02fisnosu#>", ID)
                 Else
                     MKUTU("Tasarım SQL Cümlesi Bulunamadı", "T", "Uyarı")
+                    If B_DURUM = "ONLINE" Then
+                        B_SQL = B_T_SQL
+                        KUL.tfrm = B_T_FISLER
+                        KUL.tper = B_T_STOKLAR
+                    End If
                     Exit Sub
                 End If
             End If
