@@ -20,7 +20,7 @@ Public Class ulkeil
             If Ad = "Tmetin2" Then
                 ' A non-zero Tag means an existing province is loaded from the grid. In that case
                 ' Enter moves focus to Update; otherwise it moves to Add.
-                If Tmetin2.Metin.Tag <> 0 Then
+                If Val(Tmetin1.Metin.Tag) <> 0 Then
                     Button1.Focus()
                 Else
                     Button2.Focus()
@@ -30,7 +30,7 @@ Public Class ulkeil
             If Ad = "Tmetin4" Then
                 ' This is the same rule for districts: a non-zero Tag leads to Update, and zero
                 ' leads to Add.
-                If Tmetin4.Metin.Tag <> 0 Then
+                If Val(Tmetin3.Metin.Tag) <> 0 Then
                     Button5.Focus()
                 Else
                     Button6.Focus()
@@ -127,7 +127,7 @@ Public Class ulkeil
         Dim SQL As String = ""
         Dim DT As New DataTable
         SQL = ""
-        SQL = " SELECT a_id ,a_adi "
+        SQL = " SELECT a_id ,a_adi ,a_sira "
         SQL &= " FROM " & TABLO & ""
         SQL &= " WHERE a_ulke =" & ULKE
 
