@@ -185,28 +185,30 @@ Public Class KasaIslem
                                End If
                            End Sub)
             Catch ex As Exception
-
+                eyaz.eyazdll4.MKUTU(ex.Message, "T", "Hata")
+                Return False
             End Try
 
 
             Dim ct As Integer = 0
             NTIadeGerekli = False
             ' Only a return (Tur 12) whose first payment row has a bank asks for the Z number. An
-            ' empty entry repeats the prompt.
+            ' empty or non-numeric entry repeats the prompt.
             If Me.Tur = 12 And eyaz.eyazdll4.NULD(lastReportNeed, 0, "a_banka_id") > 0 Then 'Pos varsa ZNO lazım
                 Dim zetno As List(Of Integer) = sybenoKasa.ZBilgisi()
                 Do
                     Dim ZNO As String = InputBox("Lütfen fişin altındaki ZNO(Başında 0 olmadan) girin:", "Metin Girişi")
-                    If ZNO.Length > 0 Then
+                    Dim znoSayi As Integer
+                    If Integer.TryParse(ZNO, znoSayi) Then
                         ' An entry one above the device's last Z report means the receipt is from
                         ' today, so the card payment can be voided. Any other entry from the last
                         ' Z upward means the day is closed: the method returns True here without
                         ' printing anything. An entry below the last Z is refused. Example: last Z
                         ' 41, so 42 voids, 41 or 45 needs a refund, and 40 is an error.
-                        If zetno(0) + 1 = ZNO Then
+                        If zetno(0) + 1 = znoSayi Then
                             NTIadeGerekli = False
                         Else
-                            If zetno(0) <= ZNO Then
+                            If zetno(0) <= znoSayi Then
                                 NTIadeGerekli = True
                                 eyaz.eyazdll4.MKUTU("Gün sonu alınmış. İade işlemi yapılması gerek. İade faturası oluşturuldu. POS üzerinden kart ile iade yapınız!", "T", "BİLGİ")
                                 Return True
@@ -353,9 +355,9 @@ Public Class KasaIslem
                 Dim strdata As String
                 strdata = "0"
                 Try
-                    strdata = eyaz.eyazdll4.NULA(fistable, i, "Data")
-                    strdata = strdata.Substring(strdata.IndexOf("[") + 1, strdata.Length - strdata.IndexOf("[") - 1)
-                    strdata = strdata.Substring(0, strdata.IndexOf("]"))
+                    Dim hamVeri As String = eyaz.eyazdll4.NULA(fistable, i, "Data")
+                    hamVeri = hamVeri.Substring(hamVeri.IndexOf("[") + 1, hamVeri.Length - hamVeri.IndexOf("[") - 1)
+                    strdata = hamVeri.Substring(0, hamVeri.IndexOf("]"))
                 Catch
                 End Try
                 Dim jValue As Integer
@@ -455,6 +457,7 @@ Public Class KasaIslem
                                       End Select
                                   Case "bnk"
                                       st("BankaKodu") = st("BankaKodu").ToString().Substring(3, st("BankaKodu").ToString().Length - 3)
+                                      cpbb = False
                                   Case Else
                                       cpbb = False
                               End Select
@@ -716,6 +719,8 @@ Public Class KasaIslem
                     End If
                 End If
             Catch ex As Exception
+                sybenoKasa.FisIptal()
+                Return False
             End Try
         End If
 
