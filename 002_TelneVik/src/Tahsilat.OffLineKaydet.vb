@@ -52,8 +52,7 @@ Partial Public Class Tahsilat
 
         ' Keeps the current connection string and table prefixes, then swaps in the local ones.
         ' Every statement below that is built from KUL.tfrm or KUL.tper uses the _L prefixes. The
-        ' kept values are put back just before the invoice ID is returned, or when the invoice
-        ' cannot be saved.
+        ' kept values are put back at the end, whether or not the invoice is saved.
         B = eyazdll4.B_SQL
         eyazdll4.B_SQL = eyazdll4.L_SQL
         FR = eyazdll4.KUL.tfrm
@@ -246,9 +245,6 @@ Partial Public Class Tahsilat
         FID = FTR.Fatura_Ekle
         If FID = 0 Then
             MKUTU("Hata : " + FTR.Hata_text, "T", "Uyarı")
-            eyazdll4.B_SQL = B
-            eyazdll4.KUL.tfrm = FR
-            eyazdll4.KUL.tper = VT
         Else
             ' The invoice is approved before serial and lot exits are written against FT and FID,
             ' because both calls need the saved ID.
@@ -709,14 +705,14 @@ Partial Public Class Tahsilat
                 End If
             End If
 
-            ' Puts back the connection string and prefixes kept at the start, so later code
-            ' outside this method uses its own tables again.
-            eyazdll4.B_SQL = B
-            eyazdll4.KUL.tfrm = FR
-            eyazdll4.KUL.tper = VT
             ' Returns the local invoice ID.
             Off_Line_Kaydet = FID
         End If
+        ' Puts back the connection string and prefixes kept at the start, so later code outside
+        ' this method uses its own tables again.
+        eyazdll4.B_SQL = B
+        eyazdll4.KUL.tfrm = FR
+        eyazdll4.KUL.tper = VT
     End Function
 
 End Class

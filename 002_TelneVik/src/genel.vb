@@ -1458,12 +1458,7 @@ Module genel
                     SQL = SQL.Replace("<#02fisnosu#>", ID)
                 Else
                     MKUTU("Tasarım SQL Cümlesi Bulunamadı", "T", "Uyarı")
-                    If B_DURUM = "ONLINE" Then
-                        B_SQL = B_T_SQL
-                        KUL.tfrm = B_T_FISLER
-                        KUL.tper = B_T_STOKLAR
-                    End If
-                    Exit Sub
+                    GoTo Baglanti_Geri
                 End If
             Else
                 If VAR_MI("fis.sql") Then
@@ -1474,12 +1469,7 @@ Module genel
                     SQL = SQL.Replace("<#02fisnosu#>", ID)
                 Else
                     MKUTU("Tasarım SQL Cümlesi Bulunamadı", "T", "Uyarı")
-                    If B_DURUM = "ONLINE" Then
-                        B_SQL = B_T_SQL
-                        KUL.tfrm = B_T_FISLER
-                        KUL.tper = B_T_STOKLAR
-                    End If
-                    Exit Sub
+                    GoTo Baglanti_Geri
                 End If
             End If
 
@@ -1501,6 +1491,8 @@ Module genel
             Catch ex As Exception
             End Try
         End If
+        ' A missing template SQL file comes here too, so the connection is put back either way.
+Baglanti_Geri:
         If B_DURUM = "ONLINE" Then
             B_SQL = B_T_SQL
             KUL.tfrm = B_T_FISLER
