@@ -187,12 +187,13 @@ Friend Module Isleyici
         Return SQL_TABLO(SQL).Rows.Cast(Of DataRow).Select(Function(R) String.Join(" ", R.ItemArray.Select(Function(V) If(TypeOf V Is Date, TTAR.KTAR(V), V)))).ToArray()
     End Function
 
-    ' Waits for a file a child process writes (a print job of the printer stand-in).
+    ' Waits for a file a child process writes (a print job of the printer stand-in), until it has
+    ' content: a file is made before it is written.
     Friend Function Dosya_Bekle(ByVal Klasor As String, ByVal Desen As String) As String()
         Dim D As String() = {}
         For I = 1 To 50
             D = If(IO.Directory.Exists(Klasor), IO.Directory.GetFiles(Klasor, Desen), D)
-            If D.Length > 0 Then Exit For
+            If D.Length > 0 AndAlso New IO.FileInfo(D(0)).Length > 0 Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Return D
