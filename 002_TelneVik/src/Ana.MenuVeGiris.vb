@@ -178,11 +178,14 @@ Partial Public Class Ana
             If SERI_KASA = True And PRM_KDVBAR.StartsWith("SYBENO") Then
 
                 hata = YazarKasa.Genel.sybenoKasa.CihazaEcho
-                Do While hata <> 0
+                ' Three echoes in all; a register that still doesn't answer fails to connect below.
+                Dim deneme As Integer = 1
+                Do While hata <> 0 And deneme < 3
                     Dim hataStr = System.Convert.ToString(SybenoGenel.HataKontrol(hata), 16) + " : " + System.Convert.ToInt32(hata).ToString()
                     PrintLine(1, hataStr)
 
                     hata = YazarKasa.Genel.sybenoKasa.CihazaEcho
+                    deneme += 1
                 Loop
 
                 hata = YazarKasa.Genel.sybenoKasa.CihazaBaglan

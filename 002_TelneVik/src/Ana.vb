@@ -363,12 +363,12 @@ Partial Public Class Ana
             TH_tbl.Start()
             Str_SQL = ""
             Str_SQL = "UPDATE tbl_dbver SET"
-            ' The version is written right after the upgrade thread starts, not after it finishes.
+            ' The version is written while the upgrade thread runs, which is then waited for.
             Str_SQL = Str_SQL & " a_nosu=" & eyazdll4.DB_VER
             Str_SQL = Str_SQL & " WHERE a_modul='T-SET'"
             eyazdll4.SQL_KOS(Str_SQL, False)
 
-            TH_tbl.Abort()
+            TH_tbl.Join()
             eyazdll4.FARE(Me, 0)
         End If
 

@@ -73,7 +73,7 @@ Partial Public Class Satis
             SAT_TERAZI_DEGER = ""
             If PRM_BARSIFIR = "E" Then
                 BarkodSifirla = Trim(Deger)
-                Do While Val(Mid(BarkodSifirla, 1, 1)) = 0 And Len(BarkodSifirla) > 0
+                Do While Mid(BarkodSifirla, 1, 1) = "0" And Len(BarkodSifirla) > 0
                     BarkodSifirla = Mid(BarkodSifirla, 2, Len(BarkodSifirla))
                     STOK_SIRASIL = True
                 Loop
@@ -307,7 +307,7 @@ EEE:
                         ' with stock. For example, 2 on the receipt plus 1 new gives 3.
                         Dim paketmiktar As Double = PaketGridDt.Compute("SUM(a_mik)", "a_id = " & eyaz.eyazdll4.NULN(donenDegerPaket, ksatir, "sid")) + Val(TextBox3.Text)
                         If Not NegatifIzin Then
-                            If eyaz.eyazdll4.NULD(donenDegerPaket, 0, "Kullan") < paketmiktar Then
+                            If eyaz.eyazdll4.NULD(donenDegerPaket, ksatir, "Kullan") < paketmiktar Then
                                 Dim _SoundPlayer As New Media.SoundPlayer(mStream)
                                 _SoundPlayer.Play()
                                 ' The message reports the smallest Kullan across all components as

@@ -785,9 +785,9 @@ Partial Public Class Tahsilat
                     End If
                     ' FisKes returning False undoes the sale in dependency order. Vouchers are
                     ' found through this invoice's faturakapat rows, so they are deleted before
-                    ' those rows. Then the rows themselves go, and the invoice is unapproved
-                    ' before it is deleted. Only closing types 29, 30 and 65 reach a voucher
-                    ' delete below.
+                    ' those rows. Then the rows themselves go, with the sale's points rows, and
+                    ' the invoice is unapproved before it is deleted. Closing types 23 (points),
+                    ' 29, 30, 65 and 74 (card refund) reach a voucher delete below.
                     If YRazar.FisKes = False Then
                         'Kapamaları Bulalım
                         Dim DTS1 As DataTable = eyaz.eyazdll4.SQL_TABLO("SELECT * FROM " & eyaz.eyazdll4.KUL.tper & "faturakapat WHERE a_fid = " & DTS & " AND a_ftur = " & DTO, "T", False, False, False)
@@ -799,7 +799,10 @@ Partial Public Class Tahsilat
                                 Case 29, 30
                                     xKD = New eyaz.XKasa_Dekontlari
                                     xKD.Dekont_Sil(eyaz.eyazdll4.NULN(DTS1, Dx, "a_etur"), eyaz.eyazdll4.NULN(DTS1, Dx, "a_eid"))
-                                Case 65
+                                Case 23
+                                    ' Deleting the point voucher also takes back the customer's balance update.
+                                    Call New eyaz.XCari.XCari_Hesap_Dekontlari().Dekont_Sil(23, eyaz.eyazdll4.NULN(DTS1, Dx, "a_eid"))
+                                Case 65, 74
                                     Dim DTC As New DataTable
                                     IslemNo = ""
                                     IslemNo = "SELECT  a_tur, a_id, a_gc, a_kasa_id, a_cari_id, a_banka_id, a_personel_id, a_islemno, a_belgeno, a_ref_id, a_tarih, a_ack, a_mebla, a_odenen, a_yer, a_yerid, a_yertur, "
@@ -840,6 +843,7 @@ Partial Public Class Tahsilat
                         IslemNo = "DELETE FROM " & eyaz.eyazdll4.KUL.tper & "faturakapat"
                         IslemNo &= " WHERE (a_ftur = " & DTO & ") AND (a_fid = " & DTS & ")"
                         eyaz.eyazdll4.SQL_KOS(IslemNo, False)
+                        eyaz.eyazdll4.Tablo_Oku(eyaz.eyazdll4.B_SQL, "DELETE FROM " & eyaz.eyazdll4.KUL.tfrm & "puancari WHERE a_fattur = @p0 AND a_fatid = @p1", "T", DTO, DTS)
                         'Fatura Sil
                         xFatura.Fatura_Bul(DTO, DTS)
                         ' The invoice is reloaded and deleted only if unapproval succeeds;

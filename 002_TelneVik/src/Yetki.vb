@@ -70,10 +70,11 @@ Public Class Yetki
         ssorgu = ""
 
         ' Removing every row first is why the inserts below cannot create a second row per user.
-        ' After a save, the table holds exactly one row for each grid row.
+        ' After a save, the table holds exactly one row for each grid row. The delete and the
+        ' inserts run as one transaction, so a failed insert leaves the old rights in place.
         ssorgu = "DELETE "
         ssorgu = ssorgu & " FROM jet_yetki_user"
-        eyazdll4.SQL_KOS(ssorgu, False)
+        Dim toplu As String = "SET XACT_ABORT ON; BEGIN TRANSACTION; " & ssorgu
 
         For asay = 0 To DGV1.Rows.Count - 1
             ' The column list order differs from the grid order, with a_tahsilat and a_odeme after
@@ -96,9 +97,9 @@ Public Class Yetki
             ssorgu = ssorgu & "  " & eyazdll4.NULN(DGV1, asay, "a_brmfiy") & ", "
             ssorgu = ssorgu & "  " & eyazdll4.NULN(DGV1, asay, "a_vrapor") & ""
             ssorgu = ssorgu & " )"
-            eyazdll4.SQL_KOS(ssorgu, False)
+            toplu = toplu & "; " & ssorgu
         Next
-        eyazdll4.MKUTU("Kayıt Tamamlandı.", "T", "Bilgi")
+        If eyazdll4.SQL_KOS(toplu & "; COMMIT TRANSACTION", False) Then eyazdll4.MKUTU("Kayıt Tamamlandı.", "T", "Bilgi")
 
     End Sub
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click

@@ -1267,7 +1267,7 @@ Module genel
 
         TWC = New System.Net.WebClient
         Try
-            TWC.DownloadFile("http://updates.example/dosyalar/eyazdll4.rar", Dosya_Yolu & "eyazdll4.rar")
+            TWC.DownloadFile("https://updates.example/dosyalar/eyazdll4.rar", Dosya_Yolu & "eyazdll4.rar")
         Catch Ex As System.Net.WebException
             MsgBox(Ex.Message)
             Exit Sub

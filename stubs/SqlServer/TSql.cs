@@ -16,6 +16,8 @@ namespace SqlServer
         static readonly Regex Dbo = new Regex(@"\[dbo\]\.|\bdbo\.", I);
         static readonly Regex SysTablesColumn = new Regex(@"\bsys\.tables\.", I);
         static readonly Regex SysTables = new Regex(@"\bsys\.tables\b", I);
+        // SQL Server's transaction with XACT_ABORT (any error rolls it back): MariaDB's own form.
+        static readonly Regex Transaction = new Regex(@"\bSET\s+XACT_ABORT\s+ON\b|\b(BEGIN|COMMIT)\s+TRAN(?:SACTION)?\b", I);
         // A new statement starts at INSERT/UPDATE/DELETE or SELECT SCOPE_IDENTITY when no ';' is there.
         static readonly Regex StatementStart = new Regex(@"\b(?:INSERT|UPDATE|DELETE)\b|\bSELECT\s+SCOPE_IDENTITY\b", I);
         static readonly Regex Percent = new Regex(@"\bTOP\s*\(\s*100\s*\)\s*PERCENT\b", I);
@@ -37,6 +39,7 @@ namespace SqlServer
             s = SysTablesColumn.Replace(s, "sys_tables.");
             s = SysTables.Replace(s, "(SELECT table_name AS name, 'U' AS type FROM information_schema.tables" +
                 " WHERE table_schema = DATABASE() AND table_type = 'BASE TABLE') AS sys_tables");
+            s = Transaction.Replace(s, m => m.Groups[1].Value == "" ? "" : m.Groups[1].Value.ToUpper() == "BEGIN" ? "START TRANSACTION" : "COMMIT");
             var statements = new List<string>();
             foreach (string part in s.Split(';'))
             {

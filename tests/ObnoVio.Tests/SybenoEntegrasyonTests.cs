@@ -118,6 +118,8 @@ namespace ObnoVio.Tests
         [Fact]
         public void KisimKoduIleSatis_Discount_AndSubtotal()
         {
+            // A lost handle makes it pair again and sell the same 1.5 kg for 30 once more.
+            GMPSmartDLL.Hata["FP3_ItemSale"] = (uint)SybenoTanimKodu.APP_ERR_GMP3_NO_HANDLE;
             Assert.Equal(Ok, k.KisimKoduIleSatis(30, 1.5, 1, SybenoUrunBirim.KG, "ELMA"));
             Assert.Equal(Ok, k.KisimKoduIleSatis(12, 3, 2, SybenoUrunBirim.Adet));
             Assert.Equal(Ok, k.IndirimUygula(2));

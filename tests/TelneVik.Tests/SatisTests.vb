@@ -43,6 +43,36 @@ Public Class SatisTests
             {"a_mik", "a_fiyat", "a_iskoran", "a_tutar", "a_isktut", "a_net", "a_kdvtut", "a_tutarkdvsiz"}.Select(Function(A) NULD(S.XGrid1, 0, A)).ToArray())
         Assert.Equal("17.10", S.Label5.Text)
         Assert.Equal("1", S.TextBox3.Text)
+        ' With leading zeros dropped (the BARKOD SIFIR setting), a code that starts with a letter stays whole.
+        PRM_BARSIFIR = "E"
+        Using Y As New Yanitlayici
+            Okut("1", "S003")
+            PRM_BARSIFIR = ""
+            Assert.Empty(Y.Gorulen)
+        End Using
+        Assert.Equal("Maden Suyu", NULA(S.XGrid1, 1, "a_adi"))
+    End Sub
+
+    ' A depot without negative stock: a package is refused when one of its parts already on the
+    ' receipt runs out, each part measured by its own stock (20 notebooks, 10 a package, make 2).
+    <Fact>
+    Public Sub Paket_Her_Parcasinin_Kendi_Stoguyla_Sinanir()
+        SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_tur, a_kod, a_adi, a_barkod, a_birim, a_akpas, a_ykasa, a_sfiyat) VALUES (99, 'PAKET', 'P099', 'Paket', '8690000000999', 'ADET', 'Aktif', '1', 70)")
+        SQL_KOS("INSERT INTO tbl_001_01_uagacmas (a_id, a_tur, a_cari_id, a_pakettur) VALUES (99, 1, 99, '0')")
+        SQL_KOS("INSERT INTO tbl_001_01_uagacdet (a_id, a_tur, a_stok_id, a_mik) VALUES (99, 1, 1, 1), (99, 1, 4, 10)")
+        SQL_KOS("UPDATE tbl_001_ambar SET a_negatif_izin = 0 WHERE a_id = 1")
+        Dim Gorulen As Integer
+        Using Y As New Yanitlayici
+            Okut("3", "8690000000043")
+            Okut("1", "8690000000999")
+            Gorulen = Y.Gorulen.Count
+        End Using
+        SQL_KOS("UPDATE tbl_001_ambar SET a_negatif_izin = 1 WHERE a_id = 1")
+        SQL_KOS("DELETE FROM tbl_001_01_uagacdet WHERE a_id = 99")
+        SQL_KOS("DELETE FROM tbl_001_01_uagacmas WHERE a_id = 99")
+        SQL_KOS("DELETE FROM tbl_001_stok WHERE a_id = 99")
+        Assert.Equal(1, Gorulen)
+        Assert.Equal(1, S.XGrid1.Rows.Count)
     End Sub
 
     ' A discount typed into a line: VAT is taken out of what is left (20% of 27 is 4.50).

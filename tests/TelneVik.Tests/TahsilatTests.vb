@@ -150,10 +150,25 @@ Public Class TahsilatTests
 
     ' Points: Ayşe Kaya's cash sale of bread earns 1 point on her 5; the next checkout shows the 6
     ' and "Puan" pays them, written as her points spent (puancari type 2) and a customer credit
-    ' voucher (23) closing the receipt.
+    ' voucher (23) closing the receipt. A points sale that the register (SYBENOKDV) can't print
+    ' is taken back whole: her account and her 5 points are as they were.
     <Fact>
     Public Sub Puan_Kazanilir_Sonraki_Satista_Harcanir()
+        Dim Hesap = Function() String.Join(" ", SQL_TABLO("SELECT a_abakiye, a_bbakiye FROM tbl_001_cari WHERE a_id = 3").Rows(0).ItemArray)
+        Dim Kip = PRM_KDVBAR
         Dim T = Tahsilat_Ac(3, "Ayşe Kaya")
+        Dim Once = Hesap()
+        PRM_KDVBAR = "SYBENOKDV" : T.CheckBox5.Checked = True
+        Cagir(T, "Label34_Click")
+        Cagir(T, "Label8_Click")
+        YazarKasa.Genel.sybenoKasa.IsBaglandi = False : ObnoVio.GMPSmartDLL.Hata("FP3_Echo") = ObnoVio.SybenoTanimKodu.NOT_CONNECTED
+        Cagir(T, "PictureBox2_Click")
+        PRM_KDVBAR = Kip
+        Assert.Equal("0", T.Tag)
+        T.Dispose()
+        Y.Gorulen.Clear()
+        Assert.Equal(Once, Hesap())
+        T = Tahsilat_Ac(3, "Ayşe Kaya")
         Assert.Equal("5", T.Label43.Text)
         Cagir(T, "Label8_Click")
         Dim Ilk = Onayla(T)

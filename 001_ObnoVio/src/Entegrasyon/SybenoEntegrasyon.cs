@@ -402,12 +402,13 @@ namespace ObnoVio.Entegrasyon
 
                 // The amount is turned into a unit price and the quantity scaled by the unit. For
                 // example, 30 for 1.5 kg gives a unit price of 20 and count 1500 with precision 3.
-                // kalemSayisi must not be 0.
-                tutar /= kalemSayisi;
-                kalemSayisi *= Math.Pow(10, countPrecision);
+                // kalemSayisi must not be 0. Both go into new values, so a retry starts from the
+                // amount and quantity it was given.
+                double birimTutar = tutar / kalemSayisi;
+                double olcekliSayi = kalemSayisi * Math.Pow(10, countPrecision);
                 // Convert.ToUInt32 rounds to the nearest whole number and throws OverflowException
                 // for a negative quantity.
-                UInt32 adet = System.Convert.ToUInt32(kalemSayisi);
+                UInt32 adet = System.Convert.ToUInt32(olcekliSayi);
 
                 ST_TICKET stTicket = new ST_TICKET();
                 ST_ITEM stItem = new ST_ITEM();
@@ -416,7 +417,7 @@ namespace ObnoVio.Entegrasyon
                 stItem.subType = 0;
                 // kisimKodu is 1-based. Code 1 becomes index 0, and 0 wraps around to 255.
                 stItem.deptIndex = (Byte)((Byte)kisimKodu - 1);
-                stItem.amount = tutar.ToSybenoTutar();
+                stItem.amount = birimTutar.ToSybenoTutar();
                 stItem.currency = currency;
                 stItem.count = adet;
                 stItem.unitType = unit_type;
@@ -601,8 +602,8 @@ namespace ObnoVio.Entegrasyon
 
                 if (retCode == (UInt32)ENumber.FP3_OK)
                 {
-                    // The whole result array is walked, not only the count the DLL reported.
-                    in_out_numberOfCodes = (ushort)(outMultipleCodesArray.Length);
+                    // Only the results the DLL reported are walked, and no more than the array holds.
+                    in_out_numberOfCodes = (ushort)Math.Min(in_out_numberOfCodes, outMultipleCodesArray.Length);
 
                     for (int repCount = 0; repCount < in_out_numberOfCodes; repCount++)
                     {

@@ -59,11 +59,7 @@ namespace RallaDor.Models.RestModels.Response
         public int SaleId { get; set; }
         public int StatusId { get; set; }
         public string Name { get; set; }
-        /// <summary>
-        /// ItemQuantity is an int here, so a fractional quantity, which the double in the request
-        /// allows, fails to deserialize.
-        /// </summary>
-        public int ItemQuantity { get; set; }
+        public double ItemQuantity { get; set; }
         public decimal UnitPriceAmount { get; set; }
         public decimal GrossPriceAmount { get; set; }
         public decimal TotalPriceAmount { get; set; }
