@@ -207,6 +207,8 @@ Partial Public Class Ana
                     Dim ilk As ST_TAX_RATE = kdv(dept(i).u8TaxIndex)
                     Dim ii As Integer = CType(ilk.taxRate.ToString, Integer) / 100
                     If DrOran <> ii Then
+                        ' A rate the register lacks leaves the department's index as it was.
+                        index = dept(i).u8TaxIndex
                         Dim x As Integer = 0
                         For Each t As ST_TAX_RATE In kdv
                             Dim deg As Integer = System.Convert.ToInt32(t.taxRate) / 100

@@ -119,7 +119,7 @@ Public Class Info_1
         Dim dt3 As New DataTable
         Sorgu = ""
         Sorgu = "SELECT Cari.a_id, Cari.a_ftel, Cari.a_fistel1, Cari.a_fistel2, Cari.a_fgsm, Cari.a_fgsm2, Cari.a_kod, Cari.a_adi, Cari.a_fadres1, Cari.a_fadres2, "
-        Sorgu &= " Cari.a_fadres3, Cari.a_ack, Cari.a_hgrp ,  Ulke.a_adi AS a_ulke, Cari.a_fsehir, Cari.a_vn, Cari.a_vd"
+        Sorgu &= " Cari.a_fadres3, Cari.a_ack, Cari.a_hgrp ,  Ulke.a_adi AS a_ulke, Cari.a_fsehir, Cari.a_vn, Cari.a_vd, Cari.a_puancarp"
         Sorgu &= " FROM " & KUL.tfrm & "cari as Cari INNER JOIN"
         Sorgu &= " tbl_ULKE AS Ulke ON Cari.a_fulke = Ulke.a_id"
         Sorgu &= " WHERE     "
@@ -145,6 +145,7 @@ Public Class Info_1
             TextBox1.Text = ""
             TextBox2.Text = ""
             TextBox3.Text = ""
+            TNsayi1.TextBox1.Text = "1"
             Sorgu = ""
             Sorgu = "SELECT a_id, a_kod, a_tarih, a_tuttop"
             Sorgu &= " FROM " & KUL.tper & "stkhmas"
@@ -170,6 +171,7 @@ Public Class Info_1
             TextBox1.Text = NULA(dt0, 0, "a_vd")
             TextBox2.Text = NULA(dt0, 0, "a_vn")
             ACK.Text = NULA(dt0, 0, "a_ack")
+            TNsayi1.TextBox1.Text = NULD(dt0, 0, "a_puancarp")
             K_ID.Text = "ESKİ KAYIT"
             K_ID.ForeColor = Color.Green
             K_ID.Tag = NULN(dt0, 0, "a_id")

@@ -299,24 +299,21 @@ EEE:
             For ksatir As Integer = 0 To donenDegerPaket.Rows.Count - 1
                 If Not NegatifIzin Then
                     Dim PaketGridDt As DataTable = CType(XGrid1.DataSource, DataTable)
-                    ' The check runs only when the receipt already holds rows with this
-                    ' component's id.
                     Dim dRows As DataRow() = PaketGridDt.Select("a_id = " & eyaz.eyazdll4.NULN(donenDegerPaket, ksatir, "sid"))
-                    If dRows.Length > 0 Then
-                        ' The quantity already on the receipt plus the new quantity is compared
-                        ' with stock. For example, 2 on the receipt plus 1 new gives 3.
-                        Dim paketmiktar As Double = PaketGridDt.Compute("SUM(a_mik)", "a_id = " & eyaz.eyazdll4.NULN(donenDegerPaket, ksatir, "sid")) + Val(TextBox3.Text)
-                        If Not NegatifIzin Then
-                            If eyaz.eyazdll4.NULD(donenDegerPaket, ksatir, "Kullan") < paketmiktar Then
-                                Dim _SoundPlayer As New Media.SoundPlayer(mStream)
-                                _SoundPlayer.Play()
-                                ' The message reports the smallest Kullan across all components as
-                                ' the maximum that can be sold.
-                                Dim ENCKUL As Object = donenDegerPaket.Compute("MIN(Kullan)", "")
-                                Dim PADI As Object = donenDegerPaket.Compute("MIN(a_adi)", "")
-                                eyaz.eyazdll4.MKUTU(eyaz.eyazdll4.Sozlukde_Bul(PADI & " Envarter Miktarı Yeterli Değildir." & Chr(13) & Chr(10) & "MAX: " & ENCKUL, eyaz.eyazdll4.L_LISAN), "T", eyaz.eyazdll4.Sozlukde_Bul("Uyarı", eyaz.eyazdll4.L_LISAN))
-                                Exit Sub
-                            End If
+                    ' The quantity already on the receipt (none when the component isn't on it)
+                    ' plus the new quantity is compared with stock. For example, 2 on the receipt
+                    ' plus 1 new gives 3.
+                    Dim paketmiktar As Double = If(dRows.Length > 0, PaketGridDt.Compute("SUM(a_mik)", "a_id = " & eyaz.eyazdll4.NULN(donenDegerPaket, ksatir, "sid")), 0) + Val(TextBox3.Text)
+                    If Not NegatifIzin Then
+                        If eyaz.eyazdll4.NULD(donenDegerPaket, ksatir, "Kullan") < paketmiktar Then
+                            Dim _SoundPlayer As New Media.SoundPlayer(mStream)
+                            _SoundPlayer.Play()
+                            ' The message reports the smallest Kullan across all components as
+                            ' the maximum that can be sold.
+                            Dim ENCKUL As Object = donenDegerPaket.Compute("MIN(Kullan)", "")
+                            Dim PADI As Object = donenDegerPaket.Compute("MIN(a_adi)", "")
+                            eyaz.eyazdll4.MKUTU(eyaz.eyazdll4.Sozlukde_Bul(PADI & " Envarter Miktarı Yeterli Değildir." & Chr(13) & Chr(10) & "MAX: " & ENCKUL, eyaz.eyazdll4.L_LISAN), "T", eyaz.eyazdll4.Sozlukde_Bul("Uyarı", eyaz.eyazdll4.L_LISAN))
+                            Exit Sub
                         End If
                     End If
                 End If
@@ -325,19 +322,16 @@ EEE:
             If Not NegatifIzin Then
                 Dim NsatirGridDt As DataTable = CType(XGrid1.DataSource, DataTable)
                 Dim dRows As DataRow() = NsatirGridDt.Select("a_id = " & eyaz.eyazdll4.ST_KART.SKART.S00_id)
-                If dRows.Length > 0 Then
-                    Dim paketmiktar As Double = NsatirGridDt.Compute("SUM(a_mik)", "a_id = " & eyaz.eyazdll4.ST_KART.SKART.S00_id) + Val(TextBox3.Text)
-                    If Not NegatifIzin Then
-                        ' As with packages, this check applies only when the item is already on
-                        ' the receipt. The sum of existing rows plus the new quantity is compared
-                        ' with a_kalan in the local depot.
-                        If eyaz.eyazdll4.NULD(donenDeger, 0, "a_kalan") < paketmiktar Then
-                            Dim _SoundPlayer As New Media.SoundPlayer(mStream)
-                            _SoundPlayer.Play()
-                            Dim ENCKUL As Object = donenDeger.Compute("MIN(a_kalan)", "")
-                            eyaz.eyazdll4.MKUTU(eyaz.eyazdll4.Sozlukde_Bul(eyaz.eyazdll4.ST_KART.SKART.S02_adi & " Envarter Miktarı Yeterli Değildir." & Chr(13) & Chr(10) & "MAX: " & ENCKUL, eyaz.eyazdll4.L_LISAN), "T", eyaz.eyazdll4.Sozlukde_Bul("Uyarı", eyaz.eyazdll4.L_LISAN))
-                            Exit Sub
-                        End If
+                Dim paketmiktar As Double = If(dRows.Length > 0, NsatirGridDt.Compute("SUM(a_mik)", "a_id = " & eyaz.eyazdll4.ST_KART.SKART.S00_id), 0) + Val(TextBox3.Text)
+                If Not NegatifIzin Then
+                    ' As with packages, the sum of the rows already on the receipt (if any) plus
+                    ' the new quantity is compared with a_kalan in the local depot.
+                    If eyaz.eyazdll4.NULD(donenDeger, 0, "a_kalan") < paketmiktar Then
+                        Dim _SoundPlayer As New Media.SoundPlayer(mStream)
+                        _SoundPlayer.Play()
+                        Dim ENCKUL As Object = donenDeger.Compute("MIN(a_kalan)", "")
+                        eyaz.eyazdll4.MKUTU(eyaz.eyazdll4.Sozlukde_Bul(eyaz.eyazdll4.ST_KART.SKART.S02_adi & " Envarter Miktarı Yeterli Değildir." & Chr(13) & Chr(10) & "MAX: " & ENCKUL, eyaz.eyazdll4.L_LISAN), "T", eyaz.eyazdll4.Sozlukde_Bul("Uyarı", eyaz.eyazdll4.L_LISAN))
+                        Exit Sub
                     End If
                 End If
             End If

@@ -111,6 +111,8 @@ namespace ObnoVio.Tests
             Assert.Equal(Ok, k.KisimBilgileriniGetir(ref kisim));
             Assert.Equal(2, kisim[0].u8TaxIndex);
             GMPSmartDLL.FisSayisi = 0;
+            kisim[0].u8TaxIndex = 9;
+            Assert.Equal(HataOlustu, k.KisimKodlariGonder(ref kisim));
             kisim[0].u8TaxIndex = 3;
             Assert.Equal(Ok, k.KisimKodlariGonder(ref kisim));
         }
@@ -170,14 +172,17 @@ namespace ObnoVio.Tests
         {
             Sat(50);
             Assert.Equal(FonksiyonDesteklenmiyor, k.DigerOdeme(50, EPaymentTypes.PAYMENT_CASH));
+            Assert.Equal(HataOlustu, k.DigerOdeme(60, EPaymentTypes.PointOfSale, EPaymentSubtypes.PointOfSale_Others));
             Assert.Equal(Ok, k.DigerOdeme(50, EPaymentTypes.PointOfSale, EPaymentSubtypes.PointOfSale_Others));
             Assert.Equal(HataOlustu, k.FisIptal());
             k.IadeFisi();
             Sat(50);
+            Assert.Equal(HataOlustu, k.DigerIade(60, EPaymentTypes.PointOfSales, EPaymentSubtypes.PointOfSales_Others));
             Assert.Equal(Ok, k.DigerIade(50, EPaymentTypes.PointOfSales, EPaymentSubtypes.PointOfSales_Others));
             Assert.Equal(HataOlustu, k.FisIptal());
             k.IadeFisi();
             Sat(30);
+            Assert.Equal(HataOlustu, k.FisNakitIade(40));
             Assert.Equal(Ok, k.FisNakitIade(0));
             Assert.Equal(HataOlustu, k.FisIptal());
         }
@@ -302,7 +307,7 @@ namespace ObnoVio.Tests
             Assert.Equal(Ok, k.KrediKartiIptal(odemeler));
             double iade = 0;
             Assert.Equal(Ok, k.OdemeIptal(1, ref iade));
-            Assert.NotEqual(0, iade);
+            Assert.Equal(20, iade);
             Assert.Equal(HataOlustu, k.OdemeIptal(1, ref iade));
             Assert.Equal(Ok, k.KayitliOdemeBilgisi(ref odemeler));
             Assert.Empty(odemeler);

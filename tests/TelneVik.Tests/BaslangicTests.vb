@@ -130,6 +130,29 @@ Public Class BaslangicTests
         End Using
     End Sub
 
+    ' With the register on, the login sets each department's VAT to its tbl_kdvkisim row's rate
+    ' (1, 10, 20); a rate the register lacks (7) leaves the fourth department at 0%.
+    <Fact>
+    Public Sub Giris_Kasanin_Kisim_KDVlerini_Tanimlara_Uyarlar()
+        Calistir("INSERT INTO tbl_kdvkisim (a_id, a_kod, a_adi, a_oran, a_key) VALUES (4, '4', 'KDV %7', 7, 4)")
+        ObnoVio.GMPSmartDLL.FisSayisi = 0
+        Dim Kip = PRM_KDVBAR, Kisim As New List(Of ObnoVio.ST_DEPARTMENT)
+        Using Y As New Yanitlayici
+            Dim A = Ana_Baslat()
+            Giris(A, "admin", "1234")
+            SERI_KASA = True : PRM_KDVBAR = "SYBENOKDV"
+            Cagir(A, "Sybeno_Baglan")
+            SERI_KASA = False : PRM_KDVBAR = Kip
+            YazarKasa.Genel.sybenoKasa.KisimBilgileriniGetir(Kisim)
+            A.Dispose()
+        End Using
+        Calistir("DELETE FROM tbl_kdvkisim WHERE a_id = 4")
+        Dim Oranlar = Kisim.Take(4).Select(Function(K) CInt(K.u8TaxIndex)).ToArray()
+        Kisim(0).u8TaxIndex = 3 : Kisim(2).u8TaxIndex = 1 : Kisim(3).u8TaxIndex = 0
+        YazarKasa.Genel.sybenoKasa.KisimKodlariGonder(Kisim)
+        Assert.Equal({1, 2, 3, 0}, Oranlar)
+    End Sub
+
     <Fact>
     Public Sub Yanlis_Sifre_Reddedilir()
         Using Y As New Yanitlayici

@@ -72,8 +72,10 @@ Public Class MusteriTests
     ' A call on the modem (its stand-in stubs/Modem, started in a folder of its own where it writes
     ' PORT.INI) is listed and opens the card of the seed customer with that phone; "..." picks her
     ' group in CARIHG, which ends leaving the card usable, and Kaydet keeps her identity number.
+    ' Another customer picked on the card then keeps his own point multiplier when saved.
     <Fact>
     Public Sub Arayan_Numara_Musteri_Kartini_Acar()
+        SQL_KOS("UPDATE tbl_001_cari SET a_puancarp = 3 WHERE a_id = 3")
         Dim Onceki = IO.Directory.GetCurrentDirectory()
         Dim Klasor = IO.Path.Combine(IO.Path.GetTempPath(), "telnevik-modem")
         Dim Betik = """" & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MusteriTests).Assembly.Location), "..", "..", "..", "..", "..", "stubs", "Modem", "modem.sh") & """ "
@@ -102,12 +104,20 @@ Public Class MusteriTests
         Dim Acik = I.Enabled
         I.Button1.PerformClick()
         Dim Kayit = SQL_TABLO("SELECT a_hgrp, a_tckimlik FROM tbl_001_cari WHERE a_id = 3").Rows(0).ItemArray
+        Y.Cevaplar("musteri") = Sub(F)
+                                    Dim M = DirectCast(F, musteri)
+                                    M.TextBox1.Text = "Ahmet" : M.Button1.PerformClick()
+                                End Sub
+        I.Button5.PerformClick()
+        I.Button1.PerformClick()
+        Dim Carpan = Satirlar("SELECT a_adi, a_puancarp FROM tbl_001_cari WHERE a_id IN (2, 3) ORDER BY a_id")
         I.Dispose()
-        SQL_KOS("DELETE FROM tbl_001_carihg") : SQL_KOS("UPDATE tbl_001_cari SET a_hgrp = NULL WHERE a_id = 3")
+        SQL_KOS("DELETE FROM tbl_001_carihg") : SQL_KOS("UPDATE tbl_001_cari SET a_hgrp = NULL, a_puancarp = 1 WHERE a_id IN (2, 3)")
         Assert.Equal({"03120000002"}, Arama)
         Assert.Equal("ESKİ KAYIT Ayşe Kaya", Kart)
         Assert.Equal({"Toptan", "12345678901"}, Kayit)
         Assert.True(Acik)
+        Assert.Equal({"Ahmet Yılmaz 1", "Ayşe Kaya 3"}, Carpan)
     End Sub
 
     ' Tanımlar's "Ülkeler" adds a country by its code and name, its picker ULKE_Y finds it again

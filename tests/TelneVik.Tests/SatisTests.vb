@@ -54,7 +54,8 @@ Public Class SatisTests
     End Sub
 
     ' A depot without negative stock: a package is refused when one of its parts already on the
-    ' receipt runs out, each part measured by its own stock (20 notebooks, 10 a package, make 2).
+    ' receipt runs out, each part measured by its own stock (20 notebooks, 10 a package, make 2);
+    ' an item not yet on the receipt is refused for more than its stock (100 loaves).
     <Fact>
     Public Sub Paket_Her_Parcasinin_Kendi_Stoguyla_Sinanir()
         SQL_KOS("INSERT INTO tbl_001_stok (a_id, a_tur, a_kod, a_adi, a_barkod, a_birim, a_akpas, a_ykasa, a_sfiyat) VALUES (99, 'PAKET', 'P099', 'Paket', '8690000000999', 'ADET', 'Aktif', '1', 70)")
@@ -65,13 +66,14 @@ Public Class SatisTests
         Using Y As New Yanitlayici
             Okut("3", "8690000000043")
             Okut("1", "8690000000999")
+            Okut("101", "8690000000012")
             Gorulen = Y.Gorulen.Count
         End Using
         SQL_KOS("UPDATE tbl_001_ambar SET a_negatif_izin = 1 WHERE a_id = 1")
         SQL_KOS("DELETE FROM tbl_001_01_uagacdet WHERE a_id = 99")
         SQL_KOS("DELETE FROM tbl_001_01_uagacmas WHERE a_id = 99")
         SQL_KOS("DELETE FROM tbl_001_stok WHERE a_id = 99")
-        Assert.Equal(1, Gorulen)
+        Assert.Equal(2, Gorulen)
         Assert.Equal(1, S.XGrid1.Rows.Count)
     End Sub
 

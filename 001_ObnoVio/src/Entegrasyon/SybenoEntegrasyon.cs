@@ -85,9 +85,8 @@ namespace ObnoVio.Entegrasyon
             stPair.szExternalDeviceSerialNumber = "12344567";
             stPair.szEcrSerialNumber = "JHWE20000079";
             stPair.szProcOrderNumber = "000001";
-            // The substrings depend on the culture's short date layout and pick three
-            // two-character pieces from fixed positions.
-            stPair.szProcDate = DateTime.Now.ToShortDateString().Substring(0, 2) + DateTime.Now.ToShortDateString().Substring(3, 2) + DateTime.Now.ToShortDateString().Substring(6, 2);
+            // Day, month and the last two year digits, e.g. "171226".
+            stPair.szProcDate = DateTime.Now.ToString("ddMMyy");
             // Hours and minutes come from the short time text, and seconds are always 00. For
             // example, "14:07" gives "140700".
             stPair.szProcTime = DateTime.Now.ToShortTimeString().Substring(0, 2) + DateTime.Now.ToShortTimeString().Substring(3, 2) + "00";
@@ -319,6 +318,8 @@ namespace ObnoVio.Entegrasyon
             {
                 return SybenoDonusKodu.ZRaporuAlinmali;            
             }
+            if (retCode != (UInt32)ENumber.FP3_OK)
+                return SybenoGenel.HataKontrol(retCode);
 
             return SybenoDonusKodu.Ok;
         }
@@ -1005,8 +1006,8 @@ namespace ObnoVio.Entegrasyon
 
                 if (otoUygulamaSec == false)
                 {
-                    if (WaitingForm.pstPaypmentApplicationInfoSelected.u16BKMId == null) stPayment[0].bankBkmId = 0;
-                    else stPayment[0].bankBkmId = WaitingForm.pstPaypmentApplicationInfoSelected.u16AppId;
+                    if (WaitingForm.pstPaypmentApplicationInfoSelected == null) stPayment[0].bankBkmId = 0;
+                    else stPayment[0].bankBkmId = WaitingForm.pstPaypmentApplicationInfoSelected.u16BKMId;
                 }
                 else
                 {
@@ -1097,7 +1098,8 @@ namespace ObnoVio.Entegrasyon
             stPayment.subtypeOfPayment = (uint)EPaymentSubtypes.PAYMENT_SUBTYPE_PROCESS_ON_POS;
             stPayment.payAmount = tutar.ToSybenoTutar();
             stPayment.payAmountCurrencyCode = (UInt16)currencyCode;
-            SybenoGenel.IadeYap(stPayment, 1);
+            if (SybenoGenel.IadeYap(stPayment, 1) != SybenoTanimKodu.FP3_OK)
+                return SybenoDonusKodu.HataOlustu;
             return SybenoDonusKodu.Ok;
         }
 
@@ -1116,8 +1118,9 @@ namespace ObnoVio.Entegrasyon
         public SybenoDonusKodu FaturaKes(Byte Ftur, String faturaNo, String tckNo = null, String vkNo = null, double faturaTutar = 0)
         {
             // Reconnects when needed, then attaches invoice data to the open ticket and prints its
-            // header. While the device keeps returning GMP3_ERR_INVOICE_TODAY, the loop reconnects
-            // and tries again, with no limit.
+            // header. While the device returns GMP3_ERR_INVOICE_TODAY, the loop reconnects and
+            // tries again, up to three attempts in all.
+            int count = 0;
             while (true)
             {
                 if (!IsBaglandi)
@@ -1175,7 +1178,11 @@ namespace ObnoVio.Entegrasyon
                 if (retCode == (UInt32)ENumber.GMP3_ERR_INVOICE_TODAY)
                 {
                     IsBaglandi = false;
-                    continue;
+                    count++;
+                    if (count < 3)
+                    {
+                        continue;
+                    }
                 }
 
                 if (retCode != (UInt32)ENumber.FP3_OK)
@@ -1320,7 +1327,8 @@ namespace ObnoVio.Entegrasyon
             stPayment[0].payAmount = tutar.ToSybenoTutar();
             stPayment[0].payAmountCurrencyCode = currencyCode;
             
-            SybenoGenel.OdemeAl(stPayment, 1);
+            if (SybenoGenel.OdemeAl(stPayment, 1) != SybenoTanimKodu.FP3_OK)
+                return SybenoDonusKodu.HataOlustu;
             return SybenoDonusKodu.Ok;
         }
 
@@ -1358,7 +1366,8 @@ namespace ObnoVio.Entegrasyon
             stPayment.payAmount = tutar.ToSybenoTutar();
             stPayment.payAmountCurrencyCode = currencyCode;
             
-            SybenoGenel.IadeYap(stPayment, 1);
+            if (SybenoGenel.IadeYap(stPayment, 1) != SybenoTanimKodu.FP3_OK)
+                return SybenoDonusKodu.HataOlustu;
             return SybenoDonusKodu.Ok;
         }
 
@@ -1464,8 +1473,8 @@ namespace ObnoVio.Entegrasyon
                     // amount.
                     if (stTicket.CashBackAmount != 0)
                         paraIadeTutar = stTicket.CashBackAmount.ToDoubleTutar() != 0
-                                            ? stTicket.CashBackAmount
-                                            : (TotalReceiptAmount - TotalReceiptPayment);
+                                            ? stTicket.CashBackAmount.ToDoubleTutar()
+                                            : (TotalReceiptAmount - TotalReceiptPayment).ToDoubleTutar();
 
                     return SybenoDonusKodu.Ok;
                 }
